@@ -361,7 +361,12 @@ Partial Public Class RFID
                 ' Reads up to Client.ReceiveBufferSize bytes into ReceiveBytesTCPIP, so that array
                 ' must be at least that long before listening starts or Read throws. The call
                 ' blocks until data arrives.
-                bytes = Stream.Read(ReceiveBytesTCPIP, 0, Client.ReceiveBufferSize)
+                ' disconnect aborts the thread inside Read; Mono raises that as an IOException.
+                Try
+                    bytes = Stream.Read(ReceiveBytesTCPIP, 0, Client.ReceiveBufferSize)
+                Catch ex As IOException
+                    Return
+                End Try
                 Dim count As Integer = 0
                 ' Byte 1 of a reply is taken as its length, the same position the command builders
                 ' put HexSize in. A read of 0 or 1 bytes, including 0 when the peer closes the

@@ -8,7 +8,7 @@ Partial Public Class DynamicFormF190_EU
 
     Private Shared counter As Integer = 0
 
-    Private WithEvents reply As RFIDLibrary.RFIDControl.RFIDreply
+    Private WithEvents reply As New RFIDLibrary.RFIDControl.RFIDreply
 
     ''' <summary>
     ''' Fills every choice list with its fixed values and defaults, merges saved label codes with

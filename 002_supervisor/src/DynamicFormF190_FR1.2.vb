@@ -9,7 +9,6 @@ Partial Public Class DynamicFormF190_FR1
     Inherits System.Windows.Forms.Form
 
     Private connection As Boolean = False
-    Private Property reply As RFIDreply = New RFIDreply
     Private help_more_info As Boolean = False
     Private help1 As Boolean = False
     Private Count_list As Integer = 0

@@ -6,7 +6,7 @@ Partial Public Class DynamicFormF190_FR1
     Private Shared counter As Integer = 0
 
 
-    Private WithEvents reply As RFIDControl.RFIDreply
+    Private WithEvents reply As New RFIDControl.RFIDreply
 
     ''' <summary>
     ''' Fills every option list and sets the defaults. The lists are not cleared first, so running

@@ -9,7 +9,7 @@ Partial Public Class DynamicFormF190_FR2
 
 #Region "RFIDreply"
     'RFID EPC Eventhandler
-    Private WithEvents reply As RFIDreply
+    Private WithEvents reply As New RFIDreply
 #End Region
 
 

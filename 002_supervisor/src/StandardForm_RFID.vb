@@ -30,7 +30,7 @@ Public Class StandardForm_RFID
     ''' Show is not modal, so this returns SomeData as soon as the form appears. The calling form is
     ''' closed, not just hidden.
     ''' </summary>
-    Public Function ShowWithParams(ByVal CallForm As Form, ByVal SomeData) As Object
+    Public Function ShowWithParams(ByVal CallForm As Form, ByVal SomeData As Object) As Object
         _data = SomeData
         Me.Show()
         If (Not (CallForm Is Nothing)) Then

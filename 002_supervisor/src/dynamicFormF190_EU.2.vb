@@ -6,7 +6,6 @@ Partial Public Class DynamicFormF190_EU
     'Required by the Windows Form Designer
 
     Dim connection As Boolean = False
-    Private Property reply As New RFIDreply
     Dim help_more_info As Boolean = False
     Dim help1 As Boolean = False
     Dim Count_list As Integer = 0
