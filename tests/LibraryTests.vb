@@ -36,6 +36,15 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub A_builder_with_no_channel_says_so_and_sends_nothing()
+        Answer(DialogResult.OK)
+        Dim cmd = RFID.read_qvalue("", ".12.34")
+        Assert.Equal(RFID.sendstatus.lack_of_input, cmd.success)
+        Assert.Equal("", cmd.command)
+        Assert.Equal({"Please enter a channel!"}, Messages)
+    End Sub
+
+    <Fact>
     Public Sub HexSize_counts_the_dotted_fields()
         Assert.Equal(2, RFID.get_HexSize(".01.02"))
         Assert.Equal(0, RFID.get_HexSize("0102"))
