@@ -316,7 +316,7 @@ Partial Public Class DynamicFormF190_EU
                     Dim ExcelObj As Excel.Application
                     Dim clsidExcel As System.Guid = New Guid("00024500-0000-0000-C000-000000000046")
                     ' A new Excel instance is made for each record and quit after saving.
-                    ExcelObj = Activator.CreateInstance(System.Type.GetTypeFromCLSID(clsidExcel))
+                    ExcelObj = CreateObject("Excel.Application")
                     'This is the assigned object
 
                     'On an open excel file 

@@ -10,7 +10,7 @@ Partial Public Class DynamicFormF190_EU
 
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00")
 
-        If telegramm.success = RFID.sendstatus.SUCCESS Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & Chr(13) + Chr(10))
         ElseIf telegramm.success = RFID.sendstatus.FAILED Then
             txtAnzeige.AppendText(DateTime.Now & " : Unable to send." + Chr(13) + Chr(10))

@@ -15,7 +15,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         ' Busy-waits while pumping messages until counter has moved on by exactly two; if it skips
@@ -36,7 +36,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -50,7 +50,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -64,7 +64,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -78,7 +78,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -92,7 +92,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -106,7 +106,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -120,7 +120,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -134,7 +134,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -148,7 +148,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -162,7 +162,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -176,7 +176,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
@@ -201,7 +201,7 @@ Partial Public Class DynamicFormF190_EU
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                Case sendstatus.FAIL
+                Case sendstatus.failed
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
@@ -214,7 +214,7 @@ Partial Public Class DynamicFormF190_EU
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                Case sendstatus.FAIL
+                Case sendstatus.failed
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
 
@@ -247,7 +247,7 @@ Partial Public Class DynamicFormF190_EU
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(System.DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                Case sendstatus.FAIL
+                Case sendstatus.failed
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
@@ -263,7 +263,7 @@ Partial Public Class DynamicFormF190_EU
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(System.DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                Case sendstatus.FAIL
+                Case sendstatus.failed
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
@@ -277,7 +277,7 @@ Partial Public Class DynamicFormF190_EU
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(System.DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                Case sendstatus.FAIL
+                Case sendstatus.failed
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
@@ -323,7 +323,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(System.DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
 
@@ -369,7 +369,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
 
@@ -387,7 +387,7 @@ Partial Public Class DynamicFormF190_EU
         Select Case telegramm.success
             Case sendstatus.OK
                 txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-            Case sendstatus.FAIL
+            Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
 

@@ -194,9 +194,9 @@ Partial Public Class DynamicFormF190_EU
         '*****************************************************************************
         telegramm = RFIDLibrary.RFIDControl.RFID.single_write_specialfixcodeFAKE(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), EPC_neu, "FF.FF.FF.FF.FF.FF.FF.FF.FF.FF.FF.FF")
         ' Any status other than succeeded or failed adds nothing to the log.
-        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_succeeded Then
+        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_failed Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
 
         End If
@@ -212,9 +212,9 @@ Partial Public Class DynamicFormF190_EU
         '2. force PC Bit to zero 
         '*****************************************************************************
         telegramm = RFIDLibrary.RFIDControl.RFID.write_memory_bank(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2("1"))
-        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_succeeded Then
+        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_failed Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
 
         End If
@@ -234,9 +234,9 @@ Partial Public Class DynamicFormF190_EU
                 ' which are 28 bytes (28 × 3 − 1). Substring throws if the text is shorter than 83
                 ' characters.
                 telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), "01", (EPC_neu & ".00." & Me.txtLongEPCData.Text.Substring(0, 83)))
-                If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_succeeded Then
+                If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_failed Then
+                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 t = counter + 2
@@ -251,9 +251,9 @@ Partial Public Class DynamicFormF190_EU
                 ' Later passes take the l-th 90-character slice counted back from the end of the
                 ' dotted text. Substring throws once the text is shorter than 90 × l.
                 telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2(EL), Me.txtLongEPCData.Text.Substring(Me.txtLongEPCData.Text.Length - (90 * l), 90))
-                If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_succeeded Then
+                If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sending_failed Then
+                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
 

@@ -231,11 +231,11 @@ Partial Public Class DynamicFormF190_EU
                 ' Send telegramm
                 telegramm.success = RFID.Send(telegramm.command)
 
-                If telegramm.success = RFID.sendstatus.Sended_Complete Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
                 Else
                     ' Send results other than these two add nothing to the log.
-                    If telegramm.success = RFID.sendstatus.NOT_Sended Then
+                    If telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(Date.Now & " : " & "Unable to send" & vbCrLf)
                     End If
                 End If
@@ -262,10 +262,10 @@ Partial Public Class DynamicFormF190_EU
             ' telegram is checked.
             telegramm = RFID.reset_to_default(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
 
-            If telegramm.success = RFID.sendstatus.Sended_Complete Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
             Else
-                If telegramm.success = RFID.sendstatus.NOT_Sended Then
+                If telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If

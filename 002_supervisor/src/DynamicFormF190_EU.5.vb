@@ -56,9 +56,9 @@ Partial Class DynamicFormF190_EU
             ' A failed send is only logged. The wait and the cell write still run, so the cell
             ' gets whatever reply text is present at that moment. A status other than sendOK or
             ' sendError logs nothing.
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             ' läuft auf Timeout
@@ -78,9 +78,9 @@ Partial Class DynamicFormF190_EU
             ' The channel and system code are read from the combo boxes on every request, so an
             ' edit made while DoEvents runs changes all later requests.
             telegramm = RFIDLibrary.RFIDControl.RFID.read_tries_allowed(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             ' Each parameter follows the same order: send, log, wait, copy. A new parameter needs
@@ -91,9 +91,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B4").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_qvalue(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -103,9 +103,9 @@ Partial Class DynamicFormF190_EU
             owssConfig.Range("B5").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_memory_bank(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -115,9 +115,9 @@ Partial Class DynamicFormF190_EU
             owssConfig.Range("B6").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_sensing_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -126,9 +126,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B7").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_NumbTag(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -137,9 +137,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B8").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_protocol_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -148,9 +148,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B9").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_channelDRM(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -159,9 +159,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B10").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_IF(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -170,9 +170,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B11").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_enhanced_status_5(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -181,9 +181,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B12").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_antenna_polarisation(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -192,9 +192,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B13").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_regioncode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -206,9 +206,9 @@ Partial Class DynamicFormF190_EU
             ' The filter list number is passed as a two-digit string. Lists 01 to 03 are written
             ' to rows 17 to 19, matching the labels in A17 to A19.
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -217,9 +217,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B17").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "02")
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -228,9 +228,9 @@ Partial Class DynamicFormF190_EU
             Loop While counter <> i
             owssConfig.Range("B18").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -240,9 +240,9 @@ Partial Class DynamicFormF190_EU
             owssConfig.Range("B19").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_measure_reflection(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendOK Then
+            If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.sendError Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2

@@ -178,9 +178,9 @@ Partial Public Class DynamicFormF190_EU
 
         ' telegramm is assigned only when a branch above runs. If none does, this check reads
         ' whatever the previous send left in it.
-        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.si_sended Then
+        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.si_nosended Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
         End If
     End Sub
@@ -499,9 +499,9 @@ Partial Public Class DynamicFormF190_EU
                     End If
                 End If
         End Select
-        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.si_sended Then
+        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.si_nosended Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
         End If
 

@@ -27,7 +27,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_antenna_polarisation(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_ascii2hex(Mid(cmbPolar.Text, 1, 1))) '8F00001112C5..
                 ' Only the success and failed statuses write to the log. Any other status leaves
                 ' txtAnzeige unchanged. The same pattern follows every send below.
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     ' Date.Now is joined to the text in the current culture's date format.
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
@@ -37,7 +37,7 @@ Partial Public Class DynamicFormF190_EU
             ' When both boxes are ticked, the write goes out before the read.
             If chkRPolar.Checked = True Then
                 telegramm = RFIDControl.RFID.read_antenna_polarisation(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)) '8F00001112C6
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -53,7 +53,7 @@ Partial Public Class DynamicFormF190_EU
                 ' Remove(0, 1) drops the first character of the get_Dec2Hex2 result. The enhanced
                 ' status 5 write below passes its get_Dec2Hex2 result whole.
                 telegramm = RFIDControl.RFID.write_tries_allowed(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex2(nudTA.Text).Remove(0, 1)) '8F00001112E400..
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -61,7 +61,7 @@ Partial Public Class DynamicFormF190_EU
             End If
             If chkRTA.Checked = True Then
                 telegramm = RFIDControl.RFID.read_tries_allowed(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)) '8F00001112E5
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -71,7 +71,7 @@ Partial Public Class DynamicFormF190_EU
             If chkSE5.Checked = True Then
                 ' The nudSE5 value goes through get_Dec2Hex2 unchanged here.
                 telegramm = RFIDControl.RFID.write_enhanced_status_5(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex2(nudSE5.Text)) '8F00001112F8..
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -79,7 +79,7 @@ Partial Public Class DynamicFormF190_EU
             End If
             If chkRE5.Checked = True Then
                 telegramm = RFIDControl.RFID.read_enhanced_status_5(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)) '8F00001112F9
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -109,7 +109,7 @@ Partial Public Class DynamicFormF190_EU
             ' The write branch comes before the read branch, so with chkSCD and chkRCD both ticked
             ' only this write goes out.
             telegramm = RFIDControl.RFID.write_channelDRM(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), DRMread) '8F00001112EA0012345678901234
-            If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+            If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -117,7 +117,7 @@ Partial Public Class DynamicFormF190_EU
         ElseIf optDRM.Checked = True And chkRCD.Checked = True Then
             ' This is reached only when chkSCD is unticked.
             telegramm = RFIDControl.RFID.read_channelDRM(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)) '8F00001112EC
-            If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+            If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -127,7 +127,7 @@ Partial Public Class DynamicFormF190_EU
             ' Unlike the channel list, the read is tested before the write here, so with chkRSM
             ' and chkSSM both ticked only the read goes out.
             telegramm = RFIDControl.RFID.read_sensing_mode(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+            If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -138,7 +138,7 @@ Partial Public Class DynamicFormF190_EU
                 ' Sensing mode uses get_Dec5Hex4, not the Dec2Hex converters used for the other
                 ' numeric settings.
                 telegramm = RFIDControl.RFID.write_sensing_mode(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec5Hex4(nudSM.Text)) '8F00001112EB..
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -155,7 +155,7 @@ Partial Public Class DynamicFormF190_EU
                 ' There is one get_Dec2Hex4 value per ticked box, taken in box order from
                 ' cmbPTTrans1 upwards.
                 telegramm = RFIDControl.RFID.write_power_transmit1(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text))  '8F00001112D900FF
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -164,7 +164,7 @@ Partial Public Class DynamicFormF190_EU
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = False And chkCTP4.Checked = False And chkCTP5.Checked = False And chkCTP6.Checked = False And _
                chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = RFIDControl.RFID.write_power_transmit2(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text))  '8F00001112D9FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -174,7 +174,7 @@ Partial Public Class DynamicFormF190_EU
                chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = RFIDControl.RFID.write_power_transmit3(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text)) '8F00001112D9FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -184,7 +184,7 @@ Partial Public Class DynamicFormF190_EU
                chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = RFIDControl.RFID.write_power_transmit4(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text)) '8F00001112D9FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -194,7 +194,7 @@ Partial Public Class DynamicFormF190_EU
               chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = RFIDControl.RFID.write_power_transmit5(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text)) '8F00001112D9FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -205,7 +205,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_power_transmit6(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans6.Text)) '8F00001112D9FF00FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -216,7 +216,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_power_transmit7(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans6.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans7.Text)) '8F00001112D9FF00FF00FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -227,7 +227,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_power_transmit8(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans6.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans7.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans8.Text)) '8F00001112D9FF00FF00FF00FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -238,7 +238,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_power_transmit9(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans6.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans7.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans8.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans9.Text)) '8F00001112D9FF00FF00FF00FF00FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -249,7 +249,7 @@ Partial Public Class DynamicFormF190_EU
                 telegramm = RFIDControl.RFID.write_power_transmit10(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans1.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans2.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans3.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans4.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans5.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans6.Text), _
                 RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans7.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans8.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans9.Text), RFIDControl.RFID.get_Dec2Hex4(cmbPTTrans10.Text)) '8F00001112D9FF00FF00FF00FF00FF00FF00FF00FF00FF00FF00
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -259,7 +259,7 @@ Partial Public Class DynamicFormF190_EU
             ' write goes out first in the same click.
             If chkRPower.Checked = True Then
                 telegramm = RFIDControl.RFID.read_power_transmit(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)) '8F00001112DA
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -275,7 +275,7 @@ Partial Public Class DynamicFormF190_EU
             ' MF_Help is set before the send result is checked, so it is True even when sending
             ' failed.
             MF_Help = True
-            If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+            If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -285,7 +285,7 @@ Partial Public Class DynamicFormF190_EU
             ' When read and write are both ticked, the read goes out before the write.
             If chkRRC.Checked = True Then
                 telegramm = RFIDControl.RFID.read_regioncode(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
@@ -296,7 +296,7 @@ Partial Public Class DynamicFormF190_EU
                 ' as typed, without get_ascii2hex.
                 If cmbRC.Text <> "" Then
                     telegramm = RFIDControl.RFID.write_regioncode(cmbChannel.Text, RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), cmbRC.Text)
-                    If telegramm.success = RFIDControl.RFID.sendstatus.success Then
+                    If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
                         txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
                     ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)

@@ -126,10 +126,10 @@ Partial Public Class DynamicFormF190_EU
             ''read filter list 1
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "01")
             ' Only these two statuses are logged. Any other result leaves the log unchanged.
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
 
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
 
             End If
@@ -148,9 +148,9 @@ Partial Public Class DynamicFormF190_EU
             txtFL1.Text = txtRcvHData.Text.Substring(6)
             ''read filter list 2
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "02")
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -160,9 +160,9 @@ Partial Public Class DynamicFormF190_EU
             txtFL2.Text = txtRcvHData.Text.Substring(6)
             ''read filter list 3
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "03")
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
@@ -175,16 +175,16 @@ Partial Public Class DynamicFormF190_EU
         ElseIf (rbFiltermode.Checked = True) And (rbfiltermodeON.Checked = True) Then
             ' "01" turns filter mode on and "00" turns it off.
             telegramm = set_filtermode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
         ElseIf (rbFiltermode.Checked = True) And (rbfiltermodeOFF.Checked = True) Then
             telegramm = set_filtermode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "00")
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
 
@@ -255,18 +255,18 @@ Partial Public Class DynamicFormF190_EU
             ' Set filter runs only when both a filter number and a bank are chosen. Otherwise this
             ' branch sends nothing. The mask data is passed unchecked.
             telegramm = set_filter(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), FNO, DSB, NEG, AON, TRC, txtMaskdata.Text)
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             '********************************************read protocol mode*****************************************
         ElseIf (rbPM.Checked = True) And (chkRdPrtc.Checked = True) Then
             ''read protocol mode
             telegramm = read_protocol_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             ''*********************************write protocol mode********************************!
@@ -277,9 +277,9 @@ Partial Public Class DynamicFormF190_EU
                 ' above guards the empty case, but text shorter than two characters still makes
                 ' Substring throw.
                 telegramm = write_protocol_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), cmbProtocolModeSelect.Text.Substring(0, 2))
-                If telegramm.success = sendstatus.Send_Telegramm Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                 End If
             Else
@@ -289,9 +289,9 @@ Partial Public Class DynamicFormF190_EU
             '*************************************16 Bit adressing---if read interrogator identification value "00"*******
         ElseIf (rbIF.Checked = True) And (rbRdIF.Checked = True) Then
             telegramm = read_IF(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             ''****************************************set interrogator identification value******************************!
@@ -300,9 +300,9 @@ Partial Public Class DynamicFormF190_EU
                 ' Like the protocol mode, only the first two characters of the entry are sent. The
                 ' entry must be at least that long.
                 telegramm = write_IF(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), cmbIF.Text.Substring(0, 2))
-                If telegramm.success = sendstatus.Send_Telegramm Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                 End If
             Else
@@ -313,9 +313,9 @@ Partial Public Class DynamicFormF190_EU
 
         ElseIf (optAC.Checked = True) And (bnRAC.Checked = True) Then
             telegramm = read_anti_collision(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             ''*****************************anticollision restriction count*************************************************
@@ -323,9 +323,9 @@ Partial Public Class DynamicFormF190_EU
             ' Sends ".0" followed by the first character of the anticollision choice, so "3..."
             ' becomes ".03". Mid returns "" on empty text, so an empty box sends ".0".
             telegramm = write_anti_collision(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), ".0" & Mid(cmbAC.Text, 1, 1))
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             '***************************************************output mode*************************************************
@@ -334,9 +334,9 @@ Partial Public Class DynamicFormF190_EU
             ' The second argument is the output selection text as typed, not converted with
             ' get_ascii2hex.
             telegramm = write_output_mode(cmbChannel.Text, (cmbOMOut.Text), Mid(cmbOM.Text, 1, 2))
-            If telegramm.success = sendstatus.Send_Telegramm Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.noSend_Telegramm Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
         End If

@@ -171,9 +171,9 @@ Partial Public Class DynamicFormF190_FR1
             ' txtFL1, txtFL2 and txtFL3 in turn. Each read waits for its reply before the next
             ' command is sent.
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
             counterTarget = counter + 2
@@ -188,9 +188,9 @@ Partial Public Class DynamicFormF190_FR1
             ' characters raises ArgumentOutOfRangeException.
             txtFL1.Text = txtRcvHData.Text.Substring(6)
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "02")
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
             counterTarget = counter + 2
@@ -199,9 +199,9 @@ Partial Public Class DynamicFormF190_FR1
             Loop Until counter = counterTarget
             txtFL2.Text = txtRcvHData.Text.Substring(6)
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "03")
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
             counterTarget = counter + 2
@@ -211,16 +211,16 @@ Partial Public Class DynamicFormF190_FR1
             txtFL3.Text = txtRcvHData.Text.Substring(6)
         ElseIf rbFiltermode.Checked = True And rbfiltermodeON.Checked = True Then
             telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbFiltermode.Checked = True And rbfiltermodeOFF.Checked = True Then
             telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00")
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbSetfilter.Checked = True And cmbFilterNo.Text <> "" And cmbBank.Text <> "" Then
@@ -277,16 +277,16 @@ Partial Public Class DynamicFormF190_FR1
                     Tconcatenate = "0"
             End Select
             telegramm = RFID.set_filter(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), filternumber, Bank, Nconcatenate, Aconcatenate, Tconcatenate, txtMaskdata.Text)
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbPM.Checked = True And chkRdPrtc.Checked = True Then
             telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbPM.Checked = True And chkWrPrtc.Checked = True Then
@@ -296,9 +296,9 @@ Partial Public Class DynamicFormF190_FR1
                 ' single character raises ArgumentOutOfRangeException; only empty text is caught
                 ' above.
                 telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), cmbProtocolModeSelect.Text.Substring(0, 2))
-                If telegramm.success = RFID.sendstatus.sent Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+                ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             Else
@@ -307,9 +307,9 @@ Partial Public Class DynamicFormF190_FR1
 
         ElseIf rbIF.Checked = True And rbRdIF.Checked = True Then
             telegramm = RFID.read_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbIF.Checked = True And rbWrIF.Checked = True Then
@@ -318,9 +318,9 @@ Partial Public Class DynamicFormF190_FR1
                 ' Uses the first two characters of the selection, as in the protocol branch. A
                 ' one-character entry throws, and empty text is refused with a message.
                 telegramm = RFID.write_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), cmbIF.Text.Substring(0, 2))
-                If telegramm.success = RFID.sendstatus.sent Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+                ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             Else
@@ -328,27 +328,27 @@ Partial Public Class DynamicFormF190_FR1
             End If
         ElseIf optAC.Checked = True And bnRAC.Checked = True Then
             telegramm = RFID.read_anti_collision(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf optAC.Checked = True And bnWAC.Checked = True Then
             ' Prefixes the first character of the selection with ".0", so "3" gives ".03". Mid
             ' returns "" for empty text, so an empty box sends ".0".
             telegramm = RFID.write_anti_collision(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), ".0" & Mid(cmbAC.Text, 1, 1))
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbOM.Checked = True Then
             ' Unlike the other commands, this one is given cmbOMOut.Text and no system code. Mid
             ' takes up to two characters and does not throw on shorter text.
             telegramm = RFID.write_output_mode(cmbChannel.Text, cmbOMOut.Text, Mid(cmbOM.Text, 1, 2))
-            If telegramm.success = RFID.sendstatus.sent Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = RFID.sendstatus.not_sent Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         End If

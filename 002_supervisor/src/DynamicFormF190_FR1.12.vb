@@ -68,7 +68,7 @@ Partial Public Class DynamicFormF190_FR1
                     ' sequence goes on to the next setting even after NOK.
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
 
                     End If
@@ -89,7 +89,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -106,7 +106,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -122,7 +122,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
 
                     End If
@@ -139,7 +139,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -156,7 +156,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
                     fix = counter + 2
@@ -172,7 +172,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -189,7 +189,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -205,7 +205,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -223,7 +223,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 
@@ -241,7 +241,7 @@ Partial Public Class DynamicFormF190_FR1
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
 
                     End If
@@ -260,7 +260,7 @@ Partial Public Class DynamicFormF190_FR1
                     ' This is the last setting, so no wait follows it.
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-                    ElseIf telegramm.success = RFID.sendstatus.NOK Then
+                    ElseIf telegramm.success = RFID.sendstatus.failed Then
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
 

@@ -363,7 +363,7 @@ Partial Public Class DynamicFormF190_FR1
         telegramm = RFID.set_filter(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00", "01", "0", "0", "0", tagtofilter)
 
         ' A status other than confirmed or failed writes nothing to the log.
-        If telegramm.success = RFID.sendstatus.confirmed Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
         ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
@@ -387,7 +387,7 @@ Partial Public Class DynamicFormF190_FR1
         'single filter mode
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
 
-        If telegramm.success = RFID.sendstatus.confirmed Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
         ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
@@ -408,7 +408,7 @@ Partial Public Class DynamicFormF190_FR1
             'set multiframe-mode
             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
 
-            If telegramm.success = RFID.sendstatus.confirmed Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
@@ -425,7 +425,7 @@ Partial Public Class DynamicFormF190_FR1
             'set parameter "IF" (additional information about tag)
             telegramm = RFID.write_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
 
-            If telegramm.success = RFID.sendstatus.confirmed Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
@@ -469,7 +469,7 @@ Partial Public Class DynamicFormF190_FR1
         'Telegramm senden
         telegramm = RFID.single_read_special_fixcode_UHF(cmbChannel.Text)
 
-        If telegramm.success = RFID.sendstatus.confirmed Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
         ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)

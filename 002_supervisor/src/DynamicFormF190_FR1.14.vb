@@ -15,7 +15,7 @@ Partial Public Class DynamicFormF190_FR1
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00")
         If telegramm.success = sendstatus.OK Then
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
-        ElseIf telegramm.success = sendstatus.err Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End If
     End Sub

@@ -15,9 +15,9 @@ Partial Public Class DynamicFormF190_FR1
         telegramm = read_power_transmit(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         ' Any status other than success or failure logs nothing. The wait below runs whether or
         ' not the send succeeded.
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         ' The target is taken after the send returns, and the loop ends only when counter equals x
@@ -32,9 +32,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLPT.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_tries_allowed(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -44,9 +44,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLTA.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_qvalue(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -56,9 +56,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLQW.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_memory_bank(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -68,9 +68,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLMB.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_sensing_mode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -80,9 +80,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLSM.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_NumbTag(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -92,9 +92,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLNT.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_protocol_mode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -104,9 +104,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLQV.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_channelDRM(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -116,9 +116,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLCD.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_antenna_polarisation(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -128,9 +128,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLAP.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_enhanced_status_5(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -140,9 +140,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLE5.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_regioncode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -152,9 +152,9 @@ Partial Public Class DynamicFormF190_FR1
         txtALLRC.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = read_IF(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        If telegramm.success = sendstatus.send_success Then
+        If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-        ElseIf telegramm.success = sendstatus.send_failure Then
+        ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
@@ -171,9 +171,9 @@ Partial Public Class DynamicFormF190_FR1
     Private Sub bnInitTags_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bnInitTags.Click
         If txtTag1.Text <> "" And txtTag2.Text <> "" Then
             telegramm = change_tag("1", get_ascii2hex(txtTag1.Text))
-            If telegramm.success = sendstatus.send_success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-            ElseIf telegramm.success = sendstatus.send_failure Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             ' The second send waits here until the first has advanced counter by two.
@@ -184,9 +184,9 @@ Partial Public Class DynamicFormF190_FR1
 
             ' No wait follows this send, so the handler returns before counter moves for it.
             telegramm = change_tag("2", get_ascii2hex(txtTag2.Text))
-            If telegramm.success = sendstatus.send_success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-            ElseIf telegramm.success = sendstatus.send_failure Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
         Else
@@ -207,9 +207,9 @@ Partial Public Class DynamicFormF190_FR1
         Copy = True
         If txtWordAdd.Text <> "" And txtNmbrWords.Text <> "" Then
             telegramm = single_read_words("1", txtNmbrWords.Text, txtWordAdd.Text)
-            If telegramm.success = sendstatus.send_success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-            ElseIf telegramm.success = sendstatus.send_failure Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             ' txtCopy1 must hold the tag 1 data when this wait ends, because the write below sends
@@ -223,9 +223,9 @@ Partial Public Class DynamicFormF190_FR1
             ' only around the read of tag 2.
             Copy = False
             telegramm = single_write_words_copy("2", txtNmbrWords.Text, txtWordAdd.Text, txtCopy1.Text)
-            If telegramm.success = sendstatus.send_success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-            ElseIf telegramm.success = sendstatus.send_failure Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2
@@ -235,9 +235,9 @@ Partial Public Class DynamicFormF190_FR1
 
             Copy2 = True
             telegramm = single_read_words("2", txtNmbrWords.Text, txtWordAdd.Text)
-            If telegramm.success = sendstatus.send_success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
-            ElseIf telegramm.success = sendstatus.send_failure Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2

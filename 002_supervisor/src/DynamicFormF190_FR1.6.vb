@@ -58,7 +58,7 @@ Partial Public Class DynamicFormF190_FR1
                 telegramm = RFID.read_power_transmit(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 ' Only success and failed are logged; any other status writes nothing. The wait
                 ' and the copy into the sheet still run either way.
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -80,7 +80,7 @@ Partial Public Class DynamicFormF190_FR1
                 ' reply must hold at least six characters.
                 .Range("B3").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_tries_allowed(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -91,7 +91,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B4").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_qvalue(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -102,7 +102,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B5").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -113,7 +113,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B6").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_sensing_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -124,7 +124,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B7").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_NumbTag(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -135,7 +135,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B8").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -146,7 +146,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B9").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_channelDRM(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -157,7 +157,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B10").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -168,7 +168,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B11").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -179,7 +179,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B12").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_antenna_polarisation(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -190,7 +190,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B13").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_regioncode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -203,7 +203,7 @@ Partial Public Class DynamicFormF190_FR1
                 ' The three filter lists are read with indices "01" to "03" and written to rows 17
                 ' to 19, below the Read-Only heading.
                 telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -214,7 +214,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B17").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "02")
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -225,7 +225,7 @@ Partial Public Class DynamicFormF190_FR1
                 Loop Until counter = tm
                 .Range("B18").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "03")
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
@@ -238,7 +238,7 @@ Partial Public Class DynamicFormF190_FR1
                 ' Measure reflection is the last read and fills B20, the end of the bold and
                 ' text-formatted ranges set above.
                 telegramm = RFID.read_measure_reflection(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)

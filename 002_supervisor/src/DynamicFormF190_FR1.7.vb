@@ -222,10 +222,10 @@ Partial Public Class DynamicFormF190_FR1
         ' telegramm is a field shared by both send buttons. The log reports whatever it holds
         ' after the branches above, so a path that assigns nothing leaves the value from the
         ' previous command. A status other than sent or notsent writes no line.
-        If telegramm.success = RFID.sendstatus.sent Then
+        If telegramm.success = RFID.sendstatus.ok Then
             ' Chr(13) & Chr(10) end each entry, so every log line starts on its own row.
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & Chr(13) & Chr(10))
-        ElseIf telegramm.success = RFID.sendstatus.notsent Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & Chr(13) & Chr(10))
         End If
     End Sub
@@ -727,9 +727,9 @@ Partial Public Class DynamicFormF190_FR1
 
         ' The same logging rule applies as for cmdCTag. If no Case or inner branch assigns
         ' telegramm, the earlier telegram's status is reported.
-        If telegramm.success = RFID.sendstatus.sent Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & Chr(13) & Chr(10))
-        ElseIf telegramm.success = RFID.sendstatus.notsent Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & Chr(13) & Chr(10))
         End If
 

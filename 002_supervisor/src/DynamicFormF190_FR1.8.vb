@@ -17,11 +17,11 @@ Partial Public Class DynamicFormF190_FR1
         telegramm = quit(cmbChannel.Text)
 
         'Abfrage des Sende Status
-        If telegramm.success = RFID.sendstatus.CommandOK Then
+        If telegramm.success = RFID.sendstatus.ok Then
             ' Only CommandOK and CommandNoACK write a log line. Any other status leaves the log
             ' unchanged.
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-        ElseIf telegramm.success = RFID.sendstatus.CommandNoACK Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
         End If
     End Sub

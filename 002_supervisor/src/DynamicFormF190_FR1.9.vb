@@ -23,18 +23,18 @@ Partial Public Class DynamicFormF190_FR1
                 ' Only the first character of the selected polarisation text is converted and
                 ' sent. The rest of the combo box text is ignored.
                 telegramm = write_antenna_polarisation(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_ascii2hex(Mid(cmbPolar.Text, 1, 1)))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkRPolar.Checked = True Then
                 telegramm = read_antenna_polarisation(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -49,18 +49,18 @@ Partial Public Class DynamicFormF190_FR1
                 ' The first character of the get_Dec2Hex2 result is dropped before the value is
                 ' sent. Enhanced status 5 passes its get_Dec2Hex2 result unchanged.
                 telegramm = write_tries_allowed(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex2(nudTA.Text).Remove(0, 1))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkRTA.Checked = True Then
                 telegramm = read_tries_allowed(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -71,18 +71,18 @@ Partial Public Class DynamicFormF190_FR1
             ' With both boxes ticked, the write and then the read are sent.
             If chkSE5.Checked = True Then
                 telegramm = write_enhanced_status_5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex2(nudSE5.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkRE5.Checked = True Then
                 telegramm = read_enhanced_status_5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -119,9 +119,9 @@ Partial Public Class DynamicFormF190_FR1
                 End If
             End If
             telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), DRMString)
-            If telegramm.success = sendstatus.success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = sendstatus.err Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
             End If
 
@@ -129,9 +129,9 @@ Partial Public Class DynamicFormF190_FR1
             ' The read is reached only when chkSCD is clear, because the write branch above is
             ' tested first.
             telegramm = read_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = sendstatus.err Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
             End If
 
@@ -140,9 +140,9 @@ Partial Public Class DynamicFormF190_FR1
             ' Read is tested before write. When both chkRSM and chkSSM are ticked, only the read
             ' is sent.
             telegramm = read_sensing_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = sendstatus.err Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
             End If
 
@@ -150,9 +150,9 @@ Partial Public Class DynamicFormF190_FR1
 
             If chkSSM.Checked = True Then
                 telegramm = write_sensing_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec5Hex4(nudSM.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -166,90 +166,90 @@ Partial Public Class DynamicFormF190_FR1
             ' and sends nothing.
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = False And chkCTP3.Checked = False And chkCTP4.Checked = False And chkCTP5.Checked = False And chkCTP6.Checked = False And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit1(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = False And chkCTP4.Checked = False And chkCTP5.Checked = False And chkCTP6.Checked = False And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit2(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = False And chkCTP5.Checked = False And chkCTP6.Checked = False And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit3(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = False And chkCTP6.Checked = False And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit4(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = False And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = True And chkCTP7.Checked = False And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit6(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = True And chkCTP7.Checked = True And chkCTP8.Checked = False And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit7(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = True And chkCTP7.Checked = True And chkCTP8.Checked = True And chkCTP9.Checked = False And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit8(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = True And chkCTP7.Checked = True And chkCTP8.Checked = True And chkCTP9.Checked = True And chkCTP10.Checked = False Then
                 telegramm = write_power_transmit9(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text), get_Dec2Hex4(cmbPTTrans9.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
 
             If chkCPower.Checked = True And chkCTP1.Checked = True And chkCTP2.Checked = True And chkCTP3.Checked = True And chkCTP4.Checked = True And chkCTP5.Checked = True And chkCTP6.Checked = True And chkCTP7.Checked = True And chkCTP8.Checked = True And chkCTP9.Checked = True And chkCTP10.Checked = True Then
                 telegramm = write_power_transmit10(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text), get_Dec2Hex4(cmbPTTrans9.Text), get_Dec2Hex4(cmbPTTrans10.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -258,9 +258,9 @@ Partial Public Class DynamicFormF190_FR1
             ' click.
             If chkRPower.Checked = True Then
                 telegramm = read_power_transmit(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -270,9 +270,9 @@ Partial Public Class DynamicFormF190_FR1
             ' MF_Help is set before the send result is checked, so it is True whether the send
             ' succeeded or failed.
             MF_Help = True
-            If telegramm.success = sendstatus.success Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = sendstatus.err Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
             End If
 
@@ -282,9 +282,9 @@ Partial Public Class DynamicFormF190_FR1
             ' out even when the write is then refused for an empty region code.
             If chkRRC.Checked = True Then
                 telegramm = read_regioncode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             End If
@@ -293,9 +293,9 @@ Partial Public Class DynamicFormF190_FR1
             ' the system code. Only an empty text is rejected here.
             If chkWRC.Checked = True And cmbRC.Text <> "" Then
                 telegramm = write_regioncode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), cmbRC.Text)
-                If telegramm.success = sendstatus.success Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = sendstatus.err Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbNewLine)
                 End If
             ElseIf chkWRC.Checked = True And cmbRC.Text = "" Then

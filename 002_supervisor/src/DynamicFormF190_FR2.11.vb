@@ -311,7 +311,7 @@ Partial Public Class DynamicFormF190_FR2
         '**********Set filtermode to 00*********
 
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00")
-        If telegramm.success = RFID.sendstatus.success Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
             
         ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -329,7 +329,7 @@ Partial Public Class DynamicFormF190_FR2
         '**********Set filter*************
 
         telegramm = RFID.set_filter(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "00", "01", "0", "0", "0", tagtofilter)
-        If telegramm.success = RFID.sendstatus.success Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
            
         ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -344,7 +344,7 @@ Partial Public Class DynamicFormF190_FR2
         '************Set Filtermode 01***********
 
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
-        If telegramm.success = RFID.sendstatus.success Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
             
         ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -359,7 +359,7 @@ Partial Public Class DynamicFormF190_FR2
         If answer = Windows.Forms.DialogResult.OK And lvEPC.SelectedItems.Count > 0 Then
             '**********Set Multiframe Mode***********
             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
-            If telegramm.success = RFID.sendstatus.success Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
                
             ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -372,7 +372,7 @@ Partial Public Class DynamicFormF190_FR2
             Loop Until counter = count
             '************Set IF mode=1*************
             telegramm = RFID.write_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = RFID.sendstatus.success Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
                 
             ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -421,7 +421,7 @@ Partial Public Class DynamicFormF190_FR2
         ' waiting for a reply.
         telegramm = RFID.single_read_special_fixcode_UHF(cmbChannel.Text)
 
-        If telegramm.success = RFID.sendstatus.success Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
           
         ElseIf telegramm.success = RFID.sendstatus.failed Then

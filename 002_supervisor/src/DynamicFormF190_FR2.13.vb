@@ -16,9 +16,9 @@ Partial Public Class DynamicFormF190_FR2
 
         ' Every command is addressed by the channel text and the system code converted to hex.
         telegramm = RFID.read_power_transmit(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -39,9 +39,9 @@ Partial Public Class DynamicFormF190_FR2
         ' The wait above runs whatever the send status was. This step reads txtRcvHData again only
         ' after counter has advanced, so it takes the next reply rather than the previous one.
         telegramm = RFID.read_tries_allowed(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -53,9 +53,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLTA.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_qvalue(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -67,9 +67,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLQW.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -81,9 +81,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLMB.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_sensing_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -95,9 +95,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLSM.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_NumbTag(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -109,9 +109,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLNT.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -123,9 +123,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLQV.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_channelDRM(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -137,9 +137,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLCD.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_antenna_polarisation(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -151,9 +151,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLAP.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -165,9 +165,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLE5.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_regioncode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -179,9 +179,9 @@ Partial Public Class DynamicFormF190_FR2
         txtALLRC.Text = txtRcvHData.Text.Substring(6)
 
         telegramm = RFID.read_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-        If telegramm.success = RFID.sendstatus.sendstatus_send Then
+        If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-        ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+        ElseIf telegramm.success = RFID.sendstatus.failed Then
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
@@ -207,9 +207,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' The type text is sent as its hex form.
             telegramm = RFID.change_tag("1", RFID.get_ascii2hex(txtTag1.Text))
-            If telegramm.success = RFID.sendstatus.sendstatus_send Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -221,9 +221,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' No wait follows this send, so the handler returns before this reply arrives.
             telegramm = RFID.change_tag("2", RFID.get_ascii2hex(txtTag2.Text))
-            If telegramm.success = RFID.sendstatus.sendstatus_send Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -257,9 +257,9 @@ Partial Public Class DynamicFormF190_FR2
         If txtWordAdd.Text <> "" And txtNmbrWords.Text <> "" Then
 
             telegramm = RFID.single_read_words("1", txtNmbrWords.Text, txtWordAdd.Text)
-            If telegramm.success = RFID.sendstatus.sendstatus_send Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -274,9 +274,9 @@ Partial Public Class DynamicFormF190_FR2
             ' txtCopy1 is passed as the data to write, so it must already hold tag 1's words when
             ' this line runs.
             telegramm = RFID.single_write_words_copy("2", txtNmbrWords.Text, txtWordAdd.Text, txtCopy1.Text)
-            If telegramm.success = RFID.sendstatus.sendstatus_send Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -290,9 +290,9 @@ Partial Public Class DynamicFormF190_FR2
             Copy2 = True
 
             telegramm = RFID.single_read_words("2", txtNmbrWords.Text, txtWordAdd.Text)
-            If telegramm.success = RFID.sendstatus.sendstatus_send Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = RFID.sendstatus.sendstatus_unabletosend Then
+            ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 

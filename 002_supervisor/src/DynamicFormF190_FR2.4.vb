@@ -264,7 +264,7 @@ Partial Public Class DynamicFormF190_FR2
 
                 telegramm.success = CByte(RFID.Send(telegramm.command))
                 ' Statuses other than success or failed produce no log entry.
-                If telegramm.success = RFID.sendstatus.success Then
+                If telegramm.success = RFID.sendstatus.ok Then
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -290,7 +290,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFID.reset_to_default(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
 
             ' The result comes straight from reset_to_default, so no counter wait is done here.
-            If telegramm.success = RFID.sendstatus.success Then
+            If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
             ElseIf telegramm.success = RFID.sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)

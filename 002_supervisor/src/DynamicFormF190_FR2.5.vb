@@ -78,9 +78,9 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_power_transmit(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             ' Only the two sendstatus values tested here write to txtAnzeige. Any other value is
             ' logged nowhere, and the wait below still follows.
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -102,9 +102,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_tries_allowed
             telegramm = RFIDLibrary.RFIDControl.RFID.read_tries_allowed(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -119,9 +119,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_qvalue
             telegramm = RFIDLibrary.RFIDControl.RFID.read_qvalue(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -134,9 +134,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_memory_bank
             telegramm = RFIDLibrary.RFIDControl.RFID.read_memory_bank(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -149,9 +149,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_sensing_mode
             telegramm = RFIDLibrary.RFIDControl.RFID.read_sensing_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -164,9 +164,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_NumbTag
             telegramm = RFIDLibrary.RFIDControl.RFID.read_NumbTag(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -179,9 +179,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_protocol_mode
             telegramm = RFIDLibrary.RFIDControl.RFID.read_protocol_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -194,9 +194,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_channelDRM
             telegramm = RFIDLibrary.RFIDControl.RFID.read_channelDRM(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -209,9 +209,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_IF
             telegramm = RFIDLibrary.RFIDControl.RFID.read_IF(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -224,9 +224,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_enhanced_status_5
             telegramm = RFIDLibrary.RFIDControl.RFID.read_enhanced_status_5(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -239,9 +239,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_antenna_polarisation
             telegramm = RFIDLibrary.RFIDControl.RFID.read_antenna_polarisation(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -254,9 +254,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_regioncode
             telegramm = RFIDLibrary.RFIDControl.RFID.read_regioncode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -269,9 +269,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_filterlist '01'
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "01")
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -286,9 +286,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_filterlist '02'
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "02")
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -301,9 +301,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_filterlist '03'
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 
@@ -316,9 +316,9 @@ Partial Public Class DynamicFormF190_FR2
 
             ' read_measure_reflection
             telegramm = RFIDLibrary.RFIDControl.RFID.read_measure_reflection(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.true Then
+            If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
-            ElseIf telegramm.success = sendstatus.false Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
             End If
 

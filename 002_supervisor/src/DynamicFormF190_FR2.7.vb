@@ -10,11 +10,11 @@ Partial Public Class DynamicFormF190_FR2
         telegramm = RFIDLibrary.RFIDControl.RFID.quit(cmbChannel.Text)
         ' Only Gesendet and Fehler write a log line; any other sendstatus value leaves txtAnzeige
         ' untouched.
-        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.Gesendet Then
+        If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             ' Concatenating DateTime.Now into a string uses the current culture's date format, so
             ' log timestamps differ between machines.
             txtAnzeige.AppendText("" & System.DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.Fehler Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             txtAnzeige.AppendText("" & System.DateTime.Now & " : Unable to send." & vbNewLine)
         End If
     End Sub

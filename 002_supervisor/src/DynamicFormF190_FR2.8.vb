@@ -23,17 +23,17 @@ Partial Public Class DynamicFormF190_FR2
                 telegramm = write_antenna_polarisation(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_ascii2hex(Mid(cmbPolar.Text, 1, 1)))
                 ' Only queued and not_clear are logged; any other status writes no line. Each
                 ' later send overwrites telegramm, so only the last attempt stays in it.
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkRPolar.Checked Then
                 telegramm = read_antenna_polarisation(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -47,34 +47,34 @@ Partial Public Class DynamicFormF190_FR2
                 ' must return at least one character, or Remove throws. Enhanced status below
                 ' sends the same conversion without this cut.
                 telegramm = write_tries_allowed(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex2(nudTA.Text).Remove(0, 1))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkRTA.Checked Then
                 telegramm = read_tries_allowed(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
         ElseIf optE5.Checked Then
             If chkSE5.Checked Then
                 telegramm = write_enhanced_status_5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex2(nudSE5.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkRE5.Checked Then
                 telegramm = read_enhanced_status_5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -105,31 +105,31 @@ Partial Public Class DynamicFormF190_FR2
             ' "none" give "1.2.3" plus seven dots. Removing ".." leaves one dot, and Trim yields
             ' "1.2.3". With all ten set to "none", nine dots remain and end as an empty list.
             telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), sendingdrm.Trim("."c))
-            If telegramm.success = sendstatus.queued Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.not_clear Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf optDRM.Checked And chkRCD.Checked Then
             telegramm = read_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.queued Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.not_clear Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbSM.Checked And chkRSM.Checked Then
             telegramm = read_sensing_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-            If telegramm.success = sendstatus.queued Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.not_clear Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbSM.Checked And chkSSM.Checked Then
             If chkSSM.Checked Then
                 telegramm = write_sensing_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec5Hex4(nudSM.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -139,81 +139,81 @@ Partial Public Class DynamicFormF190_FR2
             ' or box 1 clear. In that case nothing is sent or logged.
             If chkCPower.Checked And chkCTP1.Checked And Not chkCTP2.Checked And Not chkCTP3.Checked And Not chkCTP4.Checked And Not chkCTP5.Checked And Not chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit1(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And Not chkCTP3.Checked And Not chkCTP4.Checked And Not chkCTP5.Checked And Not chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit2(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And Not chkCTP4.Checked And Not chkCTP5.Checked And Not chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit3(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And Not chkCTP5.Checked And Not chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit4(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And Not chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And chkCTP6.Checked And Not chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit6(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And chkCTP6.Checked And chkCTP7.Checked And Not chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit7(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And chkCTP6.Checked And chkCTP7.Checked And chkCTP8.Checked And Not chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit8(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And chkCTP6.Checked And chkCTP7.Checked And chkCTP8.Checked And chkCTP9.Checked And Not chkCTP10.Checked Then
                 telegramm = write_power_transmit9(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text), get_Dec2Hex4(cmbPTTrans9.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
             If chkCPower.Checked And chkCTP1.Checked And chkCTP2.Checked And chkCTP3.Checked And chkCTP4.Checked And chkCTP5.Checked And chkCTP6.Checked And chkCTP7.Checked And chkCTP8.Checked And chkCTP9.Checked And chkCTP10.Checked Then
                 telegramm = write_power_transmit10(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), get_Dec2Hex4(cmbPTTrans1.Text), get_Dec2Hex4(cmbPTTrans2.Text), get_Dec2Hex4(cmbPTTrans3.Text), get_Dec2Hex4(cmbPTTrans4.Text), get_Dec2Hex4(cmbPTTrans5.Text), get_Dec2Hex4(cmbPTTrans6.Text), get_Dec2Hex4(cmbPTTrans7.Text), get_Dec2Hex4(cmbPTTrans8.Text), get_Dec2Hex4(cmbPTTrans9.Text), get_Dec2Hex4(cmbPTTrans10.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -221,9 +221,9 @@ Partial Public Class DynamicFormF190_FR2
             ' power write and then a power read.
             If chkRPower.Checked Then
                 telegramm = read_power_transmit(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -231,17 +231,17 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = read_measure_reflection(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
             ' This flag is set after every reflection request, whatever status the send returned.
             MF_Help = True
-            If telegramm.success = sendstatus.queued Then
+            If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-            ElseIf telegramm.success = sendstatus.not_clear Then
+            ElseIf telegramm.success = sendstatus.failed Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
         ElseIf rbRC.Checked Then
             If chkRRC.Checked Then
                 telegramm = read_regioncode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             End If
@@ -250,9 +250,9 @@ Partial Public Class DynamicFormF190_FR2
             ' get_ascii2hex. When both boxes are ticked, the read above is queued first.
             If chkWRC.Checked And cmbRC.Text <> "" Then
                 telegramm = write_regioncode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), cmbRC.Text)
-                If telegramm.success = sendstatus.queued Then
+                If telegramm.success = sendstatus.ok Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-                ElseIf telegramm.success = sendstatus.not_clear Then
+                ElseIf telegramm.success = sendstatus.failed Then
                     txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
                 End If
             ElseIf chkWRC.Checked And cmbRC.Text = "" Then

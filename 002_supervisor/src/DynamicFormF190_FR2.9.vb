@@ -85,7 +85,7 @@ Partial Public Class DynamicFormF190_FR2
     Private Sub cmdAntenna2_Click(sender As Object, e As EventArgs)
         If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+        ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
             Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
         End If
     End Sub
@@ -115,7 +115,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "01")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
             ' Each request waits until counter has moved on by two from its value after sending.
@@ -134,7 +134,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "02")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
             i = counter + 2
@@ -145,7 +145,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
             i = counter + 2
@@ -158,14 +158,14 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.set_filtermode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "01")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbFiltermode.Checked And rbfiltermodeOFF.Checked Then
             telegramm = RFIDLibrary.RFIDControl.RFID.set_filtermode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "00")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbSetfilter.Checked And Not cmbFilterNo.Text = "" And Not cmbBank.Text = "" Then
@@ -227,14 +227,14 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.set_filter(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), lfilterNumber, bank, lnegated, lAND, ltruncate, txtMaskdata.Text)
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbPM.Checked And chkRdPrtc.Checked Then
             telegramm = RFIDLibrary.RFIDControl.RFID.read_protocol_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbPM.Checked And chkWrPrtc.Checked Then
@@ -244,7 +244,7 @@ Partial Public Class DynamicFormF190_FR2
                 telegramm = RFIDLibrary.RFIDControl.RFID.write_protocol_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), cmbProtocolModeSelect.Text.Substring(0, 2))
                 If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
                 End If
             Else
@@ -254,7 +254,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_IF(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbIF.Checked And rbWrIF.Checked Then
@@ -264,7 +264,7 @@ Partial Public Class DynamicFormF190_FR2
                 telegramm = RFIDLibrary.RFIDControl.RFID.write_IF(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), cmbIF.Text.Substring(0, 2))
                 If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+                ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
                 End If
             Else
@@ -274,7 +274,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.read_anti_collision(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf optAC.Checked And bnWAC.Checked Then
@@ -283,7 +283,7 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.write_anti_collision(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), ".0" & Mid(cmbAC.Text, 1, 1))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbOM.Checked Then
@@ -292,21 +292,21 @@ Partial Public Class DynamicFormF190_FR2
             telegramm = RFIDLibrary.RFIDControl.RFID.write_output_mode(cmbChannel.Text, cmbOMOut.Text, Mid(cmbOM.Text, 1, 2))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbNC.Checked And rbNCRead.Checked Then
             telegramm = RFIDLibrary.RFIDControl.RFID.read_NumbofChannels(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
         ElseIf rbNC.Checked And rbNCWrite.Checked Then
             telegramm = RFIDLibrary.RFIDControl.RFID.write_NumbofChannels(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2(nudNC.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
-            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.NOK Then
+            ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
 

@@ -947,9 +947,9 @@ Public Class StandardForm_RFID
 
 
         ' A status that is neither sent nor notSent writes nothing to the monitor.
-        If telegramm.success = RFIDControl.RFID.sendstatus.sent Then
+        If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-        ElseIf telegramm.success = RFIDControl.RFID.sendstatus.notSent Then
+        ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send. " & vbCrLf)
         End If
 
@@ -1000,9 +1000,9 @@ Public Class StandardForm_RFID
     ''' </summary>
     Private Sub cmdQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdQuit.Click
         telegramm = RFIDControl.RFID.quit(cmbChannel.Text)
-        If telegramm.success = RFIDControl.RFID.sendstatus.sent Then
+        If telegramm.success = RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
-        ElseIf telegramm.success = RFIDControl.RFID.sendstatus.notSent Then
+        ElseIf telegramm.success = RFIDControl.RFID.sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send. " & vbCrLf)
         End If
     End Sub
