@@ -63,12 +63,16 @@ Public Module Harness
     Public ReadOnly Messages As New List(Of String)
     Private answerWith As DialogResult = DialogResult.OK
     Private WithEvents boxCloser As Timer
+    Private closerThread As Threading.Thread
 
     ''' <summary>From now on every message box is answered with the given button and its text kept in Messages.</summary>
     Public Sub Answer(ByVal result As DialogResult)
         Messages.Clear()
         answerWith = result
-        If boxCloser Is Nothing Then
+        ' A timer ticks in the message loop of the thread that made it, and a test may run on another thread.
+        If boxCloser Is Nothing OrElse closerThread IsNot Threading.Thread.CurrentThread Then
+            If boxCloser IsNot Nothing Then boxCloser.Dispose()
+            closerThread = Threading.Thread.CurrentThread
             boxCloser = New Timer() With {.Interval = 100}
             boxCloser.Start()
         End If
