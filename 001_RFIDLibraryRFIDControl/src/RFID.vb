@@ -35,7 +35,7 @@ Partial Public Class RFID
             Client.Connect(IP, port)
         Catch ex As SystemException
             bListenTCPIP = False
-            Stream.Close()
+            If Stream IsNot Nothing Then Stream.Close()
             Client.Close()
             Return False
         End Try

@@ -836,18 +836,19 @@ Public Class StandardForm_RFID
                 Case "single write words (SW)"
                     ' ASCII input goes through get_ascii2hex first, while hex input is passed as
                     ' typed. txtParam3 stays disabled until one of the two radios is checked, so
-                    ' data can only be entered with a format chosen.
+                    ' data can only be entered with a format chosen. The builder takes the word
+                    ' address in hex, typed here in decimal as for the reads.
                     If rbASCII.Checked = True Then
-                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, cmbParam2.Text, RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
+                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
                     ElseIf rbHex.Checked = True Then
-                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, cmbParam2.Text, txtParam3.Text)
+                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
                     End If
 
                 Case "enhanced write words (EW)"
                     If rbASCII.Checked = True Then
-                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, cmbParam2.Text, RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
+                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
                     ElseIf rbHex.Checked = True Then
-                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, cmbParam2.Text, txtParam3.Text)
+                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
                     End If
 
                 Case "set password mode (PM)"
@@ -1080,7 +1081,7 @@ Public Class StandardForm_RFID
             txtRcvWord.Text = "" & RFIDControl.RFID.HexToDec(ele(2))
 
             txtRcvHCmd.Text = "" & ele(3)
-            txtRcvCmd.Text = "" & get_Command(ele(3))
+            txtRcvCmd.Text = "" & get_Command("." & ele(3))
 
             txtRcvHChannel.Text = "" & ele(4)
             ' The channel and status have no decoded form, so the raw field is shown in both rows.
