@@ -43,11 +43,16 @@ Public Class StandardTests
             If w.cmbOperation2.Items.Contains(op) Then Exit For
         Next
         w.cmbOperation2.SelectedItem = op
+        ' Only what the chosen operation enables can be filled in.
         For Each p In {New With {.c = w.cmbParam1, .v = p1}, New With {.c = w.cmbParam2, .v = p2}}
+            Assert.True(p.v = "" OrElse p.c.Enabled, "field disabled")
             If p.c.Items.Contains(p.v) Then p.c.SelectedItem = p.v Else p.c.Text = p.v
         Next
         If data IsNot Nothing Then
-            If hex Then w.rbHex.Checked = True Else w.rbASCII.Checked = True
+            Dim format As RadioButton = If(hex, w.rbHex, w.rbASCII)
+            Assert.True(format.Enabled, "format disabled")
+            format.Checked = True
+            Assert.True(w.txtParam3.Enabled, "data disabled")
             w.txtParam3.Text = data
         End If
     End Sub

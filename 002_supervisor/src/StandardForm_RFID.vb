@@ -244,9 +244,10 @@ Public Class StandardForm_RFID
     ''' VB allows this handler to omit the event parameters, which lets chkDSend_CheckedChanged call
     ''' it directly. Every branch clears the three parameter fields, unchecks both format radios and
     ''' disables txtParam3. The input rules of the newly chosen operation then start from an empty
-    ''' state.
+    ''' state. Mono raises no TextChanged when a DropDownList's selection changes, so the handler
+    ''' also listens to SelectedIndexChanged.
     ''' </summary>
-    Private Sub cmbOperation2_TextChanged() Handles cmbOperation2.TextChanged
+    Private Sub cmbOperation2_TextChanged() Handles cmbOperation2.TextChanged, cmbOperation2.SelectedIndexChanged
 
         If cmbOperation2.Text = "change tag (CT)" Then
                 lblParam1.Text = "Select transponder"
