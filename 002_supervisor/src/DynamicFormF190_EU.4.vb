@@ -52,9 +52,10 @@ Partial Public Class DynamicFormF190_EU
                                 Application.DoEvents()
                             Loop While counter <> waitSingleWrite
                         Else
-                            ' Leaving here skips enabling the controls, so the form stays in its
-                            ' connecting state.
+                            ' Leaving here skips enabling the controls; the connection is closed
+                            ' again so that the next click connects.
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbCrLf)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
                     End If
@@ -87,6 +88,7 @@ Partial Public Class DynamicFormF190_EU
                             Loop While counter <> waitMultiWrite
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbCrLf)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
                     End If

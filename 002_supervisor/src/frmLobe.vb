@@ -19,6 +19,10 @@ Public Class frmLobe
 
         Dim frmDevice As Form
 
+        ' Statuses left by earlier replies or windows must not colour this check; red until a tag is read.
+        DynamicFormF190_FR2.strStatF190 = "" : DynamicFormF190_FR1.strStatF190 = "" : DynamicFormF190_EU.strStatF190 = ""
+        Panel1.BackColor = Color.Red
+
         For Each frmDevice In Application.OpenForms
 
             With frmDevice
@@ -74,6 +78,7 @@ Public Class frmLobe
                 Case "00"
                     ' FR2 uses LimeGreen, while FR1 and EU use Green.
                     Panel1.BackColor = Color.LimeGreen
+                Case "FF", "0B", "0F" ' acknowledge, additional information, end of a multi-frame read: colour kept
                 Case Else
                     Panel1.BackColor = Color.Red
             End Select
@@ -82,6 +87,7 @@ Public Class frmLobe
             Select Case DynamicFormF190_FR1.strStatF190
                 Case "00"
                     Panel1.BackColor = Color.Green
+                Case "FF", "0B", "0F" ' acknowledge, additional information, end of a multi-frame read: colour kept
                 Case Else
                     Panel1.BackColor = Color.Red
             End Select
@@ -90,6 +96,7 @@ Public Class frmLobe
             Select Case DynamicFormF190_EU.strStatF190
                 Case "00" 'EU = green
                     Panel1.BackColor = Color.Green
+                Case "FF", "0B", "0F" ' acknowledge, additional information, end of a multi-frame read: colour kept
                 Case Else
                     Panel1.BackColor = Color.Red
             End Select
