@@ -88,7 +88,12 @@ Public Class EUTests
         Using Watchdog()
             b.PerformClick()
         End Using
+        Try
         WaitUntil(Function() Received() >= n + replies)
+        Catch
+        Console.WriteLine(Log())
+        Throw
+        End Try
         Pump(100)
     End Sub
 
@@ -185,5 +190,153 @@ Public Class EUTests
         Pump(200)
         Assert.Equal(Drawing.Color.Red, lobe.Panel1.BackColor)
         lobe.Close()
+    End Sub
+
+    ''' <summary>Column B of the first sheet of an .xls, rows 3 to 20, read through the Excel stand-in.</summary>
+    Private Function Cells(ByVal file As String) As String()
+        Dim sheet As Object = CreateObject("Excel.Application").Workbooks.Open(file).Worksheets(1)
+        Return Enumerable.Range(3, 18).Select(Function(r) CStr(sheet.Range("B" & r).Value & "")).ToArray()
+    End Function
+
+    ' 6
+    <Fact>
+    Public Sub Export_config_file_holds_the_values_the_head_reports()
+        Connect()
+        Dim file As String = PickFile("export.xls")
+        Click(Nothing, w.bnwconf, 0)
+        Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".00", ".00", ".52", ".00.01",
+                      "", "", "", "", "", ".6E.6E.6E.6E"}, Cells(file))
+    End Sub
+
+    ' 7
+    <Fact>
+    Public Sub Import_config_file_writes_its_values_to_the_head()
+        Connect()
+        Dim file As String = PickFile("import.xls")
+        Dim values() As String = {".01.2C", ".05", ".04", ".01", ".01.F4", ".10", ".4D", ".04.0D", ".01", ".0C"}
+        Dim book As Object = CreateObject("Excel.Application").Workbooks.Add()
+        For i As Integer = 0 To values.Length - 1
+            book.Worksheets(1).Range("B" & (i + 3)).Value = values(i)
+        Next
+        book.SaveAs(file)
+        fileAnswer.Start()
+        Click(Nothing, w.bnimconf, 20)
+        Assert.Equal("Make sure that the correct IDENTControl channel is selected before you continue to load the Import-File!", Messages.Single())
+        file = PickFile("readback.xls")
+        Click(Nothing, w.bnwconf, 0)
+        Assert.Equal(values, Cells(file).Take(10))
+    End Sub
+
+    ' 8
+    <Fact>
+    Public Sub Read_all_parameter_shows_the_twelve_values_of_the_head()
+        Connect()
+        Click(Nothing, w.bnReadAllParam, 0)
+        Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
+                     {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
+                      w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+    End Sub
+
+    ''' <summary>Transmit on the Transponder tab; returns the data of the reply.</summary>
+    Private Function Transmit(ByVal opt As RadioButton, ByVal choice As RadioButton) As String
+        opt.Checked = True
+        If choice IsNot Nothing Then choice.Checked = True
+        Click(w.TabPage2, w.cmdCTag)
+        Return w.txtRcvHData.Text
+    End Function
+
+    ' 9
+    <Fact>
+    Public Sub Transponder_tab_changes_tag_and_writes_and_reads_Q_bank_and_number_of_tags()
+        Connect(True)
+        Transmit(w.rbctag, Nothing)
+        Assert.Contains("Sending: .00.06.04.02.38.30", Log())
+        Assert.Equal({"04", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})
+        w.nudQW.Value = 5
+        Transmit(w.rbqval, w.rbwriteqval)
+        Assert.Equal(".00.01.05", Transmit(w.rbqval, w.rbreadqval))
+        w.cmbmemb.Text = "2 - TID"
+        Transmit(w.rbmemb, w.rbwriteMemb)
+        Assert.Equal("TID", w.txtcurrentBank.Text)
+        Assert.Equal(".00.01.02", Transmit(w.rbmemb, w.rbreadMemb))
+        w.nudNT.Value = 7
+        Transmit(w.rbNumbTag, w.rbWrNT)
+        Assert.Equal(".00.01.07", Transmit(w.rbNumbTag, w.rbRdNT))
+        Messages.Clear()
+        Transmit(w.rbMD, Nothing)
+        Assert.Equal({"RSSI:58" & vbNewLine & "TXChan:4" & vbNewLine & "TXPower:200 mW"}, Messages)
+    End Sub
+
+    ''' <summary>Transmit on the Read/Write Data tab with this option and operation.</summary>
+    Private Sub ReadWrite(ByVal opt As RadioButton, ByVal operation As String, Optional ByVal replies As Integer = 2)
+        w.tc1.SelectedTab = w.TabPage3
+        opt.Checked = True
+        w.cmbReadWrite.Text = operation
+        Click(w.TabPage3, w.cmdReadWrite, replies)
+    End Sub
+
+    ' 10
+    <Fact>
+    Public Sub Read_write_tab_lists_TID_and_EPC_saves_and_clears_the_list()
+        Connect()
+        ReadWrite(w.optFix, "single read fixcode", 3)
+        Dim tid As ListViewItem = w.ListViewTID.Items.Cast(Of ListViewItem)().Single()
+        Assert.Equal({"E2.80.11.05.20.00.00.00.00.00.00.01", "Monza 4QT", "Impinj"}, {tid.Text, tid.SubItems(1).Text, tid.SubItems(2).Text})
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        Dim epc As ListViewItem = w.lvEPC.Items.Cast(Of ListViewItem)().Single()
+        Assert.Equal({"30.00.11.22.33.44.55.66.77.88.99.AA.BB.01", "12 Byte"}, {epc.SubItems(1).Text, epc.SubItems(3).Text})
+        Dim file As String = PickFile("list.txt")
+        w.bnSaveList.PerformClick()
+        Assert.Contains(vbTab & "30.00.11.22.33.44.55.66.77.88.99.AA.BB.01" & vbTab, IO.File.ReadAllText(file))
+        w.bnClearList.PerformClick()
+        Assert.Equal(0, w.lvEPC.Items.Count + w.ListViewTID.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Read_write_tab_writes_the_EPC_and_user_memory_words()
+        Connect()
+        ' 4-byte words in hex, then in ASCII shown back as ASCII, then 2-byte words; then the EPC
+        Choose(w.optWords, "single write words", w.chkWHex, "11.22.33.44", "1")
+        Click(w.TabPage3, w.cmdReadWrite)
+        Choose(w.optWords, "single read words", Nothing, Nothing, "1")
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Assert.Contains(".00.04.11.22.33.44" & vbNewLine, Log())
+        Choose(w.optWords, "single write words", w.chkWAscii, "ABCD", "2")
+        Click(w.TabPage3, w.cmdReadWrite)
+        w.chkData2ASCII.Checked = True
+        Choose(w.optWords, "single read words", Nothing, Nothing, "2")
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Assert.Contains("Data in ASCII: ABCD" & vbNewLine, Log())
+        w.chkData2ASCII.Checked = False
+        w.chk16Bit.Checked = True
+        Choose(w.optWords, "single write words", w.chkWHex, "AB.CD", "7")
+        Click(w.TabPage3, w.cmdReadWrite)
+        Choose(w.optWords, "single read words", Nothing, Nothing, "7")
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Assert.Contains(".00.02.AB.CD" & vbNewLine, Log())
+        Choose(w.optSFix, "single write special fixcode", w.chkWHex, "12.34.56.78")
+        Click(w.TabPage3, w.cmdReadWrite)
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        Assert.Equal("10.00.12.34.56.78", w.lvEPC.Items.Cast(Of ListViewItem)().Last().SubItems(1).Text)
+    End Sub
+
+    ''' <summary>On the Read/Write Data tab: option, operation, then coding, data and word address.</summary>
+    Private Sub Choose(ByVal opt As RadioButton, ByVal operation As String, ByVal coding As CheckBox, ByVal data As String, Optional ByVal address As String = Nothing)
+        w.tc1.SelectedTab = w.TabPage3
+        opt.Checked = True
+        w.cmbReadWrite.Text = operation
+        If coding IsNot Nothing Then coding.Checked = True
+        If data IsNot Nothing Then w.txtWData.Text = data
+        If address IsNot Nothing Then w.txtWordAddr.Text = address
+    End Sub
+
+    <Fact>
+    Public Sub Read_write_tab_disables_the_filter_and_quits_the_operation()
+        Connect()
+        w.optSFix.Checked = True
+        Click(w.TabPage3, w.cmdDisFilt)
+        Assert.Equal({"CB", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})
+        Click(w.TabPage3, w.cmdQuit)
+        Assert.Equal({"02", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})
     End Sub
 End Class

@@ -210,10 +210,10 @@ Partial Public Class DynamicFormF190_EU
                     Loop Until counter = cnt10
                     '####################################################################################################
                     'Delay
-                    telegramm = RFIDLibrary.RFIDControl.RFID.write_enhanced_status_5(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2(Mid(Import_data(9), 2)))
+                    telegramm = RFIDLibrary.RFIDControl.RFID.write_enhanced_status_5(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), "." & Mid(Import_data(9), 2))
 
-                    ' Only Delay goes through get_Dec2Hex2 instead of being sent as text. No wait
-                    ' follows, since it is the last command.
+                    ' The cell holds the hex value as exported, sent with its dot like Q Value. No
+                    ' wait follows, since it is the last command.
                     If telegramm.success = 1 Then
                         txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
 
