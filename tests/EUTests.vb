@@ -295,10 +295,10 @@ Public Class EUTests
     <Fact>
     Public Sub Read_write_tab_writes_the_EPC_and_user_memory_words()
         Connect()
-        ' 4-byte words in hex, then in ASCII shown back as ASCII, then 2-byte words; then the EPC
-        Choose(w.optWords, "single write words", w.chkWHex, "11.22.33.44", "1")
+        ' 4-byte words in hex, then in ASCII shown back as ASCII, then 2-byte words (decimal addresses); then the EPC
+        Choose(w.optWords, "single write words", w.chkWHex, "11.22.33.44", "12")
         Click(w.TabPage3, w.cmdReadWrite)
-        Choose(w.optWords, "single read words", Nothing, Nothing, "1")
+        Choose(w.optWords, "single read words", Nothing, Nothing, "12")
         Click(w.TabPage3, w.cmdReadWrite, 3)
         Assert.Contains(".00.04.11.22.33.44" & vbNewLine, Log())
         Choose(w.optWords, "single write words", w.chkWAscii, "ABCD", "2")
@@ -309,9 +309,9 @@ Public Class EUTests
         Assert.Contains("Data in ASCII: ABCD" & vbNewLine, Log())
         w.chkData2ASCII.Checked = False
         w.chk16Bit.Checked = True
-        Choose(w.optWords, "single write words", w.chkWHex, "AB.CD", "7")
+        Choose(w.optWords, "single write words", w.chkWHex, "AB.CD", "17")
         Click(w.TabPage3, w.cmdReadWrite)
-        Choose(w.optWords, "single read words", Nothing, Nothing, "7")
+        Choose(w.optWords, "single read words", Nothing, Nothing, "17")
         Click(w.TabPage3, w.cmdReadWrite, 3)
         Assert.Contains(".00.02.AB.CD" & vbNewLine, Log())
         Choose(w.optSFix, "single write special fixcode", w.chkWHex, "12.34.56.78")
@@ -338,5 +338,208 @@ Public Class EUTests
         Assert.Equal({"CB", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})
         Click(w.TabPage3, w.cmdQuit)
         Assert.Equal({"02", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})
+    End Sub
+
+    ''' <summary>Transmit on the Parameter -1- tab with this option, write then read; returns the data read.</summary>
+    Private Function Antenna(ByVal opt As RadioButton, ByVal write As RadioButton, ByVal read As RadioButton) As String
+        w.tc1.SelectedTab = w.TabPage4
+        opt.Checked = True
+        If write IsNot Nothing Then
+            write.Checked = True
+            Click(w.TabPage4, w.cmdAntenna1)
+            Assert.Equal("00", w.txtRcvHStatus.Text)
+        End If
+        read.Checked = True
+        Click(w.TabPage4, w.cmdAntenna1)
+        Return w.txtRcvHData.Text
+    End Function
+
+    ' 11
+    <Fact>
+    Public Sub Parameter_1_tab_writes_and_reads_each_antenna_and_RF_setting()
+        Connect()
+        w.cmbPolar.Text = "V - Linear Vertical"
+        Assert.Equal(".00.01.56", Antenna(w.optPolar, w.chkCPolar, w.chkRPolar))
+        w.nudTA.Value = 5
+        Assert.Equal(".00.01.05", Antenna(w.optTA, w.chkSTA, w.chkRTA))
+        w.nudSE5.Value = 12
+        Assert.Equal(".00.01.0C", Antenna(w.optE5, w.chkSE5, w.chkRE5))
+        w.optDRM.Checked = True
+        w.chkSCD.Checked = True
+        w.cmbDRM1.Text = "0D" : w.cmbDRM2.Text = "04"
+        Assert.Equal(".00.02.0D.04", Antenna(w.optDRM, w.chkSCD, w.chkRCD))
+        w.rbSM.Checked = True
+        w.chkSSM.Checked = True
+        w.nudSM.Value = 500
+        Assert.Equal(".00.02.01.F4", Antenna(w.rbSM, w.chkSSM, w.chkRSM))
+        w.optERP.Checked = True
+        w.chkCPower.Checked = True
+        w.chkCTP1.Checked = True
+        w.cmbPTTrans1.Text = "100"
+        Assert.Equal(".00.02.00.64", Antenna(w.optERP, w.chkCPower, w.chkRPower))
+        w.chkCPower.Checked = True
+        w.chkCTP10.Checked = True
+        w.cmbPTTrans10.Text = "300"
+        Assert.Equal(".00.14.00.64" & String.Concat(Enumerable.Repeat(".00.32", 8)) & ".01.2C", Antenna(w.optERP, w.chkCPower, w.chkRPower))
+        Antenna(w.rbMF, Nothing, w.rbMF)
+        Assert.Equal({"10", "10", "10", "10"}, {w.txtRcVMF1.Text, w.txtRcVMF2.Text, w.txtRcVMF3.Text, w.txtRcVMF4.Text})
+        w.rbRC.Checked = True
+        w.chkWRC.Checked = True
+        w.cmbRC.Text = "India"
+        Assert.Equal(".00.02.00.04", Antenna(w.rbRC, w.chkWRC, w.chkRRC))
+    End Sub
+
+    ''' <summary>Transmit on the Parameter -2- tab with this option and choice; returns the data of the reply.</summary>
+    Private Function Protocol(ByVal opt As RadioButton, ByVal choice As RadioButton, Optional ByVal replies As Integer = 2) As String
+        w.tc1.SelectedTab = w.TabPage7
+        opt.Checked = True
+        If choice IsNot Nothing Then choice.Checked = True
+        Click(w.TabPage7, w.cmdFilterNumb, replies)
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+        Return w.txtRcvHData.Text
+    End Function
+
+    ' 12
+    <Fact>
+    Public Sub Parameter_2_tab_sets_filters_and_writes_and_reads_the_protocol_settings()
+        Connect()
+        w.rbSetfilter.Checked = True
+        w.cmbFilterNo.Text = "02"
+        w.cmbBank.Text = "UII/EPC"
+        w.txtMaskdata.Text = "11.22.33"
+        Protocol(w.rbSetfilter, Nothing)
+        Protocol(w.rbFilterlist, Nothing, 0)
+        Assert.Equal({"", "11.22.33", ""}, {w.txtFL1.Text, Right(w.txtFL2.Text, 8), w.txtFL3.Text})
+        Protocol(w.rbFiltermode, w.rbfiltermodeON)
+        Assert.Contains(".CB.02.01" & vbNewLine, Log())
+        Protocol(w.rbFiltermode, w.rbfiltermodeOFF)
+        Assert.Contains(".CB.02.00" & vbNewLine, Log())
+        w.rbPM.Checked = True
+        w.chkWrPrtc.Checked = True
+        w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+        Protocol(w.rbPM, w.chkWrPrtc)
+        Assert.Equal(".00.01.53", Protocol(w.rbPM, w.chkRdPrtc))
+        w.rbIF.Checked = True
+        w.rbWrIF.Checked = True
+        w.cmbIF.Text = "01 - on"
+        Protocol(w.rbIF, w.rbWrIF)
+        Assert.Equal(".00.01.01", Protocol(w.rbIF, w.rbRdIF))
+        w.optAC.Checked = True
+        w.bnWAC.Checked = True
+        w.cmbAC.Text = "0 - off"
+        Protocol(w.optAC, w.bnWAC)
+        Assert.Equal(".00.01.00", Protocol(w.optAC, w.bnRAC))
+        w.rbOM.Checked = True
+        w.cmbOMOut.Text = "2"
+        w.cmbOM.Text = "01 - Mode 1"
+        Protocol(w.rbOM, Nothing)
+        Assert.Contains(".B7.", Log())
+    End Sub
+
+    ' 13
+    <Fact>
+    Public Sub RSSI_chart_initializes_on_a_tag_draws_saves_and_clears()
+        Connect()
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        w.lvEPC.Items(0).Selected = True
+        Click(w.TabPage3, w.cmdRSSI, 8)
+        Assert.StartsWith("Multiframe-Mode and parameter 'IF' need to be set", Messages.Single())
+        Assert.Same(w.TabPage5, w.tc1.SelectedTab)
+        w.cmdRSSIstart.PerformClick()
+        Dim points = CType(w.Chart1.Series("RSSI-Value").Points.GetType().GetField("Values", flags).GetValue(w.Chart1.Series("RSSI-Value").Points), List(Of Double))
+        WaitUntil(Function() points.Contains(58), 15)
+        w.cmdRSSIstop.PerformClick()
+        Assert.Equal("Process stopped", w.txtResult.Text)
+        Dim n As Integer = points.Count
+        Pump(1500)
+        Assert.Equal(n, points.Count)
+        PickFile("chart")
+        w.cmdSaveChart.PerformClick()
+        Dim jpg As String = IO.Directory.GetFiles(dir, "chart_*.jpg").Single()
+        Assert.Equal({&HFF, &HD8}, IO.File.ReadAllBytes(jpg).Take(2).Select(Function(b) CInt(b)))
+        IO.File.Delete(jpg)
+        w.cmdClearChart.PerformClick()
+        Assert.Empty(points)
+        Assert.False(w.Chart1.Visible)
+        w.cmdRSSIstart.PerformClick()
+        Assert.True(w.Chart1.Visible AndAlso w.Label2.Visible)
+        w.cmdRSSIstop.PerformClick()
+    End Sub
+
+    ' 14
+    <Fact>
+    Public Sub Check_version_shows_the_version_and_the_connected_heads()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        w.bnConnectedDev.PerformClick()
+        Assert.Equal("RFID head stand-in Version 1.00  stand-in", w.txtVers.Text)
+        Assert.Equal({"Channel 1 UHF read/write head#1001", "Channel 4 UHF read/write head#1004"}, {w.txtChn1.Text, w.txtChn4.Text})
+        Assert.Equal(Drawing.Color.Green, w.txtChn2.BackColor)
+    End Sub
+
+    ' 15
+    <Fact>
+    Public Sub Data_logging_logs_in_refreshes_saves_and_writes_the_auto_log()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        w.tc1.SelectedTab = w.TabPage6
+        w.txtUserLogging.Text = "admin"
+        w.txtPWLogging.Text = "wrong"
+        w.cmdLogin.PerformClick()
+        Assert.Equal({"Server not responding" & vbNewLine & " Invalid username or password"}, Messages)
+        Messages.Clear()
+        w.txtPWLogging.Text = "admin"
+        w.cmdLogin.PerformClick()
+        Assert.Equal({"Login successful!"}, Messages)
+        w.cmdRefreshDataLog.PerformClick()
+        Assert.Contains(w.ListBox3.Items.Cast(Of String)(), Function(l) l.EndsWith(" RX 00 0A BE 02 00 55 4D 42 00 00"))
+        Dim file As String = PickFile("log.txt")
+        w.cmdSaveLog.PerformClick()
+        Assert.Contains(" RX 00 0A BE 02 00 55 4D 42 00 00", IO.File.ReadAllText(file))
+        ' Auto refresh every txtRefresh ms (first after the timer's 5 s) into the list and the Desktop's Autolog.txt
+        Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        Dim made As Boolean = Not IO.Directory.Exists(desktop)
+        Dim autolog As String = IO.Path.Combine(IO.Directory.CreateDirectory(desktop).FullName, "Autolog.txt")
+        IO.File.Delete(autolog)
+        Try
+            w.chkAutoLog.Checked = True
+            w.txtManual.Text = ".00.04.02.02"
+            Click(w.TabPage1, w.cmdManual)
+            w.tc1.SelectedTab = w.TabPage6
+            w.cmdAutoRefresh.PerformClick()
+            WaitUntil(Function() w.ListBox3.Items.Cast(Of String)().Any(Function(l) l.EndsWith(" RX 00 04 02 02")), 8)
+            Assert.Contains(" RX 00 04 02 02", IO.File.ReadAllText(autolog))
+            w.cmdAutoRefresh.PerformClick()
+            Assert.Equal("Auto Refresh", w.cmdAutoRefresh.Text)
+        Finally
+            IO.File.Delete(autolog)
+            If made Then IO.Directory.Delete(desktop)
+        End Try
+    End Sub
+
+    ' 16
+    <Fact>
+    Public Sub Application_tab_inits_the_tags_and_copies_data_from_head_1_to_head_2()
+        Connect(True)
+        w.tc1.SelectedTab = w.TabPage8
+        w.txtTag1.Text = "80"
+        w.txtTag2.Text = "81"
+        Click(w.TabPage8, w.bnInitTags, 4)
+        Assert.Contains("Sending: .00.06.04.02.38.30", Log())
+        Assert.Contains("Received: .00.06.04.04.00.00", Log())
+        Choose(w.optWords, "single write words", w.chkWHex, "11.22.33.44", "12")
+        Click(w.TabPage3, w.cmdReadWrite)
+        ' Head 2 to single-frame too, as the copy compares the data frames.
+        w.cmbChannel.Text = "2"
+        w.rbPM.Checked = True
+        w.chkWrPrtc.Checked = True
+        w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+        Protocol(w.rbPM, w.chkWrPrtc)
+        w.tc1.SelectedTab = w.TabPage8
+        w.txtNmbrWords.Text = "1"
+        w.txtWordAdd.Text = "12"
+        Click(w.TabPage8, w.bnCopyData, 0)
+        Assert.Equal({".11.22.33.44", ".11.22.33.44", "Copy process successful"}, {w.txtCopy1.Text, w.txtCopy2.Text, w.txtSuccessCopy.Text})
+        Assert.Equal(Drawing.Color.Green, w.txtSuccessCopy.BackColor)
     End Sub
 End Class

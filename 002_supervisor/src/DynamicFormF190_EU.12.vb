@@ -507,6 +507,7 @@ Partial Public Class DynamicFormF190_EU
         Me.tmrRSSI.Enabled = True
         Chart1.Visible = True
         Me.txtCycle.Visible = True
+        Me.Label2.Visible = True 'hidden by Clear Chart
         Me.txtResult.Visible = True
         Me.cmdSaveChart.Enabled = False
         ' Only a fresh start, or one after Clear, sets the first window to 0..30. Resuming after

@@ -258,8 +258,8 @@ Partial Public Class DynamicFormF190_EU
             Copy = False
 
             ' Writes whatever txtCopy1 holds once the first wait has ended. txtCopy1 was cleared
-            ' above, so an unanswered read passes an empty string.
-            telegramm = single_write_words_copy("2", txtNmbrWords.Text, txtWordAdd.Text, txtCopy1.Text)
+            ' above, so an unanswered read passes an empty string. The address goes in decimal, as read.
+            telegramm = single_write_words_copy("2", txtNmbrWords.Text, Mid(get_Dec2Hex2(txtWordAdd.Text), 2), txtCopy1.Text)
             Select Case telegramm.success
                 Case sendstatus.OK
                     txtAnzeige.AppendText(System.DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)

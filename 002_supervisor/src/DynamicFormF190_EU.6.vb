@@ -392,6 +392,8 @@ Partial Public Class DynamicFormF190_EU
     End Sub
 
     Private Sub cmdReadWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadWrite.Click
+        ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
+        Dim hex_wordaddr As String = Mid(RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2(txtWordAddr.Text), 2)
         Select Case cmbReadWrite.Text
             Case "single read fixcode"
                 If optFix.Checked = True Then
@@ -433,9 +435,9 @@ Partial Public Class DynamicFormF190_EU
                     If chkWAscii.Checked = True Then
                         ' ASCII data is converted to hex before sending. Hex data is sent as
                         ' typed. The system code is always converted from ASCII.
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         ' This case does not exit after the warning, so the status log below still
                         ' runs.
@@ -444,9 +446,9 @@ Partial Public Class DynamicFormF190_EU
                 End If
                 If optWords.Checked = True And chk16Bit.Checked = True Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
@@ -454,9 +456,9 @@ Partial Public Class DynamicFormF190_EU
             Case "enhanced write words"
                 If optWords.Checked = True And chk16Bit.Checked = False Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ' This leaves before the status log, so no earlier send is reported again
@@ -466,9 +468,9 @@ Partial Public Class DynamicFormF190_EU
                 End If
                 If optWords.Checked = True And chk16Bit.Checked = True Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub
