@@ -171,4 +171,145 @@ Public Class FR1Tests
         Assert.Contains("Sending: .00.04.02.02", Log())
         Assert.Equal("02", w.txtRcvHCmd.Text)
     End Sub
+
+    ' 7
+    <Fact>
+    Public Sub Transponder_settings_are_written_and_read_back()
+        Connect()
+        w.tc1.SelectedTab = w.TabPage2
+        w.rbctag.Checked = True
+        w.cmbTags.Text = "85"
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Contains("Sending: .00.06.04.02.38.35", Log())
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+        w.rbqval.Checked = True
+        w.rbwriteqval.Checked = True
+        w.nudQW.Value = 5
+        Click(w.TabPage2, w.cmdCTag)
+        w.rbreadqval.Checked = True
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Equal(".00.01.05", w.txtRcvHData.Text)
+        w.rbmemb.Checked = True
+        w.rbwriteMemb.Checked = True
+        w.cmbmemb.Text = "2 - TID"
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Equal("TID", w.txtcurrentBank.Text)
+        w.rbreadMemb.Checked = True
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Equal(".00.01.02", w.txtRcvHData.Text)
+        w.rbNumbTag.Checked = True
+        w.rbWrNT.Checked = True
+        w.nudNT.Value = 10
+        Click(w.TabPage2, w.cmdCTag)
+        w.rbRdNT.Checked = True
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Equal(".00.01.0A", w.txtRcvHData.Text)
+    End Sub
+
+    <Fact>
+    Public Sub More_information_shows_RSSI_channel_and_power_in_single_frame_mode()
+        w.rbSingleFrm.Checked = True
+        Connect()
+        Messages.Clear()
+        w.tc1.SelectedTab = w.TabPage2
+        w.rbMD.Checked = True
+        Click(w.TabPage2, w.cmdCTag)
+        Assert.Equal({"RSSI:58" & vbNewLine & "TXChan:4" & vbNewLine & "TXPower:200 mW"}, Messages)
+    End Sub
+
+    Private Sub ReadWrite(ByVal opt As RadioButton, ByVal operation As String, Optional ByVal replies As Integer = 2)
+        w.tc1.SelectedTab = w.TabPage3
+        opt.Checked = True
+        w.cmbReadWrite.Text = operation
+        Click(w.TabPage3, w.cmdReadWrite, replies)
+    End Sub
+
+    ' 8
+    <Fact>
+    Public Sub Read_TID_lists_the_chip()
+        Connect()
+        ReadWrite(w.optFix, "single read fixcode", 3)
+        Dim row = w.ListViewTID.Items.Cast(Of ListViewItem)().Single()
+        Assert.StartsWith("E2.80.11.05.20", row.Text)
+        Assert.Equal("Monza 4QT", row.SubItems(1).Text)
+        Assert.Equal("Impinj", row.SubItems(2).Text)
+    End Sub
+
+    ' 9
+    <Fact>
+    Public Sub Scan_lists_the_EPCs_of_the_tags_in_the_field()
+        Connect()
+        w.cmbChannel.Text = "3"
+        ReadWrite(w.optSFix, "single read special fixcode", 4)
+        Dim rows = w.lvEPC.Items.Cast(Of ListViewItem)().ToList()
+        Assert.Equal(2, rows.Count)
+        Assert.Equal("30.00.11.22.33.44.55.66.77.88.99.AA.BB.03", rows(0).SubItems(1).Text)
+        Assert.Equal(".30.00", rows(0).SubItems(2).Text)
+        Assert.Equal("12 Byte", rows(0).SubItems(3).Text)
+        Assert.EndsWith(".04", rows(1).SubItems(1).Text)
+    End Sub
+
+    ' 10
+    <Fact>
+    Public Sub Write_EPC_is_read_back_by_a_scan()
+        Connect()
+        w.tc1.SelectedTab = w.TabPage3
+        w.optSFix.Checked = True
+        w.cmbReadWrite.Text = "single write special fixcode"
+        w.chkWHex.Checked = True
+        w.txtWData.Text = "12.34.56.78"
+        Click(w.TabPage3, w.cmdReadWrite)
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+        w.chkWAscii.Checked = True
+        w.txtWData.Text = "ABCDEFGHIJKLM"
+        w.cmdReadWrite.PerformClick()
+        Assert.Equal({"Entered data must not exceed 12 Byte length"}, Messages)
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        Assert.Equal("10.00.12.34.56.78", w.lvEPC.Items(0).SubItems(1).Text)
+        Assert.Equal("4 Byte", w.lvEPC.Items(0).SubItems(3).Text)
+    End Sub
+
+    Private Sub Words(ByVal operation As String, ByVal bits16 As Boolean, ByVal address As String, Optional ByVal count As String = "1")
+        w.tc1.SelectedTab = w.TabPage3
+        w.optWords.Checked = True
+        w.cmbReadWrite.Text = operation
+        w.chk16Bit.Checked = bits16
+        w.txtWordAddr.Text = address
+        w.cmbNmbrWords.Text = count
+    End Sub
+
+    ' 11
+    <Fact>
+    Public Sub Read_words_shows_the_user_memory()
+        Connect()
+        Words("single read words", False, "2", "2")
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Assert.Contains("Sending: .00.06.10.22.00.02", Log())
+        Assert.Contains(".00.0E.30.00.11.22.33.44.55.66.77.88.99.AA.BB.01.00.08.00.00.00.00.00.00.00.00", Log())
+        Words("enhanced read words", True, "2", "3")
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Assert.Contains("Sending: .00.06.4B.32.00.02", Log())
+        Assert.Contains(".BB.01.00.06.00.00.00.00.00.00", Log())
+    End Sub
+
+    ' 12
+    <Theory>
+    <InlineData("single write words", False, "enhanced read words")>
+    <InlineData("enhanced write words", True, "single read words")>
+    Public Sub Written_words_read_back_at_the_same_address(ByVal write As String, ByVal bits16 As Boolean, ByVal read As String)
+        Connect()
+        Words(write, bits16, "12")
+        w.chkWHex.Checked = True
+        w.txtWData.Text = "A1.B2.C3.D4"
+        Click(w.TabPage3, w.cmdReadWrite)
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+        Words(write, bits16, "14")
+        w.chkWAscii.Checked = True
+        w.txtWData.Text = "WXYZ"
+        Click(w.TabPage3, w.cmdReadWrite)
+        Words(read, bits16, "12", If(bits16, "4", "3"))
+        Click(w.TabPage3, w.cmdReadWrite, 3)
+        Dim expected As String = If(bits16, ".A1.B2.C3.D4.57.58.59.5A", ".A1.B2.C3.D4.00.00.00.00.57.58.59.5A")
+        Assert.Contains(".BB.01.00.0" & Hex(expected.Length \ 3) & expected & vbNewLine, Log())
+    End Sub
 End Class

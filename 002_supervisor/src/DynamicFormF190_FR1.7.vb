@@ -531,6 +531,8 @@ Partial Public Class DynamicFormF190_FR1
 
         'Button ReadWrite; All Fix/Word-functions are implemented here
 
+        ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
+        Dim hex_wordaddr As String = Mid(get_Dec2Hex2(txtWordAddr.Text), 2)
 
         Select Case (cmbReadWrite.Text)
 
@@ -623,10 +625,10 @@ Partial Public Class DynamicFormF190_FR1
 
                         ' ASCII input is converted with get_ascii2hex, while hex input below is
                         ' passed exactly as typed. The system code is converted in both cases.
-                        telegramm = single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
 
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
@@ -639,10 +641,10 @@ Partial Public Class DynamicFormF190_FR1
 
                     If chkWAscii.Checked = True Then
 
-                        telegramm = single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
 
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
@@ -657,10 +659,10 @@ Partial Public Class DynamicFormF190_FR1
 
                     If chkWAscii.Checked = True Then
 
-                        telegramm = enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
 
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ' Return leaves before the log, so nothing is written to txtAnzeige for
@@ -675,10 +677,10 @@ Partial Public Class DynamicFormF190_FR1
 
                     If chkWAscii.Checked = True Then
 
-                        telegramm = enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
 
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return
