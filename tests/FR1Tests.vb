@@ -312,4 +312,49 @@ Public Class FR1Tests
         Dim expected As String = If(bits16, ".A1.B2.C3.D4.57.58.59.5A", ".A1.B2.C3.D4.00.00.00.00.57.58.59.5A")
         Assert.Contains(".BB.01.00.0" & Hex(expected.Length \ 3) & expected & vbNewLine, Log())
     End Sub
+
+    ' 13
+    <Fact>
+    Public Sub Save_List_writes_the_EPC_rows_and_Clear_empties_the_lists()
+        Connect()
+        ReadWrite(w.optFix, "single read fixcode", 3)
+        w.cmbChannel.Text = "3"
+        ReadWrite(w.optSFix, "single read special fixcode", 4)
+        PickFile("list.txt")
+        w.bnSaveList.PerformClick()
+        Dim lines = IO.File.ReadAllLines(dialogFile)
+        Assert.Equal(3, lines.Length)
+        Assert.Contains(vbTab & "30.00.11.22.33.44.55.66.77.88.99.AA.BB.03" & vbTab & ".30.00" & vbTab & "12 Byte" & vbTab & "OFF", lines(1))
+        w.bnClearList.PerformClick()
+        Assert.Equal(0, w.lvEPC.Items.Count)
+        Assert.Equal(0, w.ListViewTID.Items.Count)
+    End Sub
+
+    Private Sub Parameter2(ByVal opt As RadioButton, Optional ByVal replies As Integer = 2)
+        w.tc1.SelectedTab = w.TabPage7
+        opt.Checked = True
+        Click(w.TabPage7, w.cmdFilterNumb, replies)
+    End Sub
+
+    ' 14
+    <Fact>
+    Public Sub Disable_filter_lets_every_tag_through_again()
+        Connect()
+        w.cmbChannel.Text = "3"
+        w.tc1.SelectedTab = w.TabPage7
+        w.rbSetfilter.Checked = True
+        w.cmbFilterNo.Text = "01"
+        w.cmbBank.Text = "UII/EPC"
+        w.txtMaskdata.Text = "BB.04"
+        Parameter2(w.rbSetfilter)
+        w.rbfiltermodeON.Checked = True
+        Parameter2(w.rbFiltermode)
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        Assert.EndsWith(".BB.04", w.lvEPC.Items.Cast(Of ListViewItem)().Single().SubItems(1).Text)
+        Click(w.TabPage3, w.cmdDisFilt)
+        Assert.Contains("Sending: .00.05.CB.06.00", Log())
+        w.bnClearList.PerformClick()
+        ReadWrite(w.optSFix, "single read special fixcode", 4)
+        Assert.Equal(2, w.lvEPC.Items.Count)
+    End Sub
 End Class
