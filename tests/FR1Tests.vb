@@ -357,4 +357,76 @@ Public Class FR1Tests
         ReadWrite(w.optSFix, "single read special fixcode", 4)
         Assert.Equal(2, w.lvEPC.Items.Count)
     End Sub
+
+    ''' <summary>On the Parameter -1- tab: ticks Change (after setting the value) and Transmit, then Read and Transmit.</summary>
+    Private Function Parameter1(ByVal opt As RadioButton, ByVal change As RadioButton, ByVal read As RadioButton, ByVal setValue As Action) As String
+        w.tc1.SelectedTab = w.TabPage4
+        opt.Checked = True
+        change.Checked = True
+        setValue()
+        Click(w.TabPage4, w.cmdAntenna1)
+        read.Checked = True
+        Click(w.TabPage4, w.cmdAntenna1)
+        Return w.txtRcvHData.Text
+    End Function
+
+    ' 15
+    <Fact>
+    Public Sub Parameter_set_1_is_written_and_read_back()
+        Connect()
+        Assert.Equal(".00.01.56", Parameter1(w.optPolar, w.chkCPolar, w.chkRPolar, Sub() w.cmbPolar.Text = "V - Linear Vertical"))
+        Assert.Equal(".00.01.07", Parameter1(w.optTA, w.chkSTA, w.chkRTA, Sub() w.nudTA.Value = 7))
+        Assert.Equal(".00.01.0C", Parameter1(w.optE5, w.chkSE5, w.chkRE5, Sub() w.nudSE5.Value = 12))
+        Assert.Equal(".00.02.0A.0D", Parameter1(w.optDRM, w.chkSCD, w.chkRCD, Sub()
+                                                                                  w.cmbDRM1.Text = "0A"
+                                                                                  w.cmbDRM2.Text = "0D"
+                                                                              End Sub))
+        Assert.Equal(".00.02.01.2C", Parameter1(w.rbSM, w.chkSSM, w.chkRSM, Sub() w.nudSM.Value = 300))
+        Assert.Equal(".00.04.00.64.00.C8", Parameter1(w.optERP, w.chkCPower, w.chkRPower, Sub()
+                                                                                            w.chkCTP2.Checked = True
+                                                                                            w.cmbPTTrans1.Text = "100"
+                                                                                            w.cmbPTTrans2.Text = "200"
+                                                                                        End Sub))
+        Assert.Equal(".00.02.00.04", Parameter1(w.rbRC, w.chkWRC, w.chkRRC, Sub() w.cmbRC.Text = "India"))
+        w.rbMF.Checked = True
+        Click(w.TabPage4, w.cmdAntenna1)
+        Assert.Equal({"10", "10", "10", "10"}, {w.txtRcVMF1.Text, w.txtRcVMF2.Text, w.txtRcVMF3.Text, w.txtRcVMF4.Text})
+    End Sub
+
+    ' 16
+    <Fact>
+    Public Sub Parameter_set_2_is_written_and_read_back()
+        Connect()
+        w.tc1.SelectedTab = w.TabPage7
+        w.rbSetfilter.Checked = True
+        w.cmbFilterNo.Text = "02"
+        w.cmbBank.Text = "UII/EPC"
+        w.txtMaskdata.Text = "BB.04"
+        Parameter2(w.rbSetfilter)
+        Parameter2(w.rbFilterlist, 6)
+        Assert.Equal({"", ".01.08.00.10.10.00.BB.04", ""}, {w.txtFL1.Text, w.txtFL2.Text, w.txtFL3.Text})
+        w.rbfiltermodeOFF.Checked = True
+        Parameter2(w.rbFiltermode)
+        Assert.Contains("Sending: .00.05.CB.02.00", Log())
+        w.rbPM.Checked = True
+        w.chkWrPrtc.Checked = True
+        w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+        Parameter2(w.rbPM)
+        w.chkRdPrtc.Checked = True
+        Parameter2(w.rbPM)
+        Assert.Equal(".00.01.53", w.txtRcvHData.Text)
+        w.rbIF.Checked = True
+        w.rbWrIF.Checked = True
+        w.cmbIF.Text = "01 - on"
+        Parameter2(w.rbIF)
+        w.rbRdIF.Checked = True
+        Parameter2(w.rbIF)
+        Assert.Equal(".00.01.01", w.txtRcvHData.Text)
+        w.rbOM.Checked = True
+        w.cmbOMOut.Text = "2"
+        w.cmbOM.Text = "01 - Mode 1"
+        Parameter2(w.rbOM)
+        Assert.Contains("Sending: .00.05.B7.14.01", Log())
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+    End Sub
 End Class
