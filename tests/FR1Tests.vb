@@ -9,6 +9,9 @@ Public Class FR1Tests
     Private ReadOnly dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "fr1tests")
     Private WithEvents fileAnswer As New Timer() With {.Interval = 100}
     Private dialogFile As String
+    Private WithEvents guard As New Timer() With {.Interval = 100}
+    Private guardUntil As Date
+    Private stuck As Boolean
 
     Public Sub New()
         Answer(DialogResult.OK)
@@ -26,6 +29,7 @@ Public Class FR1Tests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         fileAnswer.Dispose()
+        guard.Dispose()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot supervisor.My.MyProject.Forms.FormMain).ToList()
             f.Close()
         Next
@@ -34,9 +38,9 @@ Public Class FR1Tests
     End Sub
 
     ''' <summary>Answers the next open or save dialog with this file, as a user would pick it.</summary>
-    Private Sub PickFile(ByVal name As String)
+    Private Sub PickFile(ByVal name As String, Optional ByVal existing As Boolean = False)
         dialogFile = IO.Path.Combine(dir, name)
-        If IO.File.Exists(dialogFile) AndAlso Not name.EndsWith("in.xls") Then IO.File.Delete(dialogFile)
+        If Not existing Then IO.File.Delete(dialogFile)
         fileAnswer.Start()
     End Sub
 
@@ -54,8 +58,24 @@ Public Class FR1Tests
         Next
     End Sub
 
+    ''' <summary>Clicks; a job still waiting for replies after 20 s is fed empty ones, so it ends and the test fails.</summary>
+    Private Sub Run(ByVal b As Button)
+        stuck = False
+        guardUntil = Date.Now.AddSeconds(20)
+        guard.Start()
+        b.PerformClick()
+        guard.Stop()
+        Assert.False(stuck, "the window waited for replies that never came")
+    End Sub
+
+    Private Sub guard_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles guard.Tick
+        If Date.Now < guardUntil Then Exit Sub
+        stuck = True
+        RFIDreply.reply = ""
+    End Sub
+
     Private Sub Connect()
-        w.cmdOpen.PerformClick()
+        Run(w.cmdOpen)
         Assert.Equal("Connected : YES", w.tsslblStatus.Text)
     End Sub
 
@@ -71,7 +91,7 @@ Public Class FR1Tests
     Private Sub Click(ByVal tab As TabPage, ByVal b As Button, Optional ByVal replies As Integer = 2)
         w.tc1.SelectedTab = tab
         Dim n As Integer = Received()
-        b.PerformClick()
+        Run(b)
         WaitUntil(Function() Received() >= n + replies)
         Pump(100)
     End Sub
@@ -428,5 +448,53 @@ Public Class FR1Tests
         Parameter2(w.rbOM)
         Assert.Contains("Sending: .00.05.B7.14.01", Log())
         Assert.Equal("00", w.txtRcvHStatus.Text)
+    End Sub
+
+    ' 17
+    <Fact>
+    Public Sub Read_all_parameters_fills_the_home_tab()
+        Connect()
+        w.tc1.SelectedTab = w.TabPage1
+        Run(w.bnReadAllParam)
+        Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
+                     {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
+                      w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+    End Sub
+
+    Private Sub Export(ByVal name As String)
+        w.tc1.SelectedTab = w.TabPage1
+        PickFile(name)
+        Run(w.bnwconf)
+    End Sub
+
+    ' 18
+    <Fact>
+    Public Sub Export_writes_the_parameters_into_an_xls_file()
+        Connect()
+        Export("config.xls")
+        Dim sheet = CreateObject("Excel.Application").Workbooks.Open(dialogFile).Worksheets(1)
+        Assert.StartsWith("created: ", CStr(sheet.Range("B1").Value))
+        Assert.Equal({".00.C8", ".03", ".4D", ".04.07.0A.0D", ".00.01", "", ".6E.6E.6E.6E"},
+                     {"B3", "B4", "B9", "B10", "B14", "B17", "B20"}.Select(Function(c) CStr(sheet.Range(c).Value)))
+    End Sub
+
+    ' 19
+    <Fact>
+    Public Sub Import_writes_an_exported_configuration_back()
+        Connect()
+        Parameter1(w.optE5, w.chkSE5, w.chkRE5, Sub() w.nudSE5.Value = 12)
+        Parameter1(w.optTA, w.chkSTA, w.chkRTA, Sub() w.nudTA.Value = 9)
+        Export("saved.xls")
+        Answer(DialogResult.Yes)
+        Click(w.TabPage1, w.cmdReset)
+        Answer(DialogResult.OK)
+        PickFile("saved.xls", True)
+        Run(w.bnimconf)
+        Pump(500)
+        Assert.Equal({"Make sure that the correct IDENTControl channel is selected before you continue to load the Import-File!"}, Messages)
+        Run(w.bnReadAllParam)
+        Assert.Equal(".0C", w.txtALLE5.Text)
+        Assert.Equal(".09", w.txtALLTA.Text)
+        Assert.Equal(".4D", w.txtALLQV.Text)
     End Sub
 End Class

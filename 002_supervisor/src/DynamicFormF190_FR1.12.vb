@@ -219,7 +219,7 @@ Partial Public Class DynamicFormF190_FR1
                     '#####################################################################################################################################
 
 
-                    telegramm = RFID.write_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), RFID.get_Dec2Hex2(Mid(Config_File(9), 2)))
+                    telegramm = RFID.write_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "." & Mid(Config_File(9), 2))
 
                     If telegramm.success = RFID.sendstatus.OK Then
                         txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbNewLine)
