@@ -497,4 +497,19 @@ Public Class FR1Tests
         Assert.Equal(".09", w.txtALLTA.Text)
         Assert.Equal(".4D", w.txtALLQV.Text)
     End Sub
+
+    ' 20
+    <Theory>
+    <InlineData("1", "Green")>
+    <InlineData("4", "Red")>
+    Public Sub Check_lobe_shows_whether_a_tag_is_in_the_field(ByVal channel As String, ByVal colour As String)
+        w.rbSingleFrm.Checked = True
+        w.cmbChannel.Text = channel
+        Connect()
+        w.cmdLobe.PerformClick()
+        Dim lobe = Application.OpenForms.OfType(Of frmLobe)().Single()
+        WaitUntil(Function() lobe.Panel1.BackColor = Drawing.Color.FromName(colour))
+        lobe.Close()
+        WaitUntil(Function() Log().Contains("Received: .00.06.02.0" & CInt(channel) * 2 & ".00.00"))
+    End Sub
 End Class
