@@ -15,6 +15,7 @@ Public Class FR1Tests
 
     Public Sub New()
         Answer(DialogResult.OK)
+        If IO.Directory.Exists(dir) Then IO.Directory.Delete(dir, True)
         IO.Directory.CreateDirectory(dir)
         Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain
         launcher.Show()
@@ -511,5 +512,31 @@ Public Class FR1Tests
         WaitUntil(Function() lobe.Panel1.BackColor = Drawing.Color.FromName(colour))
         lobe.Close()
         WaitUntil(Function() Log().Contains("Received: .00.06.02.0" & CInt(channel) * 2 & ".00.00"))
+    End Sub
+
+    ' 21
+    <Fact>
+    Public Sub RSSI_chart_of_a_selected_tag_is_started_stopped_saved_and_cleared()
+        Connect()
+        ReadWrite(w.optSFix, "single read special fixcode", 3)
+        w.lvEPC.Items(0).Selected = True
+        Click(w.TabPage3, w.cmdRSSI, 8)
+        Assert.Same(w.TabPage5, w.tc1.SelectedTab)
+        Assert.Contains("Sending: .00.18.CA.02.00.08.00.10.70.00.30.00.11.22.33.44.55.66.77.88.99.AA.BB.01", Log())
+        Dim points = CType(w.Chart1.Series("RSSI-Value").Points.GetType().GetField("Values", flags).GetValue(w.Chart1.Series("RSSI-Value").Points), List(Of Double))
+        w.cmdRSSIstart.PerformClick()
+        WaitUntil(Function() points.Count >= 3)
+        w.cmdRSSIstop.PerformClick()
+        Assert.Equal(58.0, points.Last())
+        Assert.Equal("Process stopped", w.txtResult.Text)
+        Dim cycles As String = w.txtCycle.Text
+        Pump(1500)
+        Assert.Equal(cycles, w.txtCycle.Text)
+        PickFile("chart")
+        w.cmdSaveChart.PerformClick()
+        Assert.Single(IO.Directory.GetFiles(dir, "chart_*.jpg"))
+        w.cmdClearChart.PerformClick()
+        Assert.Empty(points)
+        Assert.False(w.Chart1.Visible)
     End Sub
 End Class
