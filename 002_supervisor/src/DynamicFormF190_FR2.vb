@@ -105,10 +105,9 @@ Partial Public Class DynamicFormF190_FR2
     ' Liste gelesen?
     Private read_information As Boolean
     ''' <summary>
-    ''' The list is only declared here, so it is Nothing until a New List is assigned. Calling Add
-    ''' or Count before that throws NullReferenceException.
+    ''' The list is created here with New, so Add and Count work from the start.
     ''' </summary>
-    Private Commands As List(Of String)
+    Private Commands As New List(Of String)
 
 #End Region
 
@@ -133,14 +132,13 @@ Partial Public Class DynamicFormF190_FR2
     Private index_counter As Integer
     Private k As Integer
     ''' <summary>
-    ''' This list also starts as Nothing. A fresh New List has to be assigned before items are
-    ''' added.
+    ''' This list is also created here with New, so items can be added from the start.
     ''' </summary>
-    Private list2 As List(Of String)
+    Private list2 As New List(Of String)
     ''' <summary>
-    ''' This list starts as Nothing, just like list2.
+    ''' This list is created here with New, just like list2.
     ''' </summary>
-    Private list3 As List(Of String)
+    Private list3 As New List(Of String)
     ''' <summary>
     ''' Both copy flags start as False, and this class never resets them on its own.
     ''' </summary>

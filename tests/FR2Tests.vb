@@ -1,0 +1,232 @@
+''' <summary>
+''' The jobs of the extended FR2 window, run as a user runs them: the launcher opens the window, it connects
+''' to the reader stand-in on 127.0.0.1, and each job is clicked through and checked on what the window shows.
+''' </summary>
+Public Class FR2Tests
+    Private Shared fileToGive As String
+    Private Shared WithEvents fileCloser As Timer
+
+    ''' <summary>Opens FR2 from the launcher and connects it (single-frame answers the mode prompt with OK).</summary>
+    Private Shared Function Open(ByVal r As Reader, Optional ByVal singleFrame As Boolean = False) As DynamicFormF190_FR2
+        Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain
+        launcher.Show()
+        launcher.rbExtended.Checked = True
+        launcher.rbF190FR2.Checked = True
+        launcher.cmdVersion.PerformClick()
+        Dim w As DynamicFormF190_FR2 = Application.OpenForms.OfType(Of DynamicFormF190_FR2)().Single()
+        w.cmbIP.Text = "127.0.0.1"
+        w.txtPort.Text = CStr(r.Port)
+        w.rbSingleFrm.Checked = singleFrame
+        w.rbMultiFrm.Checked = Not singleFrame
+        Answer(DialogResult.OK)
+        w.cmdOpen.PerformClick()
+        Assert.Equal("Connected : YES", w.tsslblStatus.Text)
+        Return w
+    End Function
+
+    ''' <summary>Runs a job in a connected window, then closes the window and the launcher.</summary>
+    Private Shared Sub Run(ByVal job As Action(Of DynamicFormF190_FR2, Reader), Optional ByVal singleFrame As Boolean = False)
+        Using r As New Reader()
+            Dim w As DynamicFormF190_FR2 = Open(r, singleFrame)
+            Try
+                job(w, r)
+            Finally
+                Answer(DialogResult.OK)
+                w.tmrRSSI.Enabled = False
+                w.tmrDataLogging.Enabled = False
+                w.Close()
+                supervisor.My.MyProject.Forms.FormMain.Close()
+                Pump(100)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Clicks and waits until the monitor shows the given number of further received frames.</summary>
+    Private Shared Sub Click(ByVal w As DynamicFormF190_FR2, ByVal b As Button, Optional ByVal frames As Integer = 2)
+        Dim n As Integer = Received(w)
+        b.PerformClick()
+        WaitUntil(Function() Received(w) >= n + frames)
+        Pump(50)
+    End Sub
+
+    Private Shared Function Received(ByVal w As DynamicFormF190_FR2) As Integer
+        Return (w.txtAnzeige.Text.Length - w.txtAnzeige.Text.Replace("Received:", "").Length) \ 9
+    End Function
+
+    ''' <summary>From now on a file dialog gets this file name and is confirmed, as a user types it and clicks.</summary>
+    Private Shared Sub GiveFile(ByVal path As String)
+        fileToGive = path
+        If fileCloser Is Nothing Then fileCloser = New Timer() With {.Interval = 100, .Enabled = True}
+    End Sub
+
+    Private Shared Sub fileCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles fileCloser.Tick
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        For Each f As Form In Application.OpenForms
+            If f.GetType().Name = "DialogForm" AndAlso f.Visible Then
+                Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = fileToGive
+                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
+                Exit For
+            End If
+        Next
+    End Sub
+
+    Private Shared Function TempFile(ByVal ext As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "fr2_" & Guid.NewGuid().ToString("N") & ext)
+    End Function
+
+    <Fact>
+    Public Sub Job1_connect_checks_the_protocol_and_keeps_the_IP_history()
+        supervisor.My.Settings.IP.Clear()
+        Using r As New Reader()
+            Dim w As DynamicFormF190_FR2 = Open(r, True)
+            Assert.Contains("Selected protocol mode differs from preset!", Messages.SingleOrDefault())
+            Assert.Equal("User Memory", w.txtcurrentBank.Text)
+            Assert.True(w.cmdReadWrite.Enabled AndAlso w.gbxaTransponder.Enabled)
+            Assert.Equal("Disconnect", w.cmdOpen.Text)
+            w.cmdOpen.PerformClick()
+            Assert.Equal("Connected : NO", w.tsslblStatus.Text)
+            Assert.False(w.cmdReadWrite.Enabled)
+            Answer(DialogResult.OK)
+            w.cmdOpen.PerformClick()
+            Assert.Empty(Messages)
+            Assert.Equal("Connected : YES", w.tsslblStatus.Text)
+            w.Close()
+            Pump(100)
+            Assert.Contains("127.0.0.1", supervisor.My.Settings.IP.Cast(Of String)())
+            Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain
+            launcher.cmdVersion.PerformClick()
+            w = Application.OpenForms.OfType(Of DynamicFormF190_FR2)().Single()
+            Assert.Contains("127.0.0.1", w.cmbIP.Items.Cast(Of String)())
+            w.Close()
+            launcher.Close()
+            Pump(100)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job2_monitor_writes_the_log_file_and_clears()
+        Run(Sub(w, r)
+                Dim file As String = TempFile(".txt")
+                GiveFile(file)
+                w.cmdLog.PerformClick()
+                Assert.Contains("Initialization complete", IO.File.ReadAllText(file))
+                IO.File.Delete(file)
+                w.cmdClear.PerformClick()
+                Assert.Equal("", w.txtAnzeige.Text)
+                WaitUntil(Function() w.tsslblDate.Text.Contains(Date.Now.Year.ToString()))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_direct_telegram_is_sent_and_a_wrong_length_refused()
+        Run(Sub(w, r)
+                w.txtManual.Text = ".00.0A.BE.02.00.55.51.56.00.00"
+                Click(w, w.cmdManual)
+                Assert.Equal(".00.01.4D", w.txtRcvHData.Text)
+                Dim n As Integer = Received(w)
+                w.txtManual.Text = ".00.0B.BE.02.00.55.51.56.00.00"
+                w.cmdManual.PerformClick()
+                Assert.Contains("Incorrect telegram", Messages.Single())
+                Pump(200)
+                Assert.Equal(n, Received(w))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job4_reset_to_default_sets_multiframe_again()
+        Run(Sub(w, r)
+                Answer(DialogResult.Yes)
+                Click(w, w.cmdReset)
+                Assert.Equal("BF", w.txtRcvHCmd.Text)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.txtManual.Text = ".00.0A.BE.02.00.55.51.56.00.00"
+                Click(w, w.cmdManual)
+                Assert.Equal(".00.01.4D", w.txtRcvHData.Text)
+            End Sub, True)
+    End Sub
+
+    <Fact>
+    Public Sub Job5_transponder_settings_are_written_and_read_back()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage2
+                w.rbctag.Checked = True
+                w.cmbTags.Text = "80"
+                Click(w, w.cmdCTag)
+                Assert.Equal("04", w.txtRcvHCmd.Text)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.rbqval.Checked = True
+                w.rbwriteqval.Checked = True
+                w.nudQW.Value = 5
+                Click(w, w.cmdCTag)
+                w.rbreadqval.Checked = True
+                Click(w, w.cmdCTag)
+                Assert.Equal(".00.01.05", w.txtRcvHData.Text)
+                w.rbmemb.Checked = True
+                w.rbwriteMemb.Checked = True
+                w.cmbmemb.Text = "1 - UII/EPC"
+                Click(w, w.cmdCTag)
+                Assert.Equal("UII/EPC", w.txtcurrentBank.Text)
+                w.rbreadMemb.Checked = True
+                Click(w, w.cmdCTag)
+                Assert.Equal(".00.01.01", w.txtRcvHData.Text)
+                w.rbNumbTag.Checked = True
+                w.rbWrNT.Checked = True
+                w.nudNT.Value = 7
+                Click(w, w.cmdCTag)
+                w.rbRdNT.Checked = True
+                Click(w, w.cmdCTag)
+                Assert.Equal(".00.01.07", w.txtRcvHData.Text)
+                w.rbMD.Checked = True
+                Answer(DialogResult.OK)
+                Click(w, w.cmdCTag)
+                WaitUntil(Function() Messages.Count = 1)
+                Assert.Equal("RSSI:58" & vbCrLf & "TXChan:4" & vbCrLf & "TXPower:200 mW", Messages(0))
+            End Sub, True)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_read_write_data_fills_the_lists_and_writes_the_tag()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage3
+                w.optFix.Checked = True
+                Click(w, w.cmdReadWrite, 3)
+                Assert.Equal("Monza 4QT", w.ListViewTID.Items(0).SubItems(1).Text)
+                Assert.StartsWith("E2.80.11.05", w.ListViewTID.Items(0).Text)
+                w.optSFix.Checked = True
+                Click(w, w.cmdReadWrite, 3)
+                Assert.Equal(".30.00", w.lvEPC.Items(0).SubItems(2).Text)
+                Assert.Equal("12 Byte", w.lvEPC.Items(0).SubItems(3).Text)
+                w.cmbReadWrite.Text = "single write special fixcode"
+                w.chkWHex.Checked = True
+                w.txtWData.Text = "11.22.33.44.55.66.77.88.99.AA.BB.CC"
+                Click(w, w.cmdReadWrite)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.cmbReadWrite.Text = "single read special fixcode"
+                Click(w, w.cmdReadWrite, 3)
+                Assert.Contains("99.AA.BB.CC", w.lvEPC.Items(1).SubItems(1).Text)
+                Dim file As String = TempFile(".txt")
+                GiveFile(file)
+                w.cmdSaveList.PerformClick()
+                Assert.Contains("99.AA.BB.CC", IO.File.ReadAllText(file))
+                IO.File.Delete(file)
+                w.cmdClearList.PerformClick()
+                Assert.Equal(0, w.lvEPC.Items.Count + w.ListViewTID.Items.Count)
+                Click(w, w.cmdDisFilt)
+                Assert.Equal("CB", w.txtRcvHCmd.Text)
+                Click(w, w.cmdQuit)
+                Assert.Equal("02", w.txtRcvHCmd.Text)
+                w.optWords.Checked = True
+                w.cmbReadWrite.Text = "single write words"
+                w.chkWAscii.Checked = True
+                w.txtWordAddr.Text = "1"
+                w.txtWData.Text = "ABCD"
+                Click(w, w.cmdReadWrite)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.cmbReadWrite.Text = "single read words"
+                w.cmbNmbrWords.Text = "1"
+                Click(w, w.cmdReadWrite, 3)
+                Assert.Contains("Received: .00.1C.10.12.00.00.00.0E.30.00.11.22.33.44.55.66.77.88.99.AA.BB.CC.00.04.41.42.43.44", w.txtAnzeige.Text)
+            End Sub)
+    End Sub
+End Class
