@@ -229,4 +229,167 @@ Public Class FR2Tests
                 Assert.Contains("Received: .00.1C.10.12.00.00.00.0E.30.00.11.22.33.44.55.66.77.88.99.AA.BB.CC.00.04.41.42.43.44", w.txtAnzeige.Text)
             End Sub)
     End Sub
+
+    ''' <summary>Ticks the write box and clicks, then the read box alone and clicks; returns the data read back.</summary>
+    Private Shared Function WriteRead(ByVal w As DynamicFormF190_FR2, ByVal send As Button, ByVal write As ButtonBase, ByVal read As ButtonBase) As String
+        SetChecked(write, True) : SetChecked(read, False)
+        Click(w, send)
+        Assert.Equal("00", w.txtRcvHStatus.Text)
+        SetChecked(write, False) : SetChecked(read, True)
+        Click(w, send)
+        Return w.txtRcvHData.Text
+    End Function
+
+    Private Shared Sub SetChecked(ByVal b As ButtonBase, ByVal value As Boolean)
+        If TypeOf b Is CheckBox Then CType(b, CheckBox).Checked = value Else CType(b, RadioButton).Checked = value
+    End Sub
+
+    <Fact>
+    Public Sub Job7_reader_parameters_1_are_written_and_read_back()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage4
+                w.optPolar.Checked = True
+                w.cmbPolar.Text = "V - Linear Vertical"
+                Assert.Equal(".00.01.56", WriteRead(w, w.cmdAntenna1, w.chkCPolar, w.chkRPolar))
+                w.optPolar.Checked = False
+                w.optTA.Checked = True
+                w.nudTA.Value = 5
+                Assert.Equal(".00.01.05", WriteRead(w, w.cmdAntenna1, w.chkSTA, w.chkRTA))
+                w.optE5.Checked = True
+                w.nudSE5.Value = 3
+                Assert.Equal(".00.01.03", WriteRead(w, w.cmdAntenna1, w.chkSE5, w.chkRE5))
+                w.optDRM.Checked = True
+                w.cmbDRM1.Text = "01" : w.cmbDRM2.Text = "02" : w.cmbDRM3.Text = "0A"
+                Assert.Equal(".00.03.01.02.0A", WriteRead(w, w.cmdAntenna1, w.chkSCD, w.chkRCD))
+                w.rbSM.Checked = True
+                w.nudSM.Value = 300
+                Assert.Equal(".00.02.01.2C", WriteRead(w, w.cmdAntenna1, w.chkSSM, w.chkRSM))
+                w.optERP.Checked = True
+                w.chkCTP1.Checked = True : w.chkCTP2.Checked = True
+                w.cmbPTTrans1.Text = "100" : w.cmbPTTrans2.Text = "300"
+                Assert.Equal(".00.04.00.64.01.2C", WriteRead(w, w.cmdAntenna1, w.chkCPower, w.chkRPower))
+                w.rbMF.Checked = True
+                Click(w, w.cmdAntenna1)
+                Assert.Equal("10", w.txtRcVMF1.Text)
+                Assert.Equal("10", w.txtRcVMF4.Text)
+                w.rbRC.Checked = True
+                w.cmbRC.Text = "USA"
+                Dim usa As String = WriteRead(w, w.cmdAntenna1, w.chkWRC, w.chkRRC)
+                w.cmbRC.Text = "Europe"
+                Assert.NotEqual(usa, WriteRead(w, w.cmdAntenna1, w.chkWRC, w.chkRRC))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job8_reader_parameters_2_are_written_and_read_back()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage7
+                w.rbSetfilter.Checked = True
+                w.cmbFilterNo.Text = "01"
+                w.cmbBank.Text = "UII/EPC"
+                w.txtMaskdata.Text = "99.99"
+                Click(w, w.cmdFilterNumb)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.rbFilterlist.Checked = True
+                Click(w, w.cmdFilterNumb, 6)
+                Assert.Contains("99.99", w.txtFL1.Text)
+                Assert.Equal("", w.txtFL2.Text)
+                w.rbFiltermode.Checked = True
+                w.rbfiltermodeON.Checked = True
+                Click(w, w.cmdFilterNumb)
+                w.tc1.SelectedTab = w.TabPage3
+                w.optSFix.Checked = True
+                Click(w, w.cmdReadWrite)
+                Assert.Equal(".30.30.30.30", w.txtRcvHData.Text)
+                w.tc1.SelectedTab = w.TabPage7
+                w.rbfiltermodeOFF.Checked = True
+                Click(w, w.cmdFilterNumb)
+                w.tc1.SelectedTab = w.TabPage3
+                Click(w, w.cmdReadWrite, 3)
+                Assert.Equal(1, w.lvEPC.Items.Count)
+                w.tc1.SelectedTab = w.TabPage7
+                w.rbPM.Checked = True
+                w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+                Assert.Equal(".00.01.53", WriteRead(w, w.cmdFilterNumb, w.chkWrPrtc, w.chkRdPrtc))
+                w.cmbProtocolModeSelect.Text = "4D - Multiframe"
+                Assert.Equal(".00.01.4D", WriteRead(w, w.cmdFilterNumb, w.chkWrPrtc, w.chkRdPrtc))
+                w.rbIF.Checked = True
+                w.cmbIF.Text = "01 - on"
+                Assert.Equal(".00.01.01", WriteRead(w, w.cmdFilterNumb, w.rbWrIF, w.rbRdIF))
+                w.optAC.Checked = True
+                w.bnWAC.Checked = True
+                w.cmbAC.Text = "0 - off"
+                Assert.Equal(".00.01.00", WriteRead(w, w.cmdFilterNumb, w.bnWAC, w.bnRAC))
+                w.bnWAC.Checked = True
+                Assert.True(w.cmbAC.Enabled)
+                w.cmbAC.Text = "1 - on"
+                Assert.Equal(".00.01.01", WriteRead(w, w.cmdFilterNumb, w.bnWAC, w.bnRAC))
+                w.rbOM.Checked = True
+                w.cmbOMOut.Text = "1"
+                w.cmbOM.Text = "01 - Mode 1"
+                Click(w, w.cmdFilterNumb)
+                Assert.Equal("B7", w.txtRcvHCmd.Text)
+                Assert.Equal("00", w.txtRcvHStatus.Text)
+                w.rbNC.Checked = True
+                w.nudNC.Value = 2
+                Assert.Equal(".00.01.02", WriteRead(w, w.cmdFilterNumb, w.rbNCWrite, w.rbNCRead))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job9_read_all_parameters_fills_every_box()
+        Run(Sub(w, r)
+                Click(w, w.cmdReadAllParam, 24)
+                Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
+                             {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
+                              w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+            End Sub)
+    End Sub
+
+    ''' <summary>Writes tries allowed on Parameter -1-, or reads it when n is 0; returns the data shown.</summary>
+    Private Shared Function Tries(ByVal w As DynamicFormF190_FR2, ByVal n As Integer) As String
+        w.tc1.SelectedTab = w.TabPage4
+        w.optTA.Checked = True
+        If n > 0 Then w.nudTA.Value = n
+        w.chkSTA.Checked = n > 0
+        w.chkRTA.Checked = n = 0
+        Click(w, w.cmdAntenna1)
+        w.tc1.SelectedTab = w.TabPage1
+        Return w.txtRcvHData.Text
+    End Function
+
+    Private Shared Function Export(ByVal w As DynamicFormF190_FR2) As String
+        Dim file As String = TempFile(".xls")
+        GiveFile(file)
+        Click(w, w.cmdwconf, 32)
+        WaitUntil(Function() IO.File.Exists(file))
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub Job10_export_writes_the_configuration_to_xls()
+        Run(Sub(w, r)
+                Tries(w, 9)
+                Dim file As String = Export(w)
+                Dim sheet As Object = CreateObject("Excel.Application").Workbooks.Open(file).Worksheets(1)
+                Assert.Equal("tries-allowed -TA:", sheet.Range("A4").Value)
+                Assert.Equal({".00.C8", ".09", ".4D", ".6E.6E.6E.6E"}, {sheet.Range("B3").Value, sheet.Range("B4").Value, sheet.Range("B9").Value, sheet.Range("B20").Value})
+                IO.File.Delete(file)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job11_import_writes_the_configuration_back()
+        Run(Sub(w, r)
+                Tries(w, 9)
+                Dim file As String = Export(w)
+                Tries(w, 4)
+                GiveFile(file)
+                Answer(DialogResult.OK)
+                Click(w, w.cmdimconf, 22)
+                Assert.Contains("Make sure that the correct IDENTControl channel", Messages.Single())
+                Assert.Equal(".00.01.09", Tries(w, 0))
+                IO.File.Delete(file)
+            End Sub)
+    End Sub
 End Class
