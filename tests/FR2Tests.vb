@@ -392,4 +392,163 @@ Public Class FR2Tests
                 IO.File.Delete(file)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Job12_RSSI_chart_plots_the_selected_tag()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage3
+                w.optSFix.Checked = True
+                Click(w, w.cmdReadWrite, 3)
+                w.lvEPC.Items(0).Selected = True
+                Answer(DialogResult.OK)
+                Click(w, w.cmdRSSI, 10)
+                Assert.Same(w.TabPage5, w.tc1.SelectedTab)
+                w.cmdRSSIstart.PerformClick()
+                Dim points As List(Of Double) = w.Chart1.Series("RSSI-Value").Points.GetType().GetField("Values", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(w.Chart1.Series("RSSI-Value").Points)
+                WaitUntil(Function() points.Contains(58))
+                w.cmdRSSIstop.PerformClick()
+                Assert.Equal("Process stopped", w.txtResult.Text)
+                Assert.Equal(CStr(points.Count), w.txtCycle.Text)
+                Dim file As String = TempFile("")
+                GiveFile(file)
+                w.cmdSaveChart.PerformClick()
+                Dim saved As String() = IO.Directory.GetFiles(IO.Path.GetDirectoryName(file), IO.Path.GetFileName(file) & "_*.jpg")
+                Assert.True(New IO.FileInfo(saved.Single()).Length > 0)
+                IO.File.Delete(saved(0))
+                w.cmdClearChart.PerformClick()
+                Assert.Empty(points)
+                Assert.False(w.Chart1.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job13_data_logging_logs_in_shows_saves_and_auto_logs_the_head_log()
+        Run(Sub(w, r)
+                w.cmbIP.Text = r.WebHost
+                w.tc1.SelectedTab = w.TabPage6
+                w.txtUserLogging.Text = "admin"
+                w.txtPWLogging.Text = "wrong"
+                w.cmdLogin.PerformClick()
+                Assert.Contains("Invalid username or password", Messages.Single())
+                Assert.False(w.ListBox3.Enabled)
+                w.txtPWLogging.Text = "admin"
+                Answer(DialogResult.OK)
+                w.cmdLogin.PerformClick()
+                Assert.Equal("Login successful!", Messages.Single())
+                w.cmdRefreshDataLog.PerformClick()
+                Assert.Contains(w.ListBox3.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("RX 00 0A BE 02 00 55 51 56"))
+                Dim file As String = TempFile(".txt")
+                GiveFile(file)
+                w.cmdSaveLog.PerformClick()
+                Assert.Contains("RX 00 0A BE 02 00 55 51 56", IO.File.ReadAllText(file))
+                IO.File.Delete(file)
+                Dim desktop As String = TempFile("")
+                IO.Directory.CreateDirectory(desktop)
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desktop)
+                w.chkAutoLog.Checked = True
+                w.txtRefresh.Text = "300"
+                w.cmdAutoRefresh.PerformClick()
+                Assert.Equal("Refreshing...", w.cmdAutoRefresh.Text)
+                w.tc1.SelectedTab = w.TabPage1
+                w.txtManual.Text = ".00.04.02.04"
+                Click(w, w.cmdManual)
+                Dim autolog As String = IO.Path.Combine(desktop, "Autolog.txt")
+                WaitUntil(Function() IO.File.Exists(autolog) AndAlso IO.File.ReadAllText(autolog).Contains("RX 00 04 02 04"))
+                w.tc1.SelectedTab = w.TabPage6
+                w.cmdAutoRefresh.PerformClick()
+                Assert.Equal("Auto Refresh", w.cmdAutoRefresh.Text)
+                Assert.False(w.tmrDataLogging.Enabled)
+                IO.Directory.Delete(desktop, True)
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", Nothing)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job14_check_version_shows_the_heads_from_the_web_page()
+        Run(Sub(w, r)
+                w.cmbIP.Text = r.WebHost
+                w.bnConnectedDev.PerformClick()
+                Assert.StartsWith("RFID head stand-in Version 1.00", w.txtVers.Text)
+                Assert.Equal("Channel 1 UHF read/write head#1001", w.txtChn1.Text)
+                Assert.Equal(Drawing.Color.Green, w.txtChn4.BackColor)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job15_init_tags_and_copy_data_from_head_1_to_head_2()
+        Run(Sub(w, r)
+                w.tc1.SelectedTab = w.TabPage3
+                w.optWords.Checked = True
+                w.cmbReadWrite.Text = "single write words"
+                w.chkWHex.Checked = True
+                w.txtWordAddr.Text = "0"
+                w.txtWData.Text = "41.42.43.44"
+                Click(w, w.cmdReadWrite)
+                w.tc1.SelectedTab = w.TabPage7
+                w.cmbChannel.Text = "2"
+                w.rbPM.Checked = True
+                w.chkWrPrtc.Checked = True
+                w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+                Click(w, w.cmdFilterNumb)
+                w.cmbChannel.Text = "1"
+                w.tc1.SelectedTab = w.TabPage8
+                w.txtTag1.Text = "80"
+                w.txtTag2.Text = "80"
+                Click(w, w.cmdInitTags, 4)
+                Assert.Equal({"04", "04", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHChannel.Text, w.txtRcvHStatus.Text})
+                w.txtWordAdd.Text = "00"
+                w.txtNmbrWords.Text = "1"
+                Click(w, w.cmdCopyData, 6)
+                Assert.Equal(".41.42.43.44", w.txtCopy2.Text)
+                Assert.Equal("Copy process successful", w.txtSuccessCopy.Text)
+            End Sub, True)
+    End Sub
+
+    <Fact>
+    Public Sub Job16_check_lobe_shows_a_tag_in_the_field()
+        Run(Sub(w, r)
+                w.cmdLobe.PerformClick()
+                Dim lobe As frmLobe = Application.OpenForms.OfType(Of frmLobe)().Single()
+                WaitUntil(Function() w.txtAnzeige.Text.Contains("Received: .00.14.71.02.00.00.30.00.11.22"))
+                Pump(50)
+                Assert.Equal(Drawing.Color.LimeGreen, lobe.Panel1.BackColor)
+                Dim n As Integer = Received(w)
+                lobe.Close()
+                WaitUntil(Function() Received(w) = n + 2)
+                Assert.Equal("02", w.txtRcvHCmd.Text)
+            End Sub, True)
+    End Sub
+
+    Private Shared Sub ClickLink(ByVal l As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l, {New LinkLabelLinkClickedEventArgs(l.Links(0))})
+        Pump(50)
+    End Sub
+
+    <Fact>
+    Public Sub Job18_help_links_open_their_dialogs_and_tooltips_switch()
+        Run(Sub(w, r)
+                Dim boxes As LinkLabel() = {w.lnkTAllowed, w.lnkEnhanced5, w.lnkPTransmit, w.lnkHelp, w.lnkDisplayNT, w.lnkPM, w.lnkIF, w.lnkMemoryBnk, w.lnkAntennaPol, w.lnkqVal, w.lnkRC, w.lnkOM}
+                For Each l In boxes
+                    ClickLink(l)
+                Next
+                Assert.Equal(boxes.Length, Messages.Count)
+                Assert.StartsWith("Sets the permitted number", Messages(0))
+                Assert.StartsWith("Tun on/off voltage", Messages(11))
+                ClickLink(w.lnkCommand)
+                ClickLink(w.lnkStatus)
+                ClickLink(w.lnkDSend)
+                Dim cmd As frmCommand = Application.OpenForms.OfType(Of frmCommand)().Single()
+                Dim stat As frmStatus = Application.OpenForms.OfType(Of frmStatus)().Single()
+                Dim value As frmValue = Application.OpenForms.OfType(Of frmValue)().Single()
+                Assert.Equal("single read fixcode", cmd.dgvCommand.Rows(0).Cells(2).Value)
+                Assert.True(stat.dgvStatus.Rows.Count > 10)
+                Assert.Contains(".00.04.02.02 - quit command", CStr(value.dgvInfo.Rows(0).Cells(1).Value))
+                cmd.Close() : stat.Close() : value.Close()
+                w.chkTooltips.Checked = False
+                Assert.False(w.tipOne.Active)
+                w.chkTooltips.Checked = True
+                Assert.True(w.tipOne.Active)
+                Assert.Equal("Enter used tag-type in front of Head1.", w.tipOne.GetToolTip(w.txtTag1))
+            End Sub)
+    End Sub
 End Class
