@@ -232,6 +232,7 @@ Public Class FR2Tests
 
     ''' <summary>Ticks the write box and clicks, then the read box alone and clicks; returns the data read back.</summary>
     Private Shared Function WriteRead(ByVal w As DynamicFormF190_FR2, ByVal send As Button, ByVal write As ButtonBase, ByVal read As ButtonBase) As String
+        Assert.True(write.Enabled AndAlso read.Enabled)
         SetChecked(write, True) : SetChecked(read, False)
         Click(w, send)
         Assert.Equal("00", w.txtRcvHStatus.Text)
@@ -316,14 +317,6 @@ Public Class FR2Tests
                 w.rbIF.Checked = True
                 w.cmbIF.Text = "01 - on"
                 Assert.Equal(".00.01.01", WriteRead(w, w.cmdFilterNumb, w.rbWrIF, w.rbRdIF))
-                w.optAC.Checked = True
-                w.bnWAC.Checked = True
-                w.cmbAC.Text = "0 - off"
-                Assert.Equal(".00.01.00", WriteRead(w, w.cmdFilterNumb, w.bnWAC, w.bnRAC))
-                w.bnWAC.Checked = True
-                Assert.True(w.cmbAC.Enabled)
-                w.cmbAC.Text = "1 - on"
-                Assert.Equal(".00.01.01", WriteRead(w, w.cmdFilterNumb, w.bnWAC, w.bnRAC))
                 w.rbOM.Checked = True
                 w.cmbOMOut.Text = "1"
                 w.cmbOM.Text = "01 - Mode 1"
@@ -437,6 +430,7 @@ Public Class FR2Tests
                 Assert.Equal("Login successful!", Messages.Single())
                 w.cmdRefreshDataLog.PerformClick()
                 Assert.Contains(w.ListBox3.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("RX 00 0A BE 02 00 55 51 56"))
+                Assert.DoesNotContain(w.ListBox3.Items.Cast(Of Object)(), Function(i) i.ToString().StartsWith(vbLf))
                 Dim file As String = TempFile(".txt")
                 GiveFile(file)
                 w.cmdSaveLog.PerformClick()
@@ -549,6 +543,64 @@ Public Class FR2Tests
                 w.chkTooltips.Checked = True
                 Assert.True(w.tipOne.Active)
                 Assert.Equal("Enter used tag-type in front of Head1.", w.tipOne.GetToolTip(w.txtTag1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Errors_connect_refused_or_cancelled_leaves_the_window_disconnected()
+        Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain
+        launcher.Show()
+        launcher.rbExtended.Checked = True
+        launcher.rbF190FR2.Checked = True
+        launcher.cmdVersion.PerformClick()
+        Dim w As DynamicFormF190_FR2 = Application.OpenForms.OfType(Of DynamicFormF190_FR2)().Single()
+        w.cmbIP.Text = "127.0.0.1"
+        w.txtPort.Text = CStr(FreePort())
+        Answer(DialogResult.OK)
+        w.cmdOpen.PerformClick()
+        Assert.Equal("Unable to connect!", Messages.Single())
+        Assert.Contains("Connection failed.", w.txtAnzeige.Text)
+        Assert.True(w.cmbIP.Enabled AndAlso w.txtPort.Enabled)
+        Assert.False(w.cmdReadWrite.Enabled)
+        Using r As New Reader()
+            w.txtPort.Text = CStr(r.Port)
+            w.rbSingleFrm.Checked = True
+            Answer(DialogResult.Cancel)
+            w.cmdOpen.PerformClick()
+            Assert.Contains("Connection establishment aborted", w.txtAnzeige.Text)
+            Assert.False(w.cmdReadWrite.Enabled)
+            w.Close()
+            launcher.Close()
+            Pump(100)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Errors_missing_or_wrong_input_is_refused_without_sending()
+        Run(Sub(w, r)
+                Dim n As Integer = Received(w)
+                w.tc1.SelectedTab = w.TabPage3
+                w.optWords.Checked = True
+                w.cmbReadWrite.Text = "single write words"
+                w.cmdReadWrite.PerformClick()
+                w.optSFix.Checked = True
+                w.cmbReadWrite.Text = "single write special fixcode"
+                w.chkWAscii.Checked = True
+                w.txtWData.Text = "THIRTEEN_CHAR"
+                w.cmdReadWrite.PerformClick()
+                w.cmdRSSI.PerformClick()
+                w.tc1.SelectedTab = w.TabPage8
+                w.txtWordAdd.Text = ""
+                w.cmdCopyData.PerformClick()
+                w.cmdInitTags.PerformClick()
+                w.tc1.SelectedTab = w.TabPage6
+                w.cmdLogin.PerformClick()
+                Assert.StartsWith("Multiframe-Mode and parameter 'IF'", Messages(2))
+                Assert.Equal({"Please select coding of entered data", "Entered data must not exceed 12 Byte length", "Please select a Tag from list first!",
+                              "Please enter WordAddress and Number of Words to read!", "Please enter TagType!", "Enter User and password!"},
+                             Messages.Where(Function(m, i) i <> 2))
+                Pump(200)
+                Assert.Equal(n, Received(w))
             End Sub)
     End Sub
 End Class

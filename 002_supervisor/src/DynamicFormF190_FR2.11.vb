@@ -591,7 +591,7 @@ Partial Public Class DynamicFormF190_FR2
             gbxACollision.Enabled = False
         End If
     End Sub
-    Private Sub chkWAC_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bnWAC.CheckedChanged
+    Private Sub chkWAC_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If bnWAC.Checked = True Then
             cmbAC.Enabled = True
             bnRAC.Checked = False

@@ -515,7 +515,8 @@ Module Reader
         Return sb.ToString()
     End Function
 
-    ' The last cmdLogLineNum (default 200) telegrams received, one per line.
+    ' The last cmdLogLineNum (default 200) telegrams received, one per line, indented: the windows' pattern
+    ' (\s..[0-9].+) then starts at the indent, not at the line break, which a list box would show as a blank line.
     Function LogPage(ByVal body As String) As String
         Dim count As Integer = 200
         For Each kv In body.Split("&"c)
@@ -525,7 +526,7 @@ Module Reader
         sb.AppendLine("<html><head><title>System log</title></head><body><p>Show logged lines</p><pre>")
         SyncLock Lock
             For Each l In LogLines.Skip(Math.Max(0, LogLines.Count - count))
-                sb.AppendLine(l)
+                sb.AppendLine("   " & l)
             Next
         End SyncLock
         sb.AppendLine("</pre></body></html>")
