@@ -542,4 +542,77 @@ Public Class EUTests
         Assert.Equal({".11.22.33.44", ".11.22.33.44", "Copy process successful"}, {w.txtCopy1.Text, w.txtCopy2.Text, w.txtSuccessCopy.Text})
         Assert.Equal(Drawing.Color.Green, w.txtSuccessCopy.BackColor)
     End Sub
+
+    ''' <summary>Scan on the Erstbeschriftung tab on this channel; returns what the status box says.</summary>
+    Private Function Scan(ByVal channel As String, ByVal replies As Integer) As String
+        w.cmbChannel.Text = channel
+        Click(w.TabPage9, w.bnScanTags, replies)
+        Return w.txtStatusContainer.Text
+    End Function
+
+    ''' <summary>Labels the one carrier on channel 1 and waits for the read-back.</summary>
+    Private Sub Label(ByVal code As String, ByVal number As String, ByVal dummy As String)
+        Assert.Equal("Ein Datenträger im Feld", Scan("1", 3))
+        w.cmbContainerCode.Text = code
+        w.mtbContainerNo.Text = number
+        w.mtbDummyNo.Text = dummy
+        Click(w.TabPage9, w.bnLabeling, 5)
+        Assert.Equal("OK", w.txtStatusContainer.Text)
+    End Sub
+
+    ' 17
+    <Fact>
+    Public Sub Labeling_scans_the_field_writes_the_code_and_appends_the_record()
+        Connect()
+        w.tc1.SelectedTab = w.TabPage9
+        Dim txt As String = PickFile("labels.txt")
+        w.chkCreatetxt.Checked = True
+        Assert.Equal("Text-File erfolgreich erstellt", w.txtStatusContainer.Text)
+        Assert.Equal("Kein Datenträger im Feld", Scan("0", 2))
+        Assert.Equal("Zu viele Datenträger im Feld", Scan("3", 4))
+        Assert.False(w.bnLabeling.Enabled)
+        Label("FKB9LA", "300", "0042")
+        Dim record As String = IO.File.ReadAllText(txt)
+        Assert.Contains("Geschrieben (EPC):" & vbTab & "300FKB9LA42" & vbNewLine, record)
+        Assert.Contains("Gelesen (EPC):" & vbTab & vbTab & "300FKB9LA42" & vbNewLine, record)
+        Assert.Contains("Gelesen (TID):" & vbTab & vbTab & "E2.80.11.05.20.00.00.00.00.00.00.01" & vbNewLine, record)
+        Dim xls As String = PickFile("labels.xls")
+        w.chkCreateXLS.Checked = True
+        Assert.Equal("Excel-File erfolgreich erstellt", w.txtStatusContainer.Text)
+        Label("HKB9LI", "007", "0001")
+        Dim sheet As Object = CreateObject("Excel.Application").Workbooks.Open(xls).Worksheets(1)
+        Assert.Equal({"7HKB9LI1", "7HKB9LI1", "E2.80.11.05.20.00.00.00.00.00.00.01"},
+                     {sheet.Range("A4").Value, sheet.Range("B4").Value, sheet.Range("C4").Value})
+    End Sub
+
+    ''' <summary>Clicks a link label as a user does.</summary>
+    Private Sub Follow(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", flags).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+        Pump(50)
+    End Sub
+
+    ' 18
+    <Fact>
+    Public Sub Help_links_open_their_dialogs_and_boxes_and_tooltips_switch()
+        For Each dialog In {New KeyValuePair(Of LinkLabel, Type)(w.lnkCommand, GetType(frmCommand)), New KeyValuePair(Of LinkLabel, Type)(w.lnkStatus, GetType(frmStatus)),
+                            New KeyValuePair(Of LinkLabel, Type)(w.lnkDSend, GetType(frmValue)), New KeyValuePair(Of LinkLabel, Type)(w.lnkDRMChannel, GetType(frmDRM)),
+                            New KeyValuePair(Of LinkLabel, Type)(w.lnkDRM, GetType(frmChannel))}
+            Follow(dialog.Key)
+            Dim shown As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is dialog.Value)
+            Assert.True(shown.Visible)
+            shown.Close()
+        Next
+        Dim boxes() As LinkLabel = {w.lnkTAllowed, w.lnkEnhanced5, w.lnkPTransmit, w.lnkHelp, w.lnkDisplayNT, w.lnkPM, w.lnkIF, w.lnkMemoryBnk, w.lnkAntennaPol, w.lnkqVal, w.lnkRC, w.lnkOM}
+        For Each l In boxes
+            Follow(l)
+        Next
+        Assert.Equal(boxes.Length, Messages.Count)
+        Assert.StartsWith("Sets the permitted number of write or read attempts", Messages(0))
+        Assert.StartsWith("Select bank for Read/Write access", Messages(7))
+        Assert.Contains("02 = Output signal inverted to Mode 1", Messages(11))
+        w.chkTooltips.Checked = False
+        Assert.False(w.tipOne.Active)
+        w.chkTooltips.Checked = True
+        Assert.True(w.tipOne.Active)
+    End Sub
 End Class

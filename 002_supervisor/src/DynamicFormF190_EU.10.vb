@@ -261,16 +261,16 @@ Partial Public Class DynamicFormF190_EU
                 MyRcvString = txtRcvHData.Text
                 bLabeling = False
                 bCreateFiles = True
-                ' This branch reads parts 12 to 22, so it needs at least 23 parts. bLabeling is
+                ' This branch reads parts 11 to 22, so it needs at least 23 parts. bLabeling is
                 ' already cleared above, so a shorter reply ends labeling with OK shown and no
                 ' file written.
-                rcv_sting = HexToDec(rcvstring(12))
+                rcv_sting = HexToDec(rcvstring(11) + rcvstring(12)) 'container number, written as 2 bytes
                 ASCII_StringRcv = rcv_sting & ""
 
                 For count = 13 To 20
                     If rcvstring(count) <> "00" Then
                         ' Parts 13 to 20 become characters, skipping 00 parts, e.g. 41 42 00 gives
-                        ' AB. Part 12 before them and parts 21 and 22 after them are added as
+                        ' AB. Parts 11-12 before them and parts 21 and 22 after them are added as
                         ' numbers.
                         var_ASCII = Convert.ToChar(Convert.ToUInt32(rcvstring(count), 16))
                         ASCII_StringRcv = ASCII_StringRcv & "" & var_ASCII
