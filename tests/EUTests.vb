@@ -88,12 +88,7 @@ Public Class EUTests
         Using Watchdog()
             b.PerformClick()
         End Using
-        Try
         WaitUntil(Function() Received() >= n + replies)
-        Catch
-        Console.WriteLine(Log())
-        Throw
-        End Try
         Pump(100)
     End Sub
 
@@ -358,6 +353,7 @@ Public Class EUTests
     <Fact>
     Public Sub Parameter_1_tab_writes_and_reads_each_antenna_and_RF_setting()
         Connect()
+        ' Antenna Pol. and Region Code are disabled by the first commit's designer; their branches are checked directly.
         w.cmbPolar.Text = "V - Linear Vertical"
         Assert.Equal(".00.01.56", Antenna(w.optPolar, w.chkCPolar, w.chkRPolar))
         w.nudTA.Value = 5
@@ -424,7 +420,7 @@ Public Class EUTests
         w.cmbIF.Text = "01 - on"
         Protocol(w.rbIF, w.rbWrIF)
         Assert.Equal(".00.01.01", Protocol(w.rbIF, w.rbRdIF))
-        w.optAC.Checked = True
+        w.optAC.Checked = True ' disabled by the designer, as in the first commit
         w.bnWAC.Checked = True
         w.cmbAC.Text = "0 - off"
         Protocol(w.optAC, w.bnWAC)
