@@ -539,4 +539,49 @@ Public Class FR1Tests
         Assert.Empty(points)
         Assert.False(w.Chart1.Visible)
     End Sub
+
+    ' 22
+    <Fact>
+    Public Sub Check_version_shows_the_version_and_the_connected_heads()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        Run(w.bnConnectedDev)
+        Assert.Equal("RFID head stand-in Version 1.00  stand-in", w.txtVers.Text)
+        Assert.Equal("Channel 2 UHF read/write head#1002", w.txtChn2.Text)
+        Assert.Equal(Drawing.Color.Green, w.txtChn4.BackColor)
+    End Sub
+
+    ' 24
+    <Fact>
+    Public Sub Data_logging_shows_saves_and_auto_logs_the_heads_log()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        w.tc1.SelectedTab = w.TabPage6
+        w.txtUserLogging.Text = "admin"
+        w.txtPWLogging.Text = "wrong"
+        w.cmdLogin.PerformClick()
+        Assert.Equal({"Server not responding\n Invalid username or password"}, Messages)
+        Assert.False(w.ListBox3.Enabled)
+        w.txtPWLogging.Text = "admin"
+        w.cmdLogin.PerformClick()
+        Assert.Equal("Login successful!", Messages.Last())
+        Dim lines = Function() w.ListBox3.Items.Cast(Of Object)().Select(Function(l) l.ToString()).ToList()
+        w.cmdRefreshDataLog.PerformClick()
+        Dim read As String = lines().Single(Function(l) l.Contains(" RX 00 0A BE 02 00 55 4D 42 00 00"))
+        Assert.Matches("^\d{4}/", read)
+        PickFile("log.txt")
+        w.cmdSaveLog.PerformClick()
+        Assert.Contains(read, IO.File.ReadAllText(dialogFile))
+        w.cmdRefreshDataLog.PerformClick()
+        Assert.Empty(lines())
+        Click(w.TabPage3, w.cmdQuit)
+        Dim autolog As String = IO.Path.Combine(IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)).FullName, "Autolog.txt")
+        w.tc1.SelectedTab = w.TabPage6
+        w.chkAutoLog.Checked = True
+        w.cmdAutoRefresh.PerformClick()
+        WaitUntil(Function() lines().Any(Function(l) l.Contains(" RX 00 04 02 02")), 8)
+        w.cmdAutoRefresh.PerformClick()
+        Assert.Equal("Auto Refresh", w.cmdAutoRefresh.Text)
+        Assert.Contains(vbLf & lines().Single(Function(l) l.Contains(" RX 00 04 02 02")) & vbNewLine, IO.File.ReadAllText(autolog))
+    End Sub
 End Class

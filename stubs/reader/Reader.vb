@@ -426,7 +426,7 @@ Module Reader
     End Function
 
     Sub AddLog(ByVal text As String)
-        LogLines.Add(DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss.fff", CultureInfo.InvariantCulture) & " " & text)
+        LogLines.Add(DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss.fff", CultureInfo.InvariantCulture) & " " & text)
         If LogLines.Count > 1000 Then LogLines.RemoveAt(0)
     End Sub
 #End Region
