@@ -584,4 +584,31 @@ Public Class FR1Tests
         Assert.Equal("Auto Refresh", w.cmdAutoRefresh.Text)
         Assert.Contains(vbLf & lines().Single(Function(l) l.Contains(" RX 00 04 02 02")) & vbNewLine, IO.File.ReadAllText(autolog))
     End Sub
+
+    ' 25
+    <Fact>
+    Public Sub Copy_data_copies_words_from_head_1_to_head_2()
+        w.rbSingleFrm.Checked = True
+        w.cmbChannel.Text = "2"
+        Connect()
+        w.cmbChannel.Text = "1"
+        w.chkWrPrtc.Checked = True
+        w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+        Parameter2(w.rbPM)
+        Words("single write words", False, "12")
+        w.chkWHex.Checked = True
+        w.txtWData.Text = "A1.B2.C3.D4"
+        Click(w.TabPage3, w.cmdReadWrite)
+        w.tc1.SelectedTab = w.TabPage8
+        w.txtTag1.Text = "80"
+        w.txtTag2.Text = "81"
+        Click(w.TabPage8, w.bnInitTags, 4)
+        Assert.Contains("Sending: .00.06.04.04.38.31", Log())
+        w.txtNmbrWords.Text = "1"
+        w.txtWordAdd.Text = "12"
+        Run(w.bnCopyData)
+        Assert.Equal(".A1.B2.C3.D4", w.txtCopy1.Text)
+        Assert.Equal(w.txtCopy1.Text, w.txtCopy2.Text)
+        Assert.Equal("Copy process successful", w.txtSuccessCopy.Text)
+    End Sub
 End Class

@@ -222,7 +222,7 @@ Partial Public Class DynamicFormF190_FR1
             ' Clearing Copy here keeps it True only during the first read. Copy2 is likewise True
             ' only around the read of tag 2.
             Copy = False
-            telegramm = single_write_words_copy("2", txtNmbrWords.Text, txtWordAdd.Text, txtCopy1.Text)
+            telegramm = single_write_words_copy("2", txtNmbrWords.Text, Mid(get_Dec2Hex2(txtWordAdd.Text), 2), txtCopy1.Text)
             If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
             ElseIf telegramm.success = sendstatus.failed Then
