@@ -611,4 +611,43 @@ Public Class FR1Tests
         Assert.Equal(w.txtCopy1.Text, w.txtCopy2.Text)
         Assert.Equal("Copy process successful", w.txtSuccessCopy.Text)
     End Sub
+
+    Private Sub ClickLink(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", flags).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+        Pump(100)
+    End Sub
+
+    ' 26
+    <Fact>
+    Public Sub Help_links_open_their_info_windows_and_boxes()
+        Dim dialogs As New Dictionary(Of LinkLabel, Type) From {{w.lnkStatus, GetType(frmStatus)}, {w.lnkCommand, GetType(frmCommand)},
+            {w.lnkDSend, GetType(frmValue)}, {w.lnkDRMChannel, GetType(frmDRM)}, {w.lnkDRM, GetType(frmChannel)}}
+        For Each d In dialogs
+            ClickLink(d.Key)
+            Assert.True(Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is d.Value).Visible)
+        Next
+        For Each l In {w.lnkTAllowed, w.lnkEnhanced5, w.lnkHelp, w.lnkDisplayNT, w.lnkPM, w.lnkIF, w.lnkMemoryBnk, w.lnkAntennaPol, w.lnkqVal, w.lnkRC, w.lnkOM, w.lnkPTransmit}
+            ClickLink(l)
+        Next
+        Assert.Equal(12, Messages.Count)
+        Assert.StartsWith("Sets the transmitting power in mWerp", Messages.Last())
+    End Sub
+
+    ' 27
+    <Fact>
+    Public Sub Tooltips_switch_and_the_status_bar_shows_program_time_IP_and_connection()
+        Assert.Equal("The command running on this channel is interrupted.", w.tipOne.GetToolTip(w.cmdQuit))
+        w.chkTooltips.Checked = False
+        Assert.False(w.tipOne.Active)
+        w.chkTooltips.Checked = True
+        Assert.True(w.tipOne.Active)
+        Assert.Equal("RFID Supervisor 1.8.1", w.tsslblProgram.Text)
+        Assert.True(Net.IPAddress.TryParse(w.tsslblIP.Text, Nothing))
+        Assert.Equal("Connected: NO", w.tsslblStatus.Text)
+        Connect()
+        Assert.Equal(Drawing.Color.Green, w.tsslblStatus.BackColor)
+        Dim shown As String = w.tsslblDate.Text
+        WaitUntil(Function() w.tsslblDate.Text <> shown, 3)
+        Assert.InRange(Date.Parse(w.tsslblDate.Text), Date.Now.AddSeconds(-5), Date.Now)
+    End Sub
 End Class

@@ -333,7 +333,7 @@ Partial Public Class DynamicFormF190_FR1
         frmValue.Show()
     End Sub
 
-    Private Sub lnkPTransmit_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lnkPTransmit_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPTransmit.LinkClicked
         MessageBox.Show("Sets the transmitting power in mWerp or reads out the set transmitting power." & vbNewLine & "Possible values:" & vbNewLine & "Europe/India/Russia/Singapore/Vietnam: 20 - 200 mW" & vbNewLine & "China: 30 - 300 mW" & vbNewLine & "USA: 50 - 500 mW", "Power Transmit", MessageBoxButtons.OK)
     End Sub
 
