@@ -39,9 +39,8 @@ Public Class FR1Tests
     End Sub
 
     ''' <summary>Answers the next open or save dialog with this file, as a user would pick it.</summary>
-    Private Sub PickFile(ByVal name As String, Optional ByVal existing As Boolean = False)
+    Private Sub PickFile(ByVal name As String)
         dialogFile = IO.Path.Combine(dir, name)
-        If Not existing Then IO.File.Delete(dialogFile)
         fileAnswer.Start()
     End Sub
 
@@ -125,7 +124,6 @@ Public Class FR1Tests
         w.cmdOpen.PerformClick()
         Assert.Contains("Connection establishment aborted", Log())
         Assert.NotEqual("Connected : YES", w.tsslblStatus.Text)
-        RFID.disconnect()
         Answer(DialogResult.OK)
         w.Close()
         Pump(100)
@@ -489,7 +487,7 @@ Public Class FR1Tests
         Answer(DialogResult.Yes)
         Click(w.TabPage1, w.cmdReset)
         Answer(DialogResult.OK)
-        PickFile("saved.xls", True)
+        PickFile("saved.xls")
         Run(w.bnimconf)
         Pump(500)
         Assert.Equal({"Make sure that the correct IDENTControl channel is selected before you continue to load the Import-File!"}, Messages)
