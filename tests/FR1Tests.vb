@@ -39,9 +39,8 @@ Public Class FR1Tests
     End Sub
 
     ''' <summary>Answers the next open or save dialog with this file, as a user would pick it.</summary>
-    Private Sub PickFile(ByVal name As String, Optional ByVal existing As Boolean = False)
+    Private Sub PickFile(ByVal name As String)
         dialogFile = IO.Path.Combine(dir, name)
-        If Not existing Then IO.File.Delete(dialogFile)
         fileAnswer.Start()
     End Sub
 
@@ -125,7 +124,6 @@ Public Class FR1Tests
         w.cmdOpen.PerformClick()
         Assert.Contains("Connection establishment aborted", Log())
         Assert.NotEqual("Connected : YES", w.tsslblStatus.Text)
-        RFID.disconnect()
         Answer(DialogResult.OK)
         w.Close()
         Pump(100)
@@ -489,7 +487,7 @@ Public Class FR1Tests
         Answer(DialogResult.Yes)
         Click(w.TabPage1, w.cmdReset)
         Answer(DialogResult.OK)
-        PickFile("saved.xls", True)
+        PickFile("saved.xls")
         Run(w.bnimconf)
         Pump(500)
         Assert.Equal({"Make sure that the correct IDENTControl channel is selected before you continue to load the Import-File!"}, Messages)
@@ -538,5 +536,116 @@ Public Class FR1Tests
         w.cmdClearChart.PerformClick()
         Assert.Empty(points)
         Assert.False(w.Chart1.Visible)
+    End Sub
+
+    ' 22
+    <Fact>
+    Public Sub Check_version_shows_the_version_and_the_connected_heads()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        Run(w.bnConnectedDev)
+        Assert.Equal("RFID head stand-in Version 1.00  stand-in", w.txtVers.Text)
+        Assert.Equal("Channel 2 UHF read/write head#1002", w.txtChn2.Text)
+        Assert.Equal(Drawing.Color.Green, w.txtChn4.BackColor)
+    End Sub
+
+    ' 24
+    <Fact>
+    Public Sub Data_logging_shows_saves_and_auto_logs_the_heads_log()
+        Connect()
+        w.cmbIP.Text = rd.WebHost
+        w.tc1.SelectedTab = w.TabPage6
+        w.txtUserLogging.Text = "admin"
+        w.txtPWLogging.Text = "wrong"
+        w.cmdLogin.PerformClick()
+        Assert.Equal({"Server not responding\n Invalid username or password"}, Messages)
+        Assert.False(w.ListBox3.Enabled)
+        w.txtPWLogging.Text = "admin"
+        w.cmdLogin.PerformClick()
+        Assert.Equal("Login successful!", Messages.Last())
+        Dim lines = Function() w.ListBox3.Items.Cast(Of Object)().Select(Function(l) l.ToString()).ToList()
+        w.cmdRefreshDataLog.PerformClick()
+        Dim read As String = lines().Single(Function(l) l.Contains(" RX 00 0A BE 02 00 55 4D 42 00 00"))
+        Assert.Matches("^\d{4}/", read)
+        PickFile("log.txt")
+        w.cmdSaveLog.PerformClick()
+        Assert.Contains(read, IO.File.ReadAllText(dialogFile))
+        w.cmdRefreshDataLog.PerformClick()
+        Assert.Empty(lines())
+        Click(w.TabPage3, w.cmdQuit)
+        Dim autolog As String = IO.Path.Combine(IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)).FullName, "Autolog.txt")
+        w.tc1.SelectedTab = w.TabPage6
+        w.chkAutoLog.Checked = True
+        w.cmdAutoRefresh.PerformClick()
+        WaitUntil(Function() lines().Any(Function(l) l.Contains(" RX 00 04 02 02")), 8)
+        w.cmdAutoRefresh.PerformClick()
+        Assert.Equal("Auto Refresh", w.cmdAutoRefresh.Text)
+        Assert.Contains(vbLf & lines().Single(Function(l) l.Contains(" RX 00 04 02 02")) & vbNewLine, IO.File.ReadAllText(autolog))
+    End Sub
+
+    ' 25
+    <Fact>
+    Public Sub Copy_data_copies_words_from_head_1_to_head_2()
+        w.rbSingleFrm.Checked = True
+        w.cmbChannel.Text = "2"
+        Connect()
+        w.cmbChannel.Text = "1"
+        w.chkWrPrtc.Checked = True
+        w.cmbProtocolModeSelect.Text = "53 - Singleframe"
+        Parameter2(w.rbPM)
+        Words("single write words", False, "12")
+        w.chkWHex.Checked = True
+        w.txtWData.Text = "A1.B2.C3.D4"
+        Click(w.TabPage3, w.cmdReadWrite)
+        w.tc1.SelectedTab = w.TabPage8
+        w.txtTag1.Text = "80"
+        w.txtTag2.Text = "81"
+        Click(w.TabPage8, w.bnInitTags, 4)
+        Assert.Contains("Sending: .00.06.04.04.38.31", Log())
+        w.txtNmbrWords.Text = "1"
+        w.txtWordAdd.Text = "12"
+        Run(w.bnCopyData)
+        Assert.Equal(".A1.B2.C3.D4", w.txtCopy1.Text)
+        Assert.Equal(w.txtCopy1.Text, w.txtCopy2.Text)
+        Assert.Equal("Copy process successful", w.txtSuccessCopy.Text)
+    End Sub
+
+    Private Sub ClickLink(ByVal link As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", flags).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+        Pump(100)
+    End Sub
+
+    ' 26
+    <Fact>
+    Public Sub Help_links_open_their_info_windows_and_boxes()
+        Dim dialogs As New Dictionary(Of LinkLabel, Type) From {{w.lnkStatus, GetType(frmStatus)}, {w.lnkCommand, GetType(frmCommand)},
+            {w.lnkDSend, GetType(frmValue)}, {w.lnkDRMChannel, GetType(frmDRM)}, {w.lnkDRM, GetType(frmChannel)}}
+        For Each d In dialogs
+            ClickLink(d.Key)
+            Assert.True(Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is d.Value).Visible)
+        Next
+        For Each l In {w.lnkTAllowed, w.lnkEnhanced5, w.lnkHelp, w.lnkDisplayNT, w.lnkPM, w.lnkIF, w.lnkMemoryBnk, w.lnkAntennaPol, w.lnkqVal, w.lnkRC, w.lnkOM, w.lnkPTransmit}
+            ClickLink(l)
+        Next
+        Assert.Equal(12, Messages.Count)
+        Assert.StartsWith("Sets the transmitting power in mWerp", Messages.Last())
+    End Sub
+
+    ' 27
+    <Fact>
+    Public Sub Tooltips_switch_and_the_status_bar_shows_program_time_IP_and_connection()
+        Assert.Equal("The command running on this channel is interrupted.", w.tipOne.GetToolTip(w.cmdQuit))
+        w.chkTooltips.Checked = False
+        Assert.False(w.tipOne.Active)
+        w.chkTooltips.Checked = True
+        Assert.True(w.tipOne.Active)
+        Assert.Equal("RFID Supervisor 1.8.1", w.tsslblProgram.Text)
+        Assert.True(Net.IPAddress.TryParse(w.tsslblIP.Text, Nothing))
+        Assert.Equal("Connected: NO", w.tsslblStatus.Text)
+        Connect()
+        Assert.Equal(Drawing.Color.Green, w.tsslblStatus.BackColor)
+        Dim shown As String = w.tsslblDate.Text
+        WaitUntil(Function() w.tsslblDate.Text <> shown, 3)
+        Assert.InRange(Date.Parse(w.tsslblDate.Text), Date.Now.AddSeconds(-5), Date.Now)
     End Sub
 End Class
