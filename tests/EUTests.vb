@@ -7,7 +7,6 @@ Public Class EUTests
     Private ReadOnly rd As New Reader()
     Private w As DynamicFormF190_EU
     Private ReadOnly dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "eutests")
-    Private WithEvents fileAnswer As New Timer() With {.Interval = 100}
     Private dialogFile As String
     Private Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
@@ -18,7 +17,6 @@ Public Class EUTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        fileAnswer.Dispose()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot supervisor.My.MyProject.Forms.FormMain).ToList()
             f.Close()
         Next
@@ -43,21 +41,9 @@ Public Class EUTests
     Private Function PickFile(ByVal name As String) As String
         dialogFile = IO.Path.Combine(dir, name)
         IO.File.Delete(dialogFile)
-        fileAnswer.Start()
+        Harness.PickFile(dialogFile)
         Return dialogFile
     End Function
-
-    Private Sub fileAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles fileAnswer.Tick
-        For Each f As Form In Application.OpenForms
-            If f.GetType().Name = "DialogForm" Then
-                Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
-                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = dialogFile
-                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
-                fileAnswer.Stop()
-                Exit For
-            End If
-        Next
-    End Sub
 
     ''' <summary>A job that waits for the head ends only when its replies come; a hang fails the run.</summary>
     Private Function Watchdog(Optional ByVal seconds As Integer = 60) As IDisposable
@@ -214,7 +200,7 @@ Public Class EUTests
             book.Worksheets(1).Range("B" & (i + 3)).Value = values(i)
         Next
         book.SaveAs(file)
-        fileAnswer.Start()
+        Harness.PickFile(dialogFile)
         Click(Nothing, w.bnimconf, 20)
         Assert.Equal("Make sure that the correct IDENTControl channel is selected before you continue to load the Import-File!", Messages.Single())
         file = PickFile("readback.xls")

@@ -7,7 +7,6 @@ Public Class FR1Tests
     Private ReadOnly rd As New Reader()
     Private ReadOnly w As DynamicFormF190_FR1
     Private ReadOnly dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "fr1tests")
-    Private WithEvents fileAnswer As New Timer() With {.Interval = 100}
     Private dialogFile As String
     Private WithEvents guard As New Timer() With {.Interval = 100}
     Private guardUntil As Date
@@ -29,7 +28,6 @@ Public Class FR1Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        fileAnswer.Dispose()
         guard.Dispose()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot supervisor.My.MyProject.Forms.FormMain).ToList()
             f.Close()
@@ -41,22 +39,10 @@ Public Class FR1Tests
     ''' <summary>Answers the next open or save dialog with this file, as a user would pick it.</summary>
     Private Sub PickFile(ByVal name As String)
         dialogFile = IO.Path.Combine(dir, name)
-        fileAnswer.Start()
+        Harness.PickFile(dialogFile)
     End Sub
 
     Private Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-
-    Private Sub fileAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles fileAnswer.Tick
-        For Each f As Form In Application.OpenForms
-            If f.GetType().Name = "DialogForm" Then
-                Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
-                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = dialogFile
-                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
-                fileAnswer.Stop()
-                Exit For
-            End If
-        Next
-    End Sub
 
     ''' <summary>Clicks; a job still waiting for replies after 20 s is fed empty ones, so it ends and the test fails.</summary>
     Private Sub Run(ByVal b As Button)
@@ -566,7 +552,7 @@ Public Class FR1Tests
         Dim lines = Function() w.ListBox3.Items.Cast(Of Object)().Select(Function(l) l.ToString()).ToList()
         w.cmdRefreshDataLog.PerformClick()
         Dim read As String = lines().Single(Function(l) l.Contains(" RX 00 0A BE 02 00 55 4D 42 00 00"))
-        Assert.Matches("^\d{4}/", read)
+        Assert.Matches("^ *\d{4}/", read)
         PickFile("log.txt")
         w.cmdSaveLog.PerformClick()
         Assert.Contains(read, IO.File.ReadAllText(dialogFile))

@@ -3,8 +3,6 @@
 ''' to the reader stand-in on 127.0.0.1, and each job is clicked through and checked on what the window shows.
 ''' </summary>
 Public Class FR2Tests
-    Private Shared fileToGive As String
-    Private Shared WithEvents fileCloser As Timer
 
     ''' <summary>Opens FR2 from the launcher and connects it (single-frame answers the mode prompt with OK).</summary>
     Private Shared Function Open(ByVal r As Reader, Optional ByVal singleFrame As Boolean = False) As DynamicFormF190_FR2
@@ -53,24 +51,6 @@ Public Class FR2Tests
         Return (w.txtAnzeige.Text.Length - w.txtAnzeige.Text.Replace("Received:", "").Length) \ 9
     End Function
 
-    ''' <summary>From now on a file dialog gets this file name and is confirmed, as a user types it and clicks.</summary>
-    Private Shared Sub GiveFile(ByVal path As String)
-        fileToGive = path
-        If fileCloser Is Nothing Then fileCloser = New Timer() With {.Interval = 100, .Enabled = True}
-    End Sub
-
-    Private Shared Sub fileCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles fileCloser.Tick
-        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        For Each f As Form In Application.OpenForms
-            If f.GetType().Name = "DialogForm" AndAlso f.Visible Then
-                Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
-                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = fileToGive
-                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick()
-                Exit For
-            End If
-        Next
-    End Sub
-
     Private Shared Function TempFile(ByVal ext As String) As String
         Return IO.Path.Combine(IO.Path.GetTempPath(), "fr2_" & Guid.NewGuid().ToString("N") & ext)
     End Function
@@ -108,7 +88,7 @@ Public Class FR2Tests
     Public Sub Job2_monitor_writes_the_log_file_and_clears()
         Run(Sub(w, r)
                 Dim file As String = TempFile(".txt")
-                GiveFile(file)
+                PickFile(file)
                 w.cmdLog.PerformClick()
                 Assert.Contains("Initialization complete", IO.File.ReadAllText(file))
                 IO.File.Delete(file)
@@ -206,7 +186,7 @@ Public Class FR2Tests
                 Click(w, w.cmdReadWrite, 3)
                 Assert.Contains("99.AA.BB.CC", w.lvEPC.Items(1).SubItems(1).Text)
                 Dim file As String = TempFile(".txt")
-                GiveFile(file)
+                PickFile(file)
                 w.cmdSaveList.PerformClick()
                 Assert.Contains("99.AA.BB.CC", IO.File.ReadAllText(file))
                 IO.File.Delete(file)
@@ -353,7 +333,7 @@ Public Class FR2Tests
 
     Private Shared Function Export(ByVal w As DynamicFormF190_FR2) As String
         Dim file As String = TempFile(".xls")
-        GiveFile(file)
+        PickFile(file)
         Click(w, w.cmdwconf, 32)
         WaitUntil(Function() IO.File.Exists(file))
         Return file
@@ -377,7 +357,7 @@ Public Class FR2Tests
                 Tries(w, 9)
                 Dim file As String = Export(w)
                 Tries(w, 4)
-                GiveFile(file)
+                PickFile(file)
                 Answer(DialogResult.OK)
                 Click(w, w.cmdimconf, 22)
                 Assert.Contains("Make sure that the correct IDENTControl channel", Messages.Single())
@@ -403,7 +383,7 @@ Public Class FR2Tests
                 Assert.Equal("Process stopped", w.txtResult.Text)
                 Assert.Equal(CStr(points.Count), w.txtCycle.Text)
                 Dim file As String = TempFile("")
-                GiveFile(file)
+                PickFile(file)
                 w.cmdSaveChart.PerformClick()
                 Dim saved As String() = IO.Directory.GetFiles(IO.Path.GetDirectoryName(file), IO.Path.GetFileName(file) & "_*.jpg")
                 Assert.True(New IO.FileInfo(saved.Single()).Length > 0)
@@ -432,7 +412,7 @@ Public Class FR2Tests
                 Assert.Contains(w.ListBox3.Items.Cast(Of Object)(), Function(i) i.ToString().Contains("RX 00 0A BE 02 00 55 51 56"))
                 Assert.DoesNotContain(w.ListBox3.Items.Cast(Of Object)(), Function(i) i.ToString().StartsWith(vbLf))
                 Dim file As String = TempFile(".txt")
-                GiveFile(file)
+                PickFile(file)
                 w.cmdSaveLog.PerformClick()
                 Assert.Contains("RX 00 0A BE 02 00 55 51 56", IO.File.ReadAllText(file))
                 IO.File.Delete(file)

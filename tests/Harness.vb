@@ -64,11 +64,22 @@ Public Module Harness
     Private answerWith As DialogResult = DialogResult.OK
     Private WithEvents boxCloser As Timer
     Private closerThread As Threading.Thread
+    Private fileToPick As String
 
     ''' <summary>From now on every message box is answered with the given button and its text kept in Messages.</summary>
     Public Sub Answer(ByVal result As DialogResult)
         Messages.Clear()
         answerWith = result
+        StartCloser()
+    End Sub
+
+    ''' <summary>From now on every open or save dialog gets this file name and is confirmed, as a user types it and clicks.</summary>
+    Public Sub PickFile(ByVal path As String)
+        fileToPick = path
+        StartCloser()
+    End Sub
+
+    Private Sub StartCloser()
         ' A timer ticks in the message loop of the thread that made it, and a test may run on another thread.
         If boxCloser Is Nothing OrElse closerThread IsNot Threading.Thread.CurrentThread Then
             If boxCloser IsNot Nothing Then boxCloser.Dispose()
@@ -79,12 +90,20 @@ Public Module Harness
     End Sub
 
     Private Sub boxCloser_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles boxCloser.Tick
-        For Each f As Form In Application.OpenForms
-            If f.GetType().FullName = "System.Windows.Forms.MessageBox+MessageBoxForm" Then
-                Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                f.DialogResult = answerWith
-                Exit For
-            End If
-        Next
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim forms As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
+        ' A message box first: a file dialog asks through one whether to overwrite the file.
+        Dim box As Form = forms.FirstOrDefault(Function(f) f.GetType().FullName = "System.Windows.Forms.MessageBox+MessageBoxForm")
+        Dim dialog As Form = forms.FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+        If box IsNot Nothing Then
+            Messages.Add(CStr(box.GetType().GetField("msgbox_text", flags).GetValue(box)))
+            box.DialogResult = answerWith
+        ElseIf dialog IsNot Nothing AndAlso fileToPick IsNot Nothing Then
+            ' Mono keeps a file dialog's form, hidden, once it has been used.
+            Dim d As Object = dialog.GetType().GetField("owner", flags).GetValue(dialog)
+            CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d), ComboBox).Text = fileToPick
+            ' Clicked after this tick: a timer does not tick again while its handler waits in a modal box.
+            dialog.BeginInvoke(New MethodInvoker(AddressOf CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d), Button).PerformClick))
+        End If
     End Sub
 End Module

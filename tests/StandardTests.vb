@@ -208,17 +208,8 @@ Public Class StandardTests
     Public Sub Monitor_is_written_to_a_log_file_and_cleared()
         Connect()
         Dim file As String = IO.Path.GetTempFileName()
-        Dim saver As New Timer With {.Interval = 100}
-        AddHandler saver.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "DialogForm").ToList()
-                                       saver.Stop()
-                                       f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = file
-                                       f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                                   Next
-                               End Sub
-        saver.Start()
+        PickFile(file)
         w.cmdLog.PerformClick()
-        saver.Dispose()
         Assert.Contains("Connected", w.txtAnzeige.Text)
         Assert.Equal(w.txtAnzeige.Text, IO.File.ReadAllText(file, Text.Encoding.GetEncoding(1252)))
         IO.File.Delete(file)

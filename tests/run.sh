@@ -1,12 +1,13 @@
 #!/usr/bin/env bash
 # Builds everything the tests reference (library, supervisor, stand-ins) and runs the tests under Mono and Xvfb.
 set -uo pipefail
+log=$(mktemp)
 cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q || exit 1
 export MONO_IOMAP=all
 xvfb-run -a -s "-screen 0 1600x1200x24" mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
-  tests/bin/Debug/net48/Tests.dll -noshadow 2>&1 | tee /tmp/xunit.log
-summary=$(grep -E "Total: [0-9]+" /tmp/xunit.log | tail -1)
+  tests/bin/Debug/net48/Tests.dll -noshadow 2>&1 | tee "$log"
+summary=$(grep -aE "Total: [0-9]+" "$log" | tail -1)
 total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$summary")
 failed=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$summary")
 errors=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$summary")

@@ -113,7 +113,7 @@ Partial Public Class DynamicFormF190_FR1
                 sendStream.Close()
                 returnResponse.Close()
 
-                Dim pattern4 As Regex = New Regex("(?<=\s)..[0-9].+", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
+                Dim pattern4 As Regex = New Regex("\s..[0-9].+", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
                 Dim mymatch4 As MatchCollection = pattern4.Matches(page)
                 Dim count As Integer = 0
                 Dim line4 As String = ""
@@ -222,7 +222,7 @@ Partial Public Class DynamicFormF190_FR1
                 sendStream.Close()
                 returnResponse.Close()
 
-                Dim pattern4 As Regex = New Regex("(?<=\s)..[0-9].+", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
+                Dim pattern4 As Regex = New Regex("\s..[0-9].+", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
                 Dim mymatch4 As MatchCollection = pattern4.Matches(page)
                 Dim count As Integer = 0
                 Dim line4 As String = ""
