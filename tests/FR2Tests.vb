@@ -199,7 +199,7 @@ Public Class FR2Tests
                 w.optWords.Checked = True
                 w.cmbReadWrite.Text = "single write words"
                 w.chkWAscii.Checked = True
-                w.txtWordAddr.Text = "1"
+                w.txtWordAddr.Text = "12"
                 w.txtWData.Text = "ABCD"
                 Click(w, w.cmdReadWrite)
                 Assert.Equal("00", w.txtRcvHStatus.Text)

@@ -273,7 +273,7 @@ Partial Public Class DynamicFormF190_FR2
 
             ' txtCopy1 is passed as the data to write, so it must already hold tag 1's words when
             ' this line runs.
-            telegramm = RFID.single_write_words_copy("2", txtNmbrWords.Text, txtWordAdd.Text, txtCopy1.Text)
+            telegramm = RFID.single_write_words_copy("2", txtNmbrWords.Text, Mid(get_Dec2Hex2(txtWordAdd.Text), 2), txtCopy1.Text)
             If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
             ElseIf telegramm.success = RFID.sendstatus.failed Then

@@ -417,6 +417,8 @@ Partial Public Class DynamicFormF190_FR2
     ''' </summary>
     Private Sub cmdReadWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadWrite.Click
 
+        ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
+        Dim hex_wordaddr As String = Mid(get_Dec2Hex2(txtWordAddr.Text), 2)
         Select Case cmbReadWrite.Text
             Case "single read fixcode"
                 If optFix.Checked = True Then
@@ -464,9 +466,9 @@ Partial Public Class DynamicFormF190_FR2
                     ' ASCII data is converted with get_ascii2hex before sending, while hex data is
                     ' passed as typed. The address is passed as text in both cases.
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -474,9 +476,9 @@ Partial Public Class DynamicFormF190_FR2
 
                 If optWords.Checked = True And chk16Bit.Checked = True Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -486,9 +488,9 @@ Partial Public Class DynamicFormF190_FR2
             Case "enhanced write words"
                 If optWords.Checked = True And chk16Bit.Checked = False Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         ' Leaving here skips the log step below, so nothing is written to
@@ -498,9 +500,9 @@ Partial Public Class DynamicFormF190_FR2
                 End If
                 If optWords.Checked = True And chk16Bit.Checked = True Then
                     If chkWAscii.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, get_ascii2hex(txtWData.Text))
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, get_ascii2hex(txtWData.Text))
                     ElseIf chkWHex.Checked = True Then
-                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), txtWordAddr.Text, txtWData.Text)
+                        telegramm = RFIDLibrary.RFIDControl.RFID.enhanced_write_words16(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), hex_wordaddr, txtWData.Text)
                     Else
                         MessageBox.Show("Please select coding of entered data", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         ' Leaving here skips the log step below, so nothing is written to
