@@ -104,13 +104,15 @@ Public Class FR1Tests
     End Sub
 
     <Fact>
-    Public Sub Cancel_at_the_frame_mode_prompt_aborts_and_a_dead_port_is_refused()
+    Public Sub Cancel_at_the_frame_mode_prompt_aborts_the_next_click_connects_and_a_dead_port_is_refused()
         Answer(DialogResult.Cancel)
         w.rbSingleFrm.Checked = True
         w.cmdOpen.PerformClick()
         Assert.Contains("Connection establishment aborted", Log())
         Assert.NotEqual("Connected : YES", w.tsslblStatus.Text)
         Answer(DialogResult.OK)
+        Connect()
+        Messages.Clear()
         w.Close()
         Pump(100)
         Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain

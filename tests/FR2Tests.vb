@@ -527,7 +527,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Errors_connect_refused_or_cancelled_leaves_the_window_disconnected()
+    Public Sub Errors_connect_refused_or_cancelled_leaves_the_window_disconnected_and_the_next_click_connects()
         Dim launcher As FormMain = supervisor.My.MyProject.Forms.FormMain
         launcher.Show()
         launcher.rbExtended.Checked = True
@@ -549,6 +549,9 @@ Public Class FR2Tests
             w.cmdOpen.PerformClick()
             Assert.Contains("Connection establishment aborted", w.txtAnzeige.Text)
             Assert.False(w.cmdReadWrite.Enabled)
+            Answer(DialogResult.OK)
+            w.cmdOpen.PerformClick()
+            Assert.Equal("Connected : YES", w.tsslblStatus.Text)
             w.Close()
             launcher.Close()
             Pump(100)

@@ -66,6 +66,7 @@ Partial Public Class DynamicFormF190_FR1
                             Loop Until counter = goal
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
                     End If
@@ -108,6 +109,7 @@ Partial Public Class DynamicFormF190_FR1
                             Loop Until counter = goal
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
                     End If

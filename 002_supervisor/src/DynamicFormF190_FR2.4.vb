@@ -51,9 +51,10 @@ Partial Public Class DynamicFormF190_FR2
                             Loop Until counter = zst
 
                         Else
-                            ' Cancelling leaves the connection flag True and the buttons
-                            ' unchanged, since the enabling steps below are never reached.
+                            ' Leaving here skips enabling the controls; the connection is closed
+                            ' again so that the next click connects.
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbNewLine)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
                     End If
@@ -87,6 +88,7 @@ Partial Public Class DynamicFormF190_FR2
 
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbNewLine)
+                            RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
                             Exit Sub
                         End If
 
