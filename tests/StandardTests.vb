@@ -135,9 +135,9 @@ Public Class StandardTests
     <Fact>
     Public Sub Writes_read_back_in_ascii_and_hex()
         Connect()
-        Send("40.12.00", "single write words (SW)", "1", "12", "ABCD", False)
+        Assert.Contains("Sending: .00.0A.40.12.00.0C.41.42.43.44", Send("40.12.00", "single write words (SW)", "1", "12", "ABCD", False))
         Assert.Contains(".00.04.41.42.43.44" & vbCrLf, Send("10.12.0F", "single read words (SR)", "1", "12"))
-        Send("1A.12.00", "enhanced write words (EW)", "1", "13", ".11.22.33.44")
+        Assert.Contains("Sending: .00.0A.1A.12.00.0D.11.22.33.44", Send("1A.12.00", "enhanced write words (EW)", "1", "13", ".11.22.33.44"))
         Assert.Contains(".00.04.11.22.33.44" & vbCrLf, Send("19.12.0F", "enhanced read words (ER)", "1", "13"))
         Send("AA.02.00", "fill datacarrier (S#)", "2", "14", "Z", False)
         Assert.Contains(".00.08.5A.5A.5A.5A.5A.5A.5A.5A" & vbCrLf, Send("10.22.0F", "single read words (SR)", "2", "14"))
@@ -218,22 +218,43 @@ Public Class StandardTests
     End Sub
 
     <Fact>
-    Public Sub Help_dialogs_fill_their_tables_and_check_lobe_opens()
+    Public Sub Help_dialogs_fill_their_tables_and_the_direct_send_row_shows_its_lines()
         Connect()
         ClickLink(w.lnkDSend)
-        Assert.StartsWith(".00.04.02.02", CStr(Application.OpenForms.OfType(Of frmValue)().Single().dgvInfo.Rows(0).Cells(1).Value).Split({vbCrLf}, StringSplitOptions.None)(2))
+        Dim info As DataGridViewRow = Application.OpenForms.OfType(Of frmValue)().Single().dgvInfo.Rows(0)
+        Assert.StartsWith(".00.04.02.02", CStr(info.Cells(1).Value).Split({vbCrLf}, StringSplitOptions.None)(2))
+        ' Taller than its eight lines of text alone, which leave the last line no room inside the cell's margins.
+        Assert.True(info.Height > TextRenderer.MeasureText(CStr(info.Cells(1).Value), info.DataGridView.DefaultCellStyle.Font).Height, "the row shows its eight lines")
         ClickLink(w.lnkStatus)
         Assert.Equal("00", Application.OpenForms.OfType(Of frmStatus)().Single().dgvStatus.Rows(0).Cells(0).Value)
         ClickLink(w.lnkCommand)
         Dim cmds As DataGridView = Application.OpenForms.OfType(Of frmCommand)().Single().dgvCommand
         Assert.Equal(33, cmds.Rows.Cast(Of DataGridViewRow)().Count(Function(x) Not x.IsNewRow))
         Assert.Equal("SF", cmds.Rows(0).Cells(1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Check_lobe_turns_green_on_a_read_tag_and_stays_red_without()
+        Connect()
+        ' Channel 1 in single-frame mode (the record is the last frame); channel 4 stays in multi-frame mode.
+        w.chkDSend.Checked = True
+        w.txtParam3.Text = ".00.0B.BF.02.00.55.51.56.00.01.53"
+        Click("BF.02.00")
+        w.chkDSend.Checked = False
         Answer(DialogResult.Yes)
-        w.cmdLobe.PerformClick()
-        Pump(100)
-        Assert.Equal({"Did you activate enhanced read mode?"}, Messages)
-        Assert.Single(Application.OpenForms.OfType(Of frmLobe)())
-        Application.OpenForms.OfType(Of frmLobe)().Single().Close()
+        For Each c In {({"1", "1D.02.00", Drawing.Color.Green}), ({"4", "1D.08.0F", Drawing.Color.Red})}
+            w.cmdLobe.PerformClick()
+            Pump(100)
+            Assert.Equal({"Did you activate enhanced read mode?"}, Messages)
+            Messages.Clear()
+            Dim lobe As frmLobe = Application.OpenForms.OfType(Of frmLobe)().Single()
+            Choose("enhanced read fixcode (EF)")
+            w.cmbChannel.Text = c(0)
+            Click(c(1))
+            Pump(200)
+            Assert.Equal(c(2), lobe.Panel1.BackColor)
+            lobe.Close()
+        Next
         With supervisor.My.MyProject.Forms
             .DynamicFormF190_EU = Nothing : .DynamicFormF190_FR1 = Nothing : .DynamicFormF190_FR2 = Nothing
         End With
@@ -257,5 +278,18 @@ Public Class StandardTests
         supervisor.My.Settings.Reload()
         w = Start()
         Assert.Equal({"127.0.0.1"}, w.cmbIP.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub Closing_the_launcher_closes_the_window_which_saves_the_IP_history_and_disconnects()
+        supervisor.My.Settings.IP.Clear()
+        supervisor.My.Settings.Save()
+        Connect()
+        launcher.Close()
+        Pump(100)
+        Assert.True(w.IsDisposed)
+        Assert.Equal(0, CInt(RFID.Send(".00.04.02.02")))
+        supervisor.My.Settings.Reload()
+        Assert.Equal({"127.0.0.1"}, supervisor.My.Settings.IP.Cast(Of String)())
     End Sub
 End Class

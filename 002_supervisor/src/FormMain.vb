@@ -72,6 +72,13 @@ Public Class FormMain
         End If
     End Sub
 
+    ' Windows closes the owned work windows with the launcher, raising their FormClosing; Mono does neither.
+    Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        For Each frm As Form In Me.OwnedForms
+            frm.Close()
+        Next
+    End Sub
+
     Public Function FormIsLoaded(ByVal fName As Form) As Boolean
         Dim bFlag As Boolean
         bFlag = False

@@ -839,17 +839,18 @@ Public Class StandardForm_RFID
                     ' typed. txtParam3 stays disabled until one of the two radios is checked, so
                     ' data can only be entered with a format chosen. The builder takes the word
                     ' address in hex, typed here in decimal as for the reads.
+                    ' The number of words goes in the system code's place as one byte, so the length byte counts it.
                     If rbASCII.Checked = True Then
-                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
+                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDControl.RFID.get_Dec2Hex2(cmbParam1.Text), Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
                     ElseIf rbHex.Checked = True Then
-                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
+                        telegramm = RFIDControl.RFID.single_write_words(cmbChannel.Text, RFIDControl.RFID.get_Dec2Hex2(cmbParam1.Text), Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
                     End If
 
                 Case "enhanced write words (EW)"
                     If rbASCII.Checked = True Then
-                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
+                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDControl.RFID.get_Dec2Hex2(cmbParam1.Text), Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), RFIDControl.RFID.get_ascii2hex(txtParam3.Text))
                     ElseIf rbHex.Checked = True Then
-                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, cmbParam1.Text, Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
+                        telegramm = RFIDControl.RFID.enhanced_write_words(cmbChannel.Text, RFIDControl.RFID.get_Dec2Hex2(cmbParam1.Text), Mid(RFIDControl.RFID.get_Dec2Hex2(cmbParam2.Text), 2), txtParam3.Text)
                     End If
 
                 Case "set password mode (PM)"

@@ -20,7 +20,7 @@ Public Class frmLobe
         Dim frmDevice As Form
 
         ' Statuses left by earlier replies or windows must not colour this check; red until a tag is read.
-        DynamicFormF190_FR2.strStatF190 = "" : DynamicFormF190_FR1.strStatF190 = "" : DynamicFormF190_EU.strStatF190 = ""
+        DynamicFormF190_FR2.strStatF190 = "" : DynamicFormF190_FR1.strStatF190 = "" : DynamicFormF190_EU.strStatF190 = "" : StandardForm_RFID.strStatForm1 = ""
         Panel1.BackColor = Color.Red
 
         For Each frmDevice In Application.OpenForms
@@ -95,6 +95,15 @@ Public Class frmLobe
         ElseIf DynamicFormF190_EU.strStatF190 <> "" Then
             Select Case DynamicFormF190_EU.strStatF190
                 Case "00" 'EU = green
+                    Panel1.BackColor = Color.Green
+                Case "FF", "0B", "0F" ' acknowledge, additional information, end of a multi-frame read: colour kept
+                Case Else
+                    Panel1.BackColor = Color.Red
+            End Select
+
+        ElseIf StandardForm_RFID.strStatForm1 <> "" Then ' the standard window: the user sends the read himself
+            Select Case StandardForm_RFID.strStatForm1
+                Case "00"
                     Panel1.BackColor = Color.Green
                 Case "FF", "0B", "0F" ' acknowledge, additional information, end of a multi-frame read: colour kept
                 Case Else

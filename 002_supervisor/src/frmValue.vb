@@ -24,6 +24,8 @@ Public Class frmValue
                     row(k) = Standardoperationen(i, k)
                 Next
                 .Rows.Add(row)
+                ' Mono does not grow the added row to its text wrapped in the column, as AutoSizeRowsMode asks and Windows does.
+                .Rows(i).Height = TextRenderer.MeasureText(row(1), .DefaultCellStyle.Font, New Size(clmninfo.Width - 4, 0), TextFormatFlags.WordBreak).Height + 6
             Next
         End With
     End Sub
