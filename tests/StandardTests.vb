@@ -154,6 +154,7 @@ Public Class StandardTests
         Assert.Contains(".00.07.41.42.43.44.45.46.47" & vbCrLf, Send("1D.02.0F", "enhanced read fixcode (EF)"))
         Send("0D.62.00", "single program special fixcode (SP)", "", "", ".30.00.AB.CD.EF.01")
         Assert.Contains(".00.06.30.00.AB.CD.EF.01" & vbCrLf, Send("0A.62.0F", "single read special fixcode (SS)"))
+        Assert.Contains("Sending: .00.10.0D.A2.00.00.30.00.01.02.03.04.05.06.07.08" & vbCrLf, Send("0D.A2.00", "single program special fixcode (SP)", "", "", ".30.00.01.02.03.04.05.06.07.08"))
         Send("75.62.00", "enhanced program special fixcode (EP)", "", "", "ABCDEF", False)
         Assert.Contains(".00.06.41.42.43.44.45.46" & vbCrLf, Send("71.62.0F", "enhanced read special fixcode (ES)"))
         Send("BC.42.00", "set tag ID code (TI)", "4", "", ".01.02.03.04")

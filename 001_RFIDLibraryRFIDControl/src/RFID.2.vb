@@ -292,10 +292,10 @@ Partial Public Class RFID
                 ' Length byte = data bytes + 6. For example, a 4-byte fixcode gives 10, sent
                 ' as "0A". It fits two hex digits only while the data is at most 249 bytes.
                 datalength = get_HexSize(hex_special_fixcode) + 6
-                ' The byte count is written as a decimal digit right before get_chnnl's
+                ' The byte count is written as a hex digit right before get_chnnl's
                 ' output, like the fixed ".5" and ".7" in the fixcode writers. So it stays one
-                ' digit only for sizes 0 to 9.
-                returnstruct.command = ".00." & datalength.ToString("X2") & ".0D." & get_HexSize(hex_special_fixcode) & get_chnnl(channel) & ".00.00" & hex_special_fixcode
+                ' digit only for sizes 0 to 15.
+                returnstruct.command = ".00." & datalength.ToString("X2") & ".0D." & Hex(get_HexSize(hex_special_fixcode)) & get_chnnl(channel) & ".00.00" & hex_special_fixcode
                 returnstruct.success = Send(returnstruct.command)
 
             Else
@@ -327,7 +327,7 @@ Partial Public Class RFID
 
                 Dim datalength As Int32
                 datalength = get_HexSize(hex_special_fixcode) + 6
-                returnstruct.command = ".00." & datalength.ToString("X2") & ".75." & get_HexSize(hex_special_fixcode) & get_chnnl(channel) & ".00.00" & hex_special_fixcode
+                returnstruct.command = ".00." & datalength.ToString("X2") & ".75." & Hex(get_HexSize(hex_special_fixcode)) & get_chnnl(channel) & ".00.00" & hex_special_fixcode
                 returnstruct.success = Send(returnstruct.command)
 
             Else
@@ -498,17 +498,16 @@ Partial Public Class RFID
         If IsNumeric(channel) = True Then
 
             ' Comparing an Integer with the String bytenum converts bytenum to a number. Text
-            ' that is not numeric throws InvalidCastException here instead of showing the
-            ' message.
-            If get_HexSize(hex_IDcode) = bytenum Then
+            ' that is not numeric is turned away first and shows the message.
+            If IsNumeric(bytenum) AndAlso get_HexSize(hex_IDcode) = bytenum Then
 
                 Dim datalength As Int32
                 ' This frame adds 4 rather than 6. For example, a 3-byte ID gives 7, sent as
                 ' "07".
                 datalength = get_HexSize(hex_IDcode) + 4
-                ' As in the special fixcode frames, the size is a decimal digit written
+                ' As in the special fixcode frames, the size is a hex digit written
                 ' directly before get_chnnl's output.
-                returnstruct.command = ".00." & datalength.ToString("X2") & ".BC." & get_HexSize(hex_IDcode) & get_chnnl(channel) & hex_IDcode
+                returnstruct.command = ".00." & datalength.ToString("X2") & ".BC." & Hex(get_HexSize(hex_IDcode)) & get_chnnl(channel) & hex_IDcode
                 returnstruct.success = Send(returnstruct.command)
 
             Else
