@@ -450,6 +450,9 @@ Partial Public Class RFID
                         protocol.success = sendstatus.lack_of_input
                         Return protocol
                     End If
+                Else
+                    MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    protocol.success = sendstatus.lack_of_input
                 End If
             Else
                 MessageBox.Show("Please enter a system code!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -501,7 +504,13 @@ Partial Public Class RFID
                             protocol.success = sendstatus.lack_of_input
                             Return protocol
                         End If
+                    Else
+                        MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        protocol.success = sendstatus.lack_of_input
                     End If
+                Else
+                    MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    protocol.success = sendstatus.lack_of_input
                 End If
             Else
                 MessageBox.Show("Please enter a system code!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -554,7 +563,13 @@ Partial Public Class RFID
                             protocol.success = sendstatus.lack_of_input
                             Return protocol
                         End If
+                    Else
+                        MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        protocol.success = sendstatus.lack_of_input
                     End If
+                Else
+                    MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    protocol.success = sendstatus.lack_of_input
                 End If
             Else
                 MessageBox.Show("Please enter a system code!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -610,7 +625,13 @@ Partial Public Class RFID
                             protocol.success = sendstatus.lack_of_input
                             Return protocol
                         End If
+                    Else
+                        MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        protocol.success = sendstatus.lack_of_input
                     End If
+                Else
+                    MessageBox.Show("Please enter power transmit!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    protocol.success = sendstatus.lack_of_input
                 End If
             Else
                 MessageBox.Show("Please enter a system code!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
