@@ -30,6 +30,27 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
+    Public Sub A_head_that_closes_the_connection_ends_the_listening()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        Dim accepting = listener.AcceptSocketAsync().ContinueWith(Function(t) listener.AcceptSocket())
+        Dim replies As Integer = 0
+        Dim handler As RFIDreply.replychangedEventHandler = Sub() Threading.Interlocked.Increment(replies)
+        AddHandler RFIDreply.replychanged, handler
+        Try
+            Assert.True(RFID.connect("127.0.0.1", port.ToString()))
+            accepting.Result.Close()
+            Threading.Thread.Sleep(500)
+            Assert.Equal(0, replies)
+        Finally
+            RemoveHandler RFIDreply.replychanged, handler
+            RFID.disconnect()
+            listener.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Send_without_a_connection_reports_failed()
         RFID.disconnect()
         Assert.Equal(0, CInt(RFID.Send(".00.06.04.02.00.00")))

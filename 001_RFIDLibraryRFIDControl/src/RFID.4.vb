@@ -364,13 +364,17 @@ Partial Public Class RFID
                 ' disconnect aborts the thread inside Read; Mono raises that as an IOException.
                 Try
                     bytes = Stream.Read(ReceiveBytesTCPIP, 0, Client.ReceiveBufferSize)
+                    If bytes = 0 Then
+                        bListenTCPIP = False
+                        Return
+                    End If
                 Catch ex As IOException
                     Return
                 End Try
                 Dim count As Integer = 0
                 ' Byte 1 of a reply is taken as its length, the same position the command builders
-                ' put HexSize in. A read of 0 or 1 bytes, including 0 when the peer closes the
-                ' connection, leaves count at 0 and publishes an empty reply.
+                ' put HexSize in. A read of 0 bytes means the peer closed the connection and ends
+                ' listening; a read of 1 byte leaves count at 0 and publishes an empty reply.
                 If bytes > 1 Then
                     ' Capping by the bytes read and by the array keeps a large length byte from
                     ' indexing past the data; bytes beyond the declared length in the same read
@@ -399,8 +403,13 @@ Partial Public Class RFID
                 Dim HexSize As Integer
                 HexSize = get_HexSize(hex_syscode) + 10
 
+                If (prtcl_mode = "") Then
+                    MessageBox.Show("Please enter a protocol mode!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    cmd.success = sendstatus.lack_of_input
+                    Return cmd
+                End If
                 ' Unlike the other writers, this one inserts a "." before the value, so prtcl_mode
-                ' must be bare hex digits such as "01". Its emptiness is not checked.
+                ' must be bare hex digits such as "01".
                 cmd.command = ".00." & HexSize.ToString("X2") & ".BF" & get_channel(channel) & ".00" & hex_syscode & ".51.56.00.01." & prtcl_mode
                 cmd.success = Send(cmd.command)
             Else
