@@ -322,14 +322,13 @@ Partial Public Class RFID
                     Dim bytelen_maskdata As Integer = CInt(Len(Result_maskdata) / 2)
                     Dim bitlen_maskdata As String = get_Dec2Hex2(CStr(Len(Result_maskdata) * 4))
                     bitlen_maskdata = bitlen_maskdata.Replace(".", "")
-                    Dim hex_bitlen_maskdata As Integer = CInt(bitlen_maskdata)
                     Dim Size As Integer = get_HexSize(hex_syscode) + 9 + bytelen_maskdata
                     ' Only the exact string "01" selects the .00.10 field. Any other bank
                     ' value, including "1" or an empty string, takes .00.00.
                     If bin_bank = "01" Then
-                        srcmd.command = ".00." & Size.ToString("X2") & ".CA" & get_channel(channel) & "." & hex_filternum & ctl_word & ".00.10." & hex_bitlen_maskdata & ".00." & maskdata
+                        srcmd.command = ".00." & Size.ToString("X2") & ".CA" & get_channel(channel) & "." & hex_filternum & ctl_word & ".00.10." & bitlen_maskdata & ".00." & maskdata
                     Else
-                        srcmd.command = ".00." & Size.ToString("X2") & ".CA" & get_channel(channel) & "." & hex_filternum & ctl_word & ".00.00." & hex_bitlen_maskdata & ".00." & maskdata
+                        srcmd.command = ".00." & Size.ToString("X2") & ".CA" & get_channel(channel) & "." & hex_filternum & ctl_word & ".00.00." & bitlen_maskdata & ".00." & maskdata
                     End If
                     srcmd.success = CType(Send(srcmd.command), sendstatus)
                 Else
