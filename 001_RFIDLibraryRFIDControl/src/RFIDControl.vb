@@ -220,6 +220,10 @@ Partial Public Class RFID
                             count = 9
                         Case 29
                             count = 10
+                        Case Else
+                            MessageBox.Show("Please enter a sequence of one to ten bytes!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            new_sendcommand.success = sendstatus.lack_of_input
+                            Return new_sendcommand
                     End Select
 
                     ' The frame length is 9 fixed bytes plus the payload. A three-byte sequence
