@@ -120,7 +120,7 @@ Partial Public Class DynamicFormF190_EU
 
             'events that only occur if specific command is activated:
             'reading MD command 0x0F ==> refer to legacy Sensormanager. RSSI is not part anymore!
-            If rcvstring(5) = "00" And rbMD.Checked = True And tc1.SelectedTab Is TabPage2 Then
+            If rcvstring(5) = "00" And rbMD.Checked = True And MD_Help = True And tc1.SelectedTab Is TabPage2 Then
                 For count = 7 To rcvstring.Count - 1 '4th to last element 'to get only needed parameters
                     ' rcv_help_MD has six slots, so more than 13 parts throws. Slot n holds
                     ' rcvstring(n + 7), making RSSI part 9, channel part 10 and power parts 11 and
@@ -194,10 +194,9 @@ Partial Public Class DynamicFormF190_EU
                 ReadList_Singleframe(txtRcvHData.Text, txtRcvHStatus.Text)
             End If
 
-            ' And evaluates both sides, so rcvstring(7) is read even when optFix is off. A reply
-            ' with fewer than eight parts throws here, and the catch skips the bank, copy, Check
-            ' Tags, labeling and file steps below.
-            If optFix.Checked = True And rcvstring(7) = "E2" And tc1.SelectedTab.Text = "Read/Write Data" Then
+            ' AndAlso stops at the first false part, and a reply with fewer than eight parts is
+            ' passed over here instead of being read past its end.
+            If optFix.Checked = True AndAlso rcvstring.Count > 7 AndAlso rcvstring(7) = "E2" AndAlso tc1.SelectedTab.Text = "Read/Write Data" Then
                 readtolist_taginfo_singleframe(txtRcvHData.Text)
             End If
 
@@ -304,7 +303,7 @@ Partial Public Class DynamicFormF190_EU
                     'The date of scanning
                     Dim sIEC As String = "Geschrieben (EPC):" & vbTab & ASCII_StringSnd & vbNewLine _
                                        & "Gelesen (EPC):" & vbTab & vbTab & ASCII_StringRcv & vbNewLine _
-                                       & "Gelesen (TID):" & vbTab & vbTab & MyRcvString.Remove(0, 55) & vbNewLine _
+                                       & "Gelesen (TID):" & vbTab & vbTab & If(MyRcvString.Length > 55, MyRcvString.Remove(0, 55), MyRcvString) & vbNewLine _
                                        & "hinzugefügt am:" & vbTab & vbTab & DateTime.Now.ToString & vbNewLine
                     'VbTab, only in VB possible instead of '\t'
                     IO.File.AppendAllText(DirectorySFD, sIEC)
@@ -333,9 +332,9 @@ Partial Public Class DynamicFormF190_EU
 
                         oSheet.Cells(MyLine, 1) = ASCII_StringSnd
                         oSheet.Cells(MyLine, 2) = ASCII_StringRcv
-                        ' Same 55-character rule as the text record. On the FEHLER paths this
-                        ' throws after cells 1 and 2 are set, before Save and Quit.
-                        oSheet.Cells(MyLine, 3) = MyRcvString.Remove(0, 55)
+                        ' Same 55-character rule as the text record. On the FEHLER paths the
+                        ' shorter text is written whole.
+                        oSheet.Cells(MyLine, 3) = If(MyRcvString.Length > 55, MyRcvString.Remove(0, 55), MyRcvString)
                         oSheet.Cells(MyLine, 4) = DateTime.Now.ToString 'zeit abspeichern
                         ' MyLine lives on the form, so rows continue across calls, one row per
                         ' record.
@@ -351,11 +350,13 @@ Partial Public Class DynamicFormF190_EU
             End If
 
         Catch ex As Exception
+            ' Short replies end their handling here by design; a record that could not be written is reported.
+            If bCreateFiles Then txtAnzeige.AppendText(DateTime.Now & " : Failure: " & ex.Message & vbNewLine)
         End Try
 
         'convert rcvString (hex, but ascii...) into ascii data
-        If chkData2ASCII.Checked = True AndAlso rcvstring(5) = "00" AndAlso optWords.Checked = True AndAlso cmbReadWrite.Text = "single read words" _
-            Or cmbReadWrite.Text = "enhanced read words" Then
+        If chkData2ASCII.Checked = True AndAlso rcvstring(5) = "00" AndAlso optWords.Checked = True AndAlso (cmbReadWrite.Text = "single read words" _
+            Or cmbReadWrite.Text = "enhanced read words") Then
 
             ASCII_StringRcv = "" 'empty string, so in next loop, it's empty, if enhanced cmd, then it will be filled
             ' Parts from 25 on with values 32 to 126 become characters, and others are written as
@@ -385,7 +386,9 @@ Partial Public Class DynamicFormF190_EU
 
     Private Sub tsslblIP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsslblIP.TextChanged
         ' IP-Adresse holen
-        Dim address As System.Net.IPAddress = System.Net.Dns.GetHostEntry(My.Computer.Name).AddressList(0)
+        ' The first IPv4 non-loopback address, else the first address.
+        Dim addrs As System.Net.IPAddress() = System.Net.Dns.GetHostEntry(My.Computer.Name).AddressList
+        Dim address As System.Net.IPAddress = If(Array.Find(addrs, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork AndAlso Not System.Net.IPAddress.IsLoopback(a)), addrs(0))
         tsslblIP.Text = address.ToString  'IP-Adresse in Statusleiste schreiben
     End Sub
 
