@@ -30,6 +30,7 @@ Partial Public Class DynamicFormF190_EU
                 If .ShowDialog() = DialogResult.OK Then
 
                     Dim xlsApp As New Excel.Application
+                    Try
                     Dim xlsBook As Excel.Workbook = xlsApp.Workbooks.Open(OpenFileDialogImport.FileName)
                     ' Item(1) picks the first sheet by position, not by name.
                     Dim xlsSheet As Excel.Worksheet = xlsBook.Worksheets.Item(1)
@@ -52,9 +53,12 @@ Partial Public Class DynamicFormF190_EU
                     ' becomes "25". Q Value, Memory Bank and Number of Tags then get a leading
                     ' ".", e.g. "x4" becomes ".4".
                     xlsBook.Close()
-                    xlsApp = Nothing
                     xlsBook = Nothing
                     xlsSheet = Nothing
+                    Finally
+                    xlsApp.Quit()
+                    End Try
+                    xlsApp = Nothing
                     OpenFileDialogImport = Nothing
 
                     'Power Transmit
@@ -318,10 +322,10 @@ Partial Public Class DynamicFormF190_EU
             '##############################################################################
             'RFID Tag fehlerhaft
             If InStr(Full_cmd, "05") > 0 And optSFix.Checked = True Then
-                ' Colours every row whose command column contains "05" anywhere, including rows
-                ' added earlier, not only the current frame.
+                ' Colours the rows whose command column contains the text after the first 7
+                ' characters of this frame.
                 For Each lvItem As ListViewItem In lvEPC.Items
-                    If lvItem.SubItems(1).Text.Contains("05") Then
+                    If lvItem.SubItems(1).Text.Contains(command.Remove(0, 7)) Then
                         lvEPC.Select()
                         lvItem.BackColor = Color.Red
                     End If
@@ -333,11 +337,11 @@ Partial Public Class DynamicFormF190_EU
         Catch ex As Exception
         End Try
         ' Runs whether or not the Try succeeded, scrolling to the last row.
-        lvEPC.Items(lvEPC.Items.Count - 1).EnsureVisible()
+        If lvEPC.Items.Count > 0 Then lvEPC.Items(lvEPC.Items.Count - 1).EnsureVisible()
     End Sub
     ''' <summary>
-    ''' Same as ReadList_Singleframe, but the response and length byte sit 6 characters further in,
-    ''' and faulty rows are matched by this frame's own text.
+    ''' Same as ReadList_Singleframe, but the response and length byte sit 6 characters further in.
+    ''' Faulty rows are matched by this frame's own text.
     ''' </summary>
     Private Sub ReadList_Multiframe(ByVal command As String, ByVal Full_cmd As String)
 
@@ -415,7 +419,7 @@ Partial Public Class DynamicFormF190_EU
             Count_list = Count_list + 1
         Catch ex As Exception
         End Try
-        lvEPC.Items(lvEPC.Items.Count - 1).EnsureVisible()
+        If lvEPC.Items.Count > 0 Then lvEPC.Items(lvEPC.Items.Count - 1).EnsureVisible()
 
     End Sub
     ''' <summary>
@@ -459,6 +463,7 @@ Partial Public Class DynamicFormF190_EU
                     sw.Flush()
                     lvw_SaveData = True
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                     ' Closes the file on success and on failure.
                     If Not IsNothing(sw) Then sw.Close()
