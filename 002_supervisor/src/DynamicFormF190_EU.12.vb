@@ -231,7 +231,8 @@ Partial Public Class DynamicFormF190_EU
         Dim result As DialogResult
         Dim loopcancel As Integer
         result = MessageBox.Show("Multiframe-Mode and parameter 'IF' need to be set in order to read RSSI!" & vbCrLf & "RFID Supervisor will set up these parameter automatically.", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning)
-        If result = DialogResult.OK And lvEPC.SelectedItems.Count > 0 Then
+        If result <> DialogResult.OK Then Exit Sub
+        If lvEPC.SelectedItems.Count > 0 Then
             ' These steps run in order: multiframe mode, then IF, then the tag filter. Each waits
             ' two counter steps before the next is sent.
             telegramm = RFID.write_protocol_mode(Me.cmbChannel.Text, RFID.get_ascii2hex(Me.cmbSysCode.Text), "4D")    'Turn multiframe-mode on
@@ -261,9 +262,10 @@ Partial Public Class DynamicFormF190_EU
             Do
                 Application.DoEvents()
             Loop Until counter = loopcancel
-            ' Points are cleared but index_counter is not, so the axis window and cycle count
-            ' continue from the previous run.
+            ' The points are cleared and index_counter is reset, so the axis window and cycle
+            ' count start again from the beginning.
             Chart1.Series("RSSI-Value").Points.Clear()
+            index_counter = 0
             Chart1.Enabled = True
             Me.txtCycle.Visible = True
             Me.txtResult.Visible = True
@@ -433,12 +435,19 @@ Partial Public Class DynamicFormF190_EU
         Dim ValueList As List(Of String) = New List(Of String)
         'Sending an request to the called Webserver page (Homepage)
         Dim Request As HttpWebRequest = WebRequest.Create("http://" + cmbIP.Text + "/")  'Not done via WebClient(add reference to System.Net)
-        'Getting Answer of that Request
-        Dim Response As HttpWebResponse = Request.GetResponse()
-        'Getting the Stream of the Page
-        Dim sr As StreamReader = New StreamReader(Response.GetResponseStream())
-        'Reading the Stream as String
-        page = sr.ReadToEnd()
+        Try
+            'Getting Answer of that Request
+            Using Response As HttpWebResponse = Request.GetResponse()
+                'Getting the Stream of the Page
+                Using sr As StreamReader = New StreamReader(Response.GetResponseStream())
+                    'Reading the Stream as String
+                    page = sr.ReadToEnd()
+                End Using
+            End Using
+        Catch ex As WebException
+            MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
 
         'Defining the REGEX-Pattern we want to search in the homepage
         Dim pattern As New Regex("<td class=\""inputdescription\""\>(?<string>(.*))\<\/td\>", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
