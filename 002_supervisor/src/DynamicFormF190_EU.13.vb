@@ -42,18 +42,19 @@ Partial Public Class DynamicFormF190_EU
                 request.ContentLength = bytesToSend.Length
 
                 Dim requestStream As IO.Stream = request.GetRequestStream()
-
-                requestStream.Write(bytesToSend, 0, bytesToSend.Length)
-
-                Dim response As Net.HttpWebResponse = CType(request.GetResponse(), Net.HttpWebResponse)
-
-                Dim sr As New System.IO.StreamReader(response.GetResponseStream)
+                Try
+                    requestStream.Write(bytesToSend, 0, bytesToSend.Length)
+                Finally
+                    requestStream.Close()
+                End Try
 
                 Dim stringResponse As String
-                stringResponse = sr.ReadToEnd() 'Hier wird die Antwort der SE ausgelesen
-                sr.Close()
-                requestStream.Close()
-                response.Close()
+                Using response As Net.HttpWebResponse = CType(request.GetResponse(), Net.HttpWebResponse)
+                    Dim sr As New System.IO.StreamReader(response.GetResponseStream)
+
+                    stringResponse = sr.ReadToEnd() 'Hier wird die Antwort der SE ausgelesen
+                    sr.Close()
+                End Using
                 If stringResponse.Contains("Show logged lines") Then
 
                     MessageBox.Show("Login successful!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -71,6 +72,8 @@ Partial Public Class DynamicFormF190_EU
                 MessageBox.Show("Enter User and password!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
+            Dim webEx As Net.WebException = TryCast(ex, Net.WebException)
+            If webEx IsNot Nothing AndAlso webEx.Response IsNot Nothing Then webEx.Response.Close()
             MessageBox.Show("Server not responding" & vbNewLine & " Invalid username or password", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
@@ -130,12 +133,15 @@ Partial Public Class DynamicFormF190_EU
                 Dim j As Integer = 0
                 Dim strArray2 = New String() {"TABLE2", "Transitional", "Rights"}
                 While j < list2.Count
+                    Dim removed As Boolean = False
                     For Each substring In strArray2
                         If list2(j).Contains(substring) Then
                             list2.RemoveAt(j)
+                            removed = True
+                            Exit For
                         End If
                     Next
-                    j += 1
+                    If Not removed Then j += 1
                 End While
 
                 Dim difference As IEnumerable(Of String) = list2.Except(list3) 'Unterschiedsmenge bilden; neue Einträge
@@ -151,7 +157,7 @@ Partial Public Class DynamicFormF190_EU
                     End If
                 Next
 
-                If notadded = 1 Then
+                If notadded <= 1 Then
                     ListBox3.Items.Add("No new data since last update!")
                 End If
 
@@ -160,7 +166,7 @@ Partial Public Class DynamicFormF190_EU
                 Next
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Refresh failed:" & vbNewLine & ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -182,11 +188,11 @@ Partial Public Class DynamicFormF190_EU
     End Sub
 
     Private Sub tmrDataLogging_Tick(sender As System.Object, e As System.EventArgs) Handles tmrDataLogging.Tick
-        tmrDataLogging.Interval = CInt(txtRefresh.Text)
         Dim user As String = txtUserLogging.Text
         Dim password As String = txtPWLogging.Text
 
         Try
+            tmrDataLogging.Interval = CInt(txtRefresh.Text)
             If user <> "" And password <> "" Then
                 Dim Authorisationcode As String = "Basic " + Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(user & ":" & password))
                 Dim bytesToSend As Byte()
@@ -204,18 +210,19 @@ Partial Public Class DynamicFormF190_EU
                 request.ContentLength = bytesToSend.Length
 
                 Dim requestStream As IO.Stream = request.GetRequestStream()
-
-                requestStream.Write(bytesToSend, 0, bytesToSend.Length)
-
-                Dim response As Net.HttpWebResponse = CType(request.GetResponse(), Net.HttpWebResponse)
-
-                Dim sr As New System.IO.StreamReader(response.GetResponseStream)
+                Try
+                    requestStream.Write(bytesToSend, 0, bytesToSend.Length)
+                Finally
+                    requestStream.Close()
+                End Try
 
                 Dim stringResponse As String
-                stringResponse = sr.ReadToEnd()
-                sr.Close()
-                requestStream.Close()
-                response.Close()
+                Using response As Net.HttpWebResponse = CType(request.GetResponse(), Net.HttpWebResponse)
+                    Dim sr As New System.IO.StreamReader(response.GetResponseStream)
+
+                    stringResponse = sr.ReadToEnd()
+                    sr.Close()
+                End Using
 
                 Dim myRegex As New Text.RegularExpressions.Regex("\s..[0-9].+", System.Text.RegularExpressions.RegexOptions.IgnoreCase _
     Or System.Text.RegularExpressions.RegexOptions.Compiled)
@@ -235,12 +242,15 @@ Partial Public Class DynamicFormF190_EU
                 Dim j As Integer = 0
                 Dim strArray2 = New String() {"TABLE2", "Transitional", "Rights"}
                 While j < list2.Count
+                    Dim removed As Boolean = False
                     For Each substring In strArray2
                         If list2(j).Contains(substring) Then
                             list2.RemoveAt(j)
+                            removed = True
+                            Exit For
                         End If
                     Next
-                    j += 1
+                    If Not removed Then j += 1
                 End While
 
                 Dim difference As IEnumerable(Of String) = list2.Except(list3)
@@ -278,7 +288,8 @@ Partial Public Class DynamicFormF190_EU
                 End If
             End If
         Catch ex As Exception
-
+            Dim webEx As Net.WebException = TryCast(ex, Net.WebException)
+            If webEx IsNot Nothing AndAlso webEx.Response IsNot Nothing Then webEx.Response.Close()
         End Try
     End Sub
 
