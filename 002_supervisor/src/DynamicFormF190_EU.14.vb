@@ -18,18 +18,18 @@ Partial Public Class DynamicFormF190_EU
             Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
-        ' Busy-waits while pumping messages until counter has moved on by exactly two; if it skips
-        ' past iStart or never gets there, the loop never ends. This step and all later ones run
+        ' Busy-waits while pumping messages until counter has moved on by at least two; if it
+        ' never gets there, the loop never ends. This step and all later ones run
         ' even when the send failed.
         iStart = counter + 2
         ' Application.DoEvents lets other buttons run inside this loop, so another command can
         ' start before this one has been answered.
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
+        Loop Until counter >= iStart
         ' Drops the first six characters of the received text and shows the rest. A reply shorter
-        ' than six characters throws here.
-        txtALLPT.Text = txtRcvHData.Text.Substring(6)
+        ' than six characters gives an empty box.
+        txtALLPT.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL TA - Tries Allowed
         telegramm = read_tries_allowed(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -42,8 +42,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLTA.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLTA.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Q Value
         telegramm = read_qvalue(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -56,8 +56,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLQW.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLQW.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Memory Bank
         telegramm = read_memory_bank(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -70,8 +70,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLMB.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLMB.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Sensing Mode
         telegramm = read_sensing_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -84,8 +84,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLSM.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLSM.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Tag Count 
         telegramm = read_NumbTag(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -98,8 +98,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLNT.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLNT.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Protocol Mode
         telegramm = read_protocol_mode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -112,8 +112,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLQV.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLQV.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Channel DRM
         telegramm = read_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -126,8 +126,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLCD.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLCD.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Antenna Polarisation
         telegramm = read_antenna_polarisation(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -140,8 +140,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLAP.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLAP.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL EX5
         telegramm = read_enhanced_status_5(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -154,8 +154,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLE5.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLE5.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Region Code
         telegramm = read_regioncode(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -168,8 +168,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLRC.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLRC.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Interface
         telegramm = read_IF(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text))
@@ -182,8 +182,8 @@ Partial Public Class DynamicFormF190_EU
         iStart = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
-        txtALLIF.Text = txtRcvHData.Text.Substring(6)
+        Loop Until counter >= iStart
+        txtALLIF.Text = Mid(txtRcvHData.Text, 7)
 
     End Sub
 
@@ -287,9 +287,9 @@ Partial Public Class DynamicFormF190_EU
 
             Copy2 = False
 
-            ' The copy counts as good only if the text read back from tag 2 matches the text read
-            ' from tag 1 exactly.
-            If txtCopy1.Text = txtCopy2.Text Then
+            ' The copy counts as good only if tag 1 gave data and the text read back from tag 2
+            ' matches the text read from tag 1 exactly.
+            If txtCopy1.Text <> "" And txtCopy1.Text = txtCopy2.Text Then
                 txtSuccessCopy.Text = "Copy process successful"
                 txtSuccessCopy.BackColor = Color.Green
             Else
@@ -299,6 +299,7 @@ Partial Public Class DynamicFormF190_EU
 
         Else
 
+            Copy = False
             MessageBox.Show("Please enter WordAddress and Number of Words to read!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         End If
