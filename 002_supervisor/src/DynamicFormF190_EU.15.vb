@@ -226,14 +226,14 @@ Partial Public Class DynamicFormF190_EU
 
         '3.Wort 2 beginnend 
         Dim k, l As Integer
+        l = 1
         For k = 1 To incLastWordAtZero
-            l = 1
 
             If k = 1 Then 'bei erster wort iteration soll mit Wort2 begonnen werden
                 ' First pass joins the header byte, a 00 byte and the first 83 dotted characters,
-                ' which are 28 bytes (28 × 3 − 1). Substring throws if the text is shorter than 83
-                ' characters.
-                telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), "01", (EPC_neu & ".00." & Me.txtLongEPCData.Text.Substring(0, 83)))
+                ' which are 28 bytes (28 × 3 − 1). A text shorter than 83 characters is taken
+                ' whole.
+                telegramm = RFIDLibrary.RFIDControl.RFID.single_write_words16(Me.cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(Me.cmbSysCode.Text), "01", (EPC_neu & ".00." & Me.txtLongEPCData.Text.Substring(0, Math.Min(83, Me.txtLongEPCData.Text.Length))))
                 If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
@@ -245,8 +245,7 @@ Partial Public Class DynamicFormF190_EU
 
 
                 Loop Until counter = t
-                EL = CStr(l + 15)
-                k = k + 1
+                EL = CStr(CInt(PLenHex) - 15 * l + 2)
             Else
                 ' Later passes take the l-th 90-character slice counted back from the end of the
                 ' dotted text. Substring throws once the text is shorter than 90 × l.
@@ -264,8 +263,8 @@ Partial Public Class DynamicFormF190_EU
 
 
                 Loop Until counter = t
-                EL = CStr(l + 15)
                 l = l + 1
+                EL = CStr(CInt(PLenHex) - 15 * l + 2)
             End If
 
         Next
