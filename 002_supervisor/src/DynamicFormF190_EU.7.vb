@@ -110,13 +110,14 @@ Partial Public Class DynamicFormF190_EU
 
     ''' <summary>
     ''' This never reads optERP.Checked, so it runs on both checking and clearing optERP, and every
-    ''' switch away from ERP also enables the combo boxes. The check boxes are locked only while
+    ''' switch away from ERP also sets each combo box to follow its port check box. The check boxes are locked only while
     ''' chkCPower is not checked.
     ''' </summary>
     Private Sub optERP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optERP.CheckedChanged
         For Each c As Control In gbxPTrans.Controls
             If TypeOf c Is ComboBox Then
-                c.Enabled = True
+                Dim port As Control() = Me.Controls.Find(c.Name.Replace("cmbPTTrans", "chkCTP"), True)
+                c.Enabled = port.Length > 0 AndAlso TypeOf port(0) Is CheckBox AndAlso DirectCast(port(0), CheckBox).Checked
             End If
             If chkCPower.Checked = False Then
                 If TypeOf c Is CheckBox Then
