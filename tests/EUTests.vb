@@ -350,6 +350,8 @@ Public Class EUTests
         w.chkSCD.Checked = True
         w.cmbDRM1.Text = "0D" : w.cmbDRM2.Text = "04"
         Assert.Equal(".00.02.0D.04", Antenna(w.optDRM, w.chkSCD, w.chkRCD))
+        w.cmbDRM2.Text = "none" : w.cmbDRM3.Text = "0A"
+        Assert.Equal(".00.02.0D.0A", Antenna(w.optDRM, w.chkSCD, w.chkRCD))
         w.rbSM.Checked = True
         w.chkSSM.Checked = True
         w.nudSM.Value = 500

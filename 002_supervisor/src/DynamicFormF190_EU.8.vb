@@ -87,21 +87,18 @@ Partial Public Class DynamicFormF190_EU
             End If
             '##########################################################################
         ElseIf optDRM.Checked = True And chkSCD.Checked = True Then
-            ' Example: "12.34.none.none" becomes "12.34" and "12.34.56.none" becomes "12.34.56".
-            ' The clean-up gives these results only when the "none" entries fill the last slots.
+            ' Example: "12.34.none.none" becomes "12.34" and "12.none.56.none" becomes "12.56".
             DRMread = cmbDRM1.Text & "." & cmbDRM2.Text & "." & cmbDRM3.Text & "." & cmbDRM4.Text
             ' The list is only cleaned when some slot says "none". With four real entries it goes
             ' out as "a.b.c.d".
             If InStr(DRMread, DRM) > 0 Then
-                DRMread = Replace(DRMread, DRM, "")
-                ' "..." has to go before "..". For "12.none.none.none", removing "none" leaves
-                ' "12...". Stripping ".." first would turn that into "12." and leave a stray dot.
+                ' The "none" parts and the empty parts they leave are dropped and the rest is
+                ' rejoined with dots, so no "..." or ".." is left for the lines below.
+                DRMread = String.Join(".", Replace(DRMread, DRM, "").Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries))
                 DRMread = Replace(DRMread, DRMtemp, "")
                 DRMread = Replace(DRMread, DRMtemp2, "")
-                ' When only the fourth slot is "none", one trailing dot is left that neither
-                ' pattern removes, so the last character is cut. For example, "12.34.56." becomes
-                ' "12.34.56".
-                If cmbDRM3.Text <> "none" Then
+                ' Only a dot left at the end is cut, never a character of the last entry.
+                If DRMread.EndsWith(".") Then
                     DRMread = DRMread.Substring(0, DRMread.Length - 1)
                 End If
 
