@@ -133,19 +133,17 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
 
             End If
-            ' Waits until counter has moved on by exactly two from its value here.
+            ' Waits until counter has moved on by at least two from its value here.
             ' Application.DoEvents keeps the form pumping messages so the reply can arrive and
-            ' update the text boxes. There is no timeout, and if counter skips past i the loop
-            ' keeps running.
+            ' update the text boxes. It waits only when the command was sent.
             i = counter + 2
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
             ' Drops the first six characters of the received data and keeps the rest as the list
-            ' contents. The received text must be at least six characters long, or Substring
-            ' throws.
-            txtFL1.Text = txtRcvHData.Text.Substring(6)
+            ' contents. A text shorter than six characters gives an empty box.
+            txtFL1.Text = Mid(txtRcvHData.Text, 7)
             ''read filter list 2
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "02")
             If telegramm.success = sendstatus.ok Then
@@ -156,8 +154,8 @@ Partial Public Class DynamicFormF190_EU
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop While counter <> i
-            txtFL2.Text = txtRcvHData.Text.Substring(6)
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
+            txtFL2.Text = Mid(txtRcvHData.Text, 7)
             ''read filter list 3
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = sendstatus.ok Then
@@ -168,8 +166,8 @@ Partial Public Class DynamicFormF190_EU
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop While counter <> i
-            txtFL3.Text = txtRcvHData.Text.Substring(6)
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
+            txtFL3.Text = Mid(txtRcvHData.Text, 7)
 
             '*********************************set filtermode on/off***********!*******************************************
         ElseIf (rbFiltermode.Checked = True) And (rbfiltermodeON.Checked = True) Then
