@@ -5,10 +5,10 @@ Partial Public Class DynamicFormF190_FR1
 
 #Region "GUI-Ausfuehrungen"
     ''' <summary>
-    ''' Handles only optAC changes. The optTA and optE5 branches take effect when optAC is cleared
-    ''' because one of them was selected, so exactly one of the three groups is enabled.
+    ''' Handles optAC, optTA and optE5 changes, so the groups follow whichever option is selected
+    ''' and exactly one of the three groups is enabled.
     ''' </summary>
-    Private Sub optAC_CheckedChanged(sender As Object, e As EventArgs) Handles optAC.CheckedChanged
+    Private Sub optAC_CheckedChanged(sender As Object, e As EventArgs) Handles optAC.CheckedChanged, optTA.CheckedChanged, optE5.CheckedChanged
         If optAC.Checked = True Then
             gbxACollision.Enabled = True
             gbxTAllowed.Enabled = False
@@ -178,15 +178,15 @@ Partial Public Class DynamicFormF190_FR1
             End If
             counterTarget = counter + 2
             counterTarget = counter + 2
-            ' This loop returns only when counter equals counterTarget exactly. The wait still
-            ' runs after a failed send. Application.DoEvents keeps messages pumping so the reply
+            ' This loop returns once counter reaches counterTarget, or at once after a failed
+            ' send. Application.DoEvents keeps messages pumping so the reply
             ' handling can run while the loop spins.
             Do
                 Application.DoEvents()
-            Loop Until counter = counterTarget
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
             ' Keeps the reply text after its first six characters. Text shorter than six
-            ' characters raises ArgumentOutOfRangeException.
-            txtFL1.Text = txtRcvHData.Text.Substring(6)
+            ' characters gives an empty result.
+            txtFL1.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "02")
             If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
@@ -196,8 +196,8 @@ Partial Public Class DynamicFormF190_FR1
             counterTarget = counter + 2
             Do
                 Application.DoEvents()
-            Loop Until counter = counterTarget
-            txtFL2.Text = txtRcvHData.Text.Substring(6)
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
+            txtFL2.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFID.sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
@@ -207,8 +207,8 @@ Partial Public Class DynamicFormF190_FR1
             counterTarget = counter + 2
             Do
                 Application.DoEvents()
-            Loop Until counter = counterTarget
-            txtFL3.Text = txtRcvHData.Text.Substring(6)
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
+            txtFL3.Text = Mid(txtRcvHData.Text, 7)
         ElseIf rbFiltermode.Checked = True And rbfiltermodeON.Checked = True Then
             telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
             If telegramm.success = RFID.sendstatus.ok Then
