@@ -41,7 +41,13 @@ Partial Public Class DynamicFormF190_FR1
         Dim result As String() = lstnng.Split(sep)
 
         ' Fields are read in order. A short reply fills the boxes up to the first missing index,
-        ' and the rest, including strStatF190, keep the previous reply's values.
+        ' and the rest, including strStatF190, are left empty.
+        txtRcvHLength.Text = ""
+        txtRcvHCmd.Text = ""
+        txtRcvHChannel.Text = ""
+        txtRcvHStatus.Text = ""
+        txtRcvHCount.Text = ""
+        strStatF190 = ""
         Try
             ' Length spans two fields and is shown joined by a dot, so "00" and "0C" give "00.0C".
             txtRcvHLength.Text = "" & result(1) & "." & result(2)
@@ -49,8 +55,8 @@ Partial Public Class DynamicFormF190_FR1
             txtRcvHChannel.Text = "" & result(4)
 
             txtRcvHStatus.Text = "" & result(5)
-            txtRcvHCount.Text = "" & result(6)
             strStatF190 = txtRcvHStatus.Text
+            txtRcvHCount.Text = "" & result(6)
 
 
         Catch exz As Exception
@@ -135,11 +141,11 @@ Partial Public Class DynamicFormF190_FR1
 
             'MD:
 
-            If result(5) = "00" And rbMD.Checked = True And tc1.SelectedTab Is TabPage2 Then
+            If result(5) = "00" And rbMD.Checked = True And MD_Help = True And tc1.SelectedTab Is TabPage2 Then
 
 
-                ' This runs on every status 00 reply while MD and TabPage2 are selected; MD_Help
-                ' is not tested here.
+                ' This runs on a status 00 reply while MD and TabPage2 are selected and MD_Help
+                ' is set.
                 For i As Integer = 7 To result.Count() - 1
                     'information starts at position 7 in result (split string) - until last substring is result.count()-1
                     values(index_Val) = result(i)
@@ -213,10 +219,9 @@ Partial Public Class DynamicFormF190_FR1
             End If
 
 
-            ' VB's And evaluates both sides, so result(7) is read even when optFix is off. A reply
-            ' with fewer than eight fields throws here, and the Catch then skips the tag lists,
-            ' the active bank and the copy boxes.
-            If optFix.Checked And result(7) = "E2" And tc1.SelectedTab.Text = "Read/Write Data" Then
+            ' AndAlso stops at the first false test, so result(7) is read only when optFix is on
+            ' and the reply has at least eight fields.
+            If optFix.Checked AndAlso result.Count() > 7 AndAlso result(7) = "E2" AndAlso tc1.SelectedTab.Text = "Read/Write Data" Then
                 readtolist_taginfo_singleframe(txtRcvHData.Text)
 
             End If
@@ -294,9 +299,10 @@ Partial Public Class DynamicFormF190_FR1
 
     Private Sub tsslblIP_TextChanged(sender As System.Object, e As System.EventArgs) Handles tsslblIP.TextChanged
         Dim ipAddress As System.Net.IPAddress
-        ' Only the first resolved address is shown. On a host with several adapters it may be IPv6
-        ' or not the one facing the reader.
-        ipAddress = System.Net.Dns.GetHostEntry(My.Computer.Name).AddressList(0)
+        ' The first resolved IPv4 non-loopback address is shown, else the first address. On a host
+        ' with several adapters it may not be the one facing the reader.
+        ipAddress = Array.Find(System.Net.Dns.GetHostEntry(My.Computer.Name).AddressList, Function(a) a.AddressFamily = System.Net.Sockets.AddressFamily.InterNetwork AndAlso Not System.Net.IPAddress.IsLoopback(a))
+        If ipAddress Is Nothing Then ipAddress = System.Net.Dns.GetHostEntry(My.Computer.Name).AddressList(0)
         tsslblIP.Text = ipAddress.ToString
     End Sub
 
