@@ -39,16 +39,15 @@ Partial Public Class DynamicFormF190_FR1
             UID_length = Len(TAGTYP) / 2 * 8
             ' Select of Tag-Manufacturer
             Select Case TagType_index
-                ' The one-character string is compared numerically against these cases. A
-                ' non-numeric character throws, and the empty Catch drops the frame without
-                ' listing it.
-                Case 1
+                ' The one-character string is compared as text against these cases. Any other
+                ' character, including a hexadecimal letter, shows as unknown.
+                Case "1"
                     manufacturer = "Impinj"
-                Case 3
+                Case "3"
                     manufacturer = "Alien"
-                Case 6
+                Case "6"
                     manufacturer = "NXP"
-                Case 7
+                Case "7"
                     manufacturer = "ST"
                 Case Else
                     manufacturer = "unknown"
@@ -446,9 +445,10 @@ Partial Public Class DynamicFormF190_FR1
                 System.Windows.Forms.Application.DoEvents()
 
             End While
-            ' Clearing the points does not reset index_counter, so the X-axis window continues
-            ' from the earlier count. Only cmdClearChart resets it.
+            ' Clearing the points also resets index_counter, so the X-axis window starts again
+            ' at 0 on the next tick.
             Chart1.Series("RSSI-Value").Points.Clear()
+            index_counter = 0
             Chart1.Enabled = True
             txtCycle.Visible = True
             txtResult.Visible = True
@@ -458,7 +458,7 @@ Partial Public Class DynamicFormF190_FR1
             cmdClearChart.Enabled = True
             tc1.SelectedTab = TabPage5
 
-        Else
+        ElseIf result = DialogResult.OK Then
             MessageBox.Show("Please select a Tag from list first!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -634,11 +634,18 @@ Partial Public Class DynamicFormF190_FR1
 
         Dim request As HttpWebRequest = WebRequest.Create("http://" & cmbIP.Text & "/")
 
-        ' GetResponse throws WebException on a failed connection or an error status, and nothing
-        ' in this handler catches it.
-        Dim web As HttpWebResponse = request.GetResponse
-        Dim sr As New IO.StreamReader(web.GetResponseStream)
-        response = sr.ReadToEnd()
+        ' GetResponse throws WebException on a failed connection or an error status; the handler
+        ' then shows the message and stops.
+        Try
+            Using web As HttpWebResponse = request.GetResponse
+                Using sr As New IO.StreamReader(web.GetResponseStream)
+                    response = sr.ReadToEnd()
+                End Using
+            End Using
+        Catch ex As WebException
+            MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
 
         ' The greedy (.*) cannot cross a line break, but two cells on one line merge into one
         ' match and shift every later index.
