@@ -559,7 +559,7 @@ Public Class FR1Tests
         w.cmdSaveLog.PerformClick()
         Assert.Contains(read, IO.File.ReadAllText(dialogFile))
         w.cmdRefreshDataLog.PerformClick()
-        Assert.Empty(lines())
+        Assert.Equal({"No new data since last update!"}, lines())
         Click(w.TabPage3, w.cmdQuit)
         Dim autolog As String = IO.Path.Combine(IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)).FullName, "Autolog.txt")
         w.tc1.SelectedTab = w.TabPage6

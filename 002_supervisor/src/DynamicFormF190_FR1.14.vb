@@ -20,6 +20,13 @@ Partial Public Class DynamicFormF190_FR1
         End If
     End Sub
 
+    Private Sub CloseErrorResponse(ByVal ex As Exception)
+        Dim wex As WebException = TryCast(ex, WebException)
+        If wex IsNot Nothing AndAlso wex.Response IsNot Nothing Then
+            wex.Response.Close()
+        End If
+    End Sub
+
     Private Sub cmdLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLogin.Click
         Dim user As String = txtUserLogging.Text
         Dim pw As String = txtPWLogging.Text
@@ -43,17 +50,23 @@ Partial Public Class DynamicFormF190_FR1
                 request.ContentLength = sendByte.Length
 
                 Dim sendStream As Stream = request.GetRequestStream()
-                sendStream.Write(sendByte, 0, sendByte.Length)
+                Try
+                    sendStream.Write(sendByte, 0, sendByte.Length)
+                Finally
+                    sendStream.Close()
+                End Try
 
                 Dim returnResponse As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                Dim page As String = ""
+                Try
+                    Dim sr As System.IO.StreamReader = New System.IO.StreamReader(returnResponse.GetResponseStream())
 
-                Dim sr As System.IO.StreamReader = New System.IO.StreamReader(returnResponse.GetResponseStream())
+                    page = sr.ReadToEnd()
 
-                Dim page As String = sr.ReadToEnd()
-
-                sr.Close()
-                sendStream.Close()
-                returnResponse.Close()
+                    sr.Close()
+                Finally
+                    returnResponse.Close()
+                End Try
 
                 If page.Contains("Show logged lines") Then
                     System.Windows.Forms.MessageBox.Show("Login successful!", "Information", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
@@ -74,6 +87,7 @@ Partial Public Class DynamicFormF190_FR1
             End If
 
         Catch ex As Exception
+            CloseErrorResponse(ex)
             System.Windows.Forms.MessageBox.Show("Server not responding\n Invalid username or password", "Information", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
 
         End Try
@@ -158,7 +172,7 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                 Next
-                If count = 1 Then
+                If count <= 1 Then
                     ListBox3.Items.Add("No new data since last update!")
                 End If
 
@@ -168,6 +182,7 @@ Partial Public Class DynamicFormF190_FR1
                 Next
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show("Unable to refresh data log: " & ex.Message, "Information", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -187,7 +202,10 @@ Partial Public Class DynamicFormF190_FR1
     End Sub
 
     Private Sub tmrDataLogging_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDataLogging.Tick
-        Me.tmrDataLogging.Interval = txtRefresh.Text
+        Dim refreshInterval As Integer
+        If Integer.TryParse(txtRefresh.Text, refreshInterval) AndAlso refreshInterval > 0 Then
+            Me.tmrDataLogging.Interval = refreshInterval
+        End If
         Dim user As String = txtUserLogging.Text
         Dim pw As String = txtPWLogging.Text
 
@@ -210,17 +228,23 @@ Partial Public Class DynamicFormF190_FR1
                 request.ContentLength = sendByte.Length
 
                 Dim sendStream As Stream = request.GetRequestStream()
-                sendStream.Write(sendByte, 0, sendByte.Length)
+                Try
+                    sendStream.Write(sendByte, 0, sendByte.Length)
+                Finally
+                    sendStream.Close()
+                End Try
 
                 Dim returnResponse As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                Dim page As String = ""
+                Try
+                    Dim sr As System.IO.StreamReader = New System.IO.StreamReader(returnResponse.GetResponseStream())
 
-                Dim sr As System.IO.StreamReader = New System.IO.StreamReader(returnResponse.GetResponseStream())
+                    page = sr.ReadToEnd()
 
-                Dim page As String = sr.ReadToEnd()
-
-                sr.Close()
-                sendStream.Close()
-                returnResponse.Close()
+                    sr.Close()
+                Finally
+                    returnResponse.Close()
+                End Try
 
                 Dim pattern4 As Regex = New Regex("\s..[0-9].+", RegexOptions.IgnoreCase Or RegexOptions.Compiled)
                 Dim mymatch4 As MatchCollection = pattern4.Matches(page)
@@ -258,7 +282,7 @@ Partial Public Class DynamicFormF190_FR1
                 End While
 
                 Dim missing As IEnumerable(Of String) = list2.Except(list3)
-                missing.Reverse()
+                missing = missing.Reverse()
 
 
                 For Each lines As String In missing
@@ -298,6 +322,8 @@ Partial Public Class DynamicFormF190_FR1
                 End If
             End If
         Catch ex As Exception
+            CloseErrorResponse(ex)
+            txtAnzeige.AppendText(DateTime.Now & " : Data logging refresh failed: " & ex.Message & vbCrLf)
         End Try
 
     End Sub
