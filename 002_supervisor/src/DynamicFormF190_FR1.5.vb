@@ -23,7 +23,7 @@ Partial Public Class DynamicFormF190_FR1
             Catch ex As Exception
                 'Do Nothing
             End Try
-            txtAnzeige.AppendText(Date.Now + " : Connected" + vbNewLine)
+            If connection Then txtAnzeige.AppendText(Date.Now + " : Connected" + vbNewLine)
 
             'Connection, initialize output screen and buttons
             txtAnzeige.AppendText(Date.Now + " : Initialize..." + vbNewLine)
@@ -38,14 +38,14 @@ Partial Public Class DynamicFormF190_FR1
 
                     Dim goal As Integer
                     goal = counter + 2
-                    ' Waits until counter has advanced by exactly two from its value here, for
-                    ' example 5 to a goal of 7. The loop has no timeout and exits only on
-                    ' equality. Application.DoEvents keeps the message loop running so the code
+                    ' Waits until counter has advanced by at least two from its value here, for
+                    ' example 5 to a goal of 7. The loop has no timeout and exits once counter
+                    ' reaches or passes goal. Application.DoEvents keeps the message loop running so the code
                     ' that advances counter can run during the wait. Other clicks on this form can
                     ' also run in that time.
                     Do
                         Application.DoEvents()
-                    Loop Until counter = goal
+                    Loop Until counter >= goal
 
                     ' The reply is read from txtRcvHStatus and txtRcvHData after the wait. The
                     ' prompt appears only when the status is "00" and the data differs from the
@@ -63,7 +63,7 @@ Partial Public Class DynamicFormF190_FR1
                             goal = counter + 2
                             Do
                                 Application.DoEvents()
-                            Loop Until counter = goal
+                            Loop Until counter >= goal
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -78,7 +78,7 @@ Partial Public Class DynamicFormF190_FR1
                     goal = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop Until counter = goal
+                    Loop Until counter >= goal
                     txtAnzeige.AppendText(Date.Now + " : Initialization complete" + vbNewLine)
                 Else
                     'MULTIFRAMEMODE
@@ -91,7 +91,7 @@ Partial Public Class DynamicFormF190_FR1
                     goal = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop Until counter = goal
+                    Loop Until counter >= goal
 
                     ' This is the same check as in single-frame mode, but against the multiframe
                     ' preset ".00.01.4D".
@@ -106,7 +106,7 @@ Partial Public Class DynamicFormF190_FR1
                             goal = counter + 2
                             Do
                                 Application.DoEvents()
-                            Loop Until counter = goal
+                            Loop Until counter >= goal
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -121,7 +121,7 @@ Partial Public Class DynamicFormF190_FR1
                     goal = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop Until counter = goal
+                    Loop Until counter >= goal
                     txtAnzeige.AppendText(Date.Now + " : Initialization complete" + vbNewLine)
                 End If
 
