@@ -388,6 +388,10 @@ Public Class FR1Tests
                                                                                   w.cmbDRM1.Text = "0A"
                                                                                   w.cmbDRM2.Text = "0D"
                                                                               End Sub))
+        Assert.Equal(".00.02.0A.04", Parameter1(w.optDRM, w.chkSCD, w.chkRCD, Sub()
+                                                                                  w.cmbDRM2.Text = "none"
+                                                                                  w.cmbDRM3.Text = "04"
+                                                                              End Sub))
         Assert.Equal(".00.02.01.2C", Parameter1(w.rbSM, w.chkSSM, w.chkRSM, Sub() w.nudSM.Value = 300))
         Assert.Equal(".00.04.00.64.00.C8", Parameter1(w.optERP, w.chkCPower, w.chkRPower, Sub()
                                                                                             w.chkCTP2.Checked = True

@@ -102,19 +102,18 @@ Partial Public Class DynamicFormF190_FR1
             ' all four parts are sent joined by dots, for example "A.B.C.D".
             If InStr(DRMString, String1) > 0 Then
 
-                DRMString = Replace(DRMString, String1, "")
-                ' "..." must be removed before "..". Take cmbDRM2 to cmbDRM4 set to "none":
-                ' "A.none.none.none" becomes "A...". Removing "..." first leaves "A", while
-                ' removing ".." first would leave "A.".
+                DRMString = String.Join(".", Replace(DRMString, String1, "").Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries))
+                ' The "none" parts and the empty parts they leave are dropped and the rest is
+                ' rejoined with dots, so "A.none.C.none" becomes "A.C" and "A.none.none.none"
+                ' becomes "A". No "..." or ".." is left for the lines below.
                 DRMString = Replace(DRMString, String2, "")
                 DRMString = Replace(DRMString, String3, "")
 
                 '... and remove last "."
-                If Me.cmbDRM3.Text <> "none" Then
-                    ' This trims the dot left behind when only cmbDRM4 is "none". "A.B.C.none"
-                    ' becomes "A.B.C." and then "A.B.C". When cmbDRM3 is "none", the dot
-                    ' replacements above have already removed the trailing dots: "A.B.none.none"
-                    ' becomes "A.B.." and then "A.B".
+                If DRMString.EndsWith(".") Then
+                    ' The parts are rejoined without a trailing dot, so this only trims one
+                    ' that is still present: "A.B.C.none" already becomes "A.B.C" and
+                    ' "A.B.none.none" already becomes "A.B".
                     DRMString = DRMString.Substring(0, DRMString.Length - 1)
                 End If
             End If
