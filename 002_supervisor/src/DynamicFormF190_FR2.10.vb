@@ -21,6 +21,7 @@ Partial Public Class DynamicFormF190_FR2
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
 
                     Dim appExcel As New Excel.Application
+                    Try
 
                     Dim objBK As Excel.Workbook
                     Dim objWS As Excel.Worksheet
@@ -46,7 +47,10 @@ Partial Public Class DynamicFormF190_FR2
                     objBK.Close()
                     objBK = Nothing
                     objWS = Nothing
+                    Finally
+                    appExcel.Quit()
                     appExcel = Nothing
+                    End Try
 
                     ' Mid(..., 2) drops the first character of the cell text, so "x30" sends "30".
                     telegramm = write_power_transmit(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(0), 2))
@@ -256,9 +260,9 @@ Partial Public Class DynamicFormF190_FR2
             End If
             If InStr(Full_cmd, "05") And Me.optSFix.Checked = True Then
                 For Each CO In Me.lvEPC.Items
-                    ' Single frames mark every listed row whose command text contains "05", not
-                    ' just the row for this tag.
-                    If CO.SubItems(1).Text.Contains("05") Then
+                    ' Single frames mark only rows whose command text contains this tag's EPC,
+                    ' which is command minus its first 7 characters.
+                    If CO.SubItems(1).Text.Contains(command.Remove(0, 7)) Then
                         Me.lvEPC.Select()
                         CO.BackColor = Color.Red
                     End If
@@ -387,7 +391,7 @@ Partial Public Class DynamicFormF190_FR2
                 sw.Flush()      ' Puffer leeren
                 lvw_SaveData = True
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ' sw stays Nothing if the file could not be created, so Close is only called on an
                 ' opened writer.
@@ -400,7 +404,7 @@ Partial Public Class DynamicFormF190_FR2
         End If
     End Function
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveList.Click
-        ' The result is ignored, so a failed save shows no message.
+        ' The result is ignored; a failed save is reported inside lvw_SaveData.
         lvw_SaveData(Me.lvEPC)
     End Sub
 
