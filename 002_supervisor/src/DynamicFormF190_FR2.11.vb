@@ -25,16 +25,16 @@ Partial Public Class DynamicFormF190_FR2
             ' bytes, which is 96 bits.
             bit_len = (Len(PC_EPC) / 2) * 8
             Dim dsfid_name As String
-            ' The string is compared with numbers, so it is converted first. A non-digit character
-            ' here throws, and the whole frame is dropped by the Catch.
+            ' The character is compared as text, so any other character, a hex letter included,
+            ' is shown as unknown.
             Select Case dsfid
-                Case 1
+                Case "1"
                     dsfid_name = "Impinj"
-                Case 3
+                Case "3"
                     dsfid_name = "Alien"
-                Case 6
+                Case "6"
                     dsfid_name = "NXP"
-                Case 7
+                Case "7"
                     dsfid_name = "ST"
                 Case Else
                     dsfid_name = "unknown"
@@ -318,13 +318,13 @@ Partial Public Class DynamicFormF190_FR2
             txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
         End If
 
-        ' Busy-waits with DoEvents until counter has advanced by exactly two before the next
-        ' telegram is sent. The loop ends only on equality, and it waits even when the send above
-        ' reported failure. DoEvents also lets other form events run during the wait.
+        ' Busy-waits with DoEvents until counter has advanced by at least two before the next
+        ' telegram is sent, and does not wait when the send above reported failure. DoEvents
+        ' also lets other form events run during the wait.
         Dim count As Integer = counter + 2
         Do
             Application.DoEvents()
-        Loop Until counter = count
+        Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok
 
         '**********Set filter*************
 
@@ -354,8 +354,11 @@ Partial Public Class DynamicFormF190_FR2
     Private Sub cmdRSSI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRSSI.Click
         Dim answer As DialogResult
         answer = MessageBox.Show("Multiframe-Mode and parameter 'IF' need to be set in order to read RSSI!" + vbNewLine + "RFID Supervisor will set up these parameter automatically.", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
-        ' And evaluates both sides. Pressing Cancel also ends in the Else branch below and shows
-        ' the select-a-tag prompt.
+        ' Pressing Cancel leaves here, so the Else branch below only shows the select-a-tag
+        ' prompt when no tag is selected.
+        If answer <> Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
         If answer = Windows.Forms.DialogResult.OK And lvEPC.SelectedItems.Count > 0 Then
             '**********Set Multiframe Mode***********
             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
@@ -396,9 +399,10 @@ Partial Public Class DynamicFormF190_FR2
             Loop Until counter = count
 
 
-            ' Only the points are cleared. index_counter is not reset, so cycle numbering and the
-            ' axis window continue from the previous run.
+            ' The points are cleared and index_counter is reset, so cycle numbering and the
+            ' axis window start again from the beginning.
             Chart1.Series("RSSI-Value").Points.Clear()
+            index_counter = 0
             Chart1.Enabled = True
 
             txtCycle.Visible = True
@@ -644,14 +648,21 @@ Partial Public Class DynamicFormF190_FR2
         Dim objHttpWebResponse As HttpWebResponse
         Dim listOfString As New List(Of String)
 
-        ' GetResponse throws on an unreachable address or an error status. There is no Try around
-        ' it, so the exception leaves this handler and no channel field is updated.
-        objHttpWebRequest = HttpWebRequest.Create("http://" & cmbIP.Text & "/")
-        objHttpWebResponse = objHttpWebRequest.GetResponse()
+        ' GetResponse throws on an unreachable address or an error status. The message is then
+        ' shown and the handler leaves without updating any channel field.
+        Try
+            objHttpWebRequest = HttpWebRequest.Create("http://" & cmbIP.Text & "/")
+            objHttpWebResponse = objHttpWebRequest.GetResponse()
+        Catch ex As WebException
+            MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
 
         Dim objStreamReader As StreamReader
         objStreamReader = New StreamReader(objHttpWebResponse.GetResponseStream())
         strHTML = objStreamReader.ReadToEnd()
+        objStreamReader.Close()
+        objHttpWebResponse.Close()
 
         ' The . does not match newlines, so each match stays within one line. It is greedy, so two
         ' description cells on the same line become one match.
@@ -732,8 +743,8 @@ Partial Public Class DynamicFormF190_FR2
         ' Saving is blocked while the timer is adding points.
         cmdSaveChart.Enabled = False
 
-        ' The axis is only initialised on the very first start. Later starts keep the window last
-        ' set by tmrRSSI_Tick.
+        ' The axis is only initialised on the first start after setup. Later starts keep the window
+        ' last set by tmrRSSI_Tick.
         If index_counter = 0 Then
             Chart1.ChartAreas(0).AxisX.Maximum = 30
         End If
