@@ -74,13 +74,13 @@ Partial Public Class DynamicFormF190_FR2
                 httpReq.ContentLength = postBytes.Length
                 Dim postReqStream As Stream = httpReq.GetRequestStream()
                 postReqStream.Write(postBytes, 0, postBytes.Length)
+                postReqStream.Close()
 
 
                 Dim httpResp As HttpWebResponse = httpReq.GetResponse()
                 Dim responseReader As New StreamReader(httpResp.GetResponseStream())
                 Dim htmlStr As String = responseReader.ReadToEnd()
                 responseReader.Close()
-                postReqStream.Close()
                 httpResp.Close()
 
                 If htmlStr.Contains("Show logged lines") Then
@@ -101,6 +101,7 @@ Partial Public Class DynamicFormF190_FR2
             End If
 
         Catch ex As Exception
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
             MessageBox.Show("Server not responding" & vbNewLine & " Invalid username or password", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
@@ -167,12 +168,15 @@ Partial Public Class DynamicFormF190_FR2
                 Dim strings() = {"TABLE2", "Transitional", "Rights"}
                 Dim searchstring As String
                 While x < list2.Count
+                    Dim removed As Boolean = False
                     For Each searchstring In strings
                         If list2(x).Contains(searchstring) Then
                             list2.RemoveAt(x)
+                            removed = True
+                            Exit For
                         End If
                     Next
-                    x = x + 1
+                    If Not removed Then x = x + 1
                 End While
 
 
@@ -195,7 +199,7 @@ Partial Public Class DynamicFormF190_FR2
                     End If
                 Next
 
-                If LineCount = 1 Then
+                If LineCount <= 1 Then
                     ListBox3.Items.Add("No new data since last update!")
                 End If
 
@@ -208,7 +212,7 @@ Partial Public Class DynamicFormF190_FR2
             Else : MessageBox.Show("Enter User and password!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -229,7 +233,8 @@ Partial Public Class DynamicFormF190_FR2
     End Sub
 
     Private Sub tmrDataLogging_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrDataLogging.Tick
-        tmrDataLogging.Interval = CInt(txtRefresh.Text) ' Timer Interval wird mittels 
+        Dim refreshInterval As Integer
+        If Integer.TryParse(txtRefresh.Text, refreshInterval) AndAlso refreshInterval > 0 Then tmrDataLogging.Interval = refreshInterval ' Timer Interval wird mittels 
         Dim counter As Integer
         Dim i As Integer
         counter = 0
@@ -288,19 +293,22 @@ Partial Public Class DynamicFormF190_FR2
                 Dim strings() = {"TABLE2", "Transitional", "Rights"}
                 Dim searchstring As String
                 While x < list2.Count
+                    Dim removed As Boolean = False
                     For Each searchstring In strings
                         If list2(x).Contains(searchstring) Then
                             list2.RemoveAt(x)
+                            removed = True
+                            Exit For
                         End If
                     Next
-                    x = x + 1
+                    If Not removed Then x = x + 1
                 End While
 
 
                 'compare List 2 & List 3 -------------------
                 Dim sum = list2.Except(list3)
 
-                sum.Reverse()
+                sum = sum.Reverse()
 
                 For Each item As String In sum
                     If LineCount = 0 Then
@@ -357,6 +365,7 @@ Partial Public Class DynamicFormF190_FR2
             Else : MessageBox.Show("Enter User and password!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Catch ex As Exception
+            ListBox3.Items.Add(Now & ": " & ex.Message)
         End Try
 
     End Sub
