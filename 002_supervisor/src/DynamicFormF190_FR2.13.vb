@@ -28,13 +28,14 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             ' Buttons stay clickable during the wait, so a second click can start a nested
-            ' sequence on the shared telegramm and counter.
+            ' sequence on the shared telegramm and counter; the waits end once counter reaches or
+            ' passes their target, so the outer one still ends after it.
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
         ' Keeps everything after the first six characters of the reply, e.g. "ABCDEF0123" gives
-        ' "0123". A reply shorter than six characters throws ArgumentOutOfRangeException.
-        txtALLPT.Text = txtRcvHData.Text.Substring(6)
+        ' "0123". A reply shorter than six characters gives an empty box.
+        txtALLPT.Text = Mid(txtRcvHData.Text, 7)
 
         ' The wait above runs whatever the send status was. This step reads txtRcvHData again only
         ' after counter has advanced, so it takes the next reply rather than the previous one.
@@ -48,9 +49,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLTA.Text = txtRcvHData.Text.Substring(6)
+        txtALLTA.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_qvalue(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -62,9 +63,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLQW.Text = txtRcvHData.Text.Substring(6)
+        txtALLQW.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -76,9 +77,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLMB.Text = txtRcvHData.Text.Substring(6)
+        txtALLMB.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_sensing_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -90,9 +91,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLSM.Text = txtRcvHData.Text.Substring(6)
+        txtALLSM.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_NumbTag(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -104,9 +105,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLNT.Text = txtRcvHData.Text.Substring(6)
+        txtALLNT.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -118,9 +119,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLQV.Text = txtRcvHData.Text.Substring(6)
+        txtALLQV.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_channelDRM(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -132,9 +133,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLCD.Text = txtRcvHData.Text.Substring(6)
+        txtALLCD.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_antenna_polarisation(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -146,9 +147,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLAP.Text = txtRcvHData.Text.Substring(6)
+        txtALLAP.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -160,9 +161,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLE5.Text = txtRcvHData.Text.Substring(6)
+        txtALLE5.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_regioncode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -174,9 +175,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLRC.Text = txtRcvHData.Text.Substring(6)
+        txtALLRC.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = RFID.read_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
         If telegramm.success = RFID.sendstatus.ok Then
@@ -188,9 +189,9 @@ Partial Public Class DynamicFormF190_FR2
         returnValue = counter + 2
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter = returnValue
+        Loop Until counter >= returnValue
 
-        txtALLIF.Text = txtRcvHData.Text.Substring(6)
+        txtALLIF.Text = Mid(txtRcvHData.Text, 7)
 
     End Sub
 
@@ -217,7 +218,7 @@ Partial Public Class DynamicFormF190_FR2
             returnValue = counter + 2
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter = returnValue
+            Loop Until counter >= returnValue
 
             ' No wait follows this send, so the handler returns before this reply arrives.
             telegramm = RFID.change_tag("2", RFID.get_ascii2hex(txtTag2.Text))
@@ -248,13 +249,13 @@ Partial Public Class DynamicFormF190_FR2
         txtSuccessCopy.Text = ""
         txtSuccessCopy.BackColor = SystemColors.Control
 
-        ' Copy is True only while tag 1's reply is awaited, and Copy2 only while tag 2's read-back
-        ' is awaited. They mark which read is in flight.
-        Copy = True
-
         ' Both the word address and the word count must be given. Their text is passed to the
         ' reader as entered.
         If txtWordAdd.Text <> "" And txtNmbrWords.Text <> "" Then
+
+            ' Copy is True only while tag 1's reply is awaited, and Copy2 only while tag 2's read-back
+            ' is awaited. They mark which read is in flight.
+            Copy = True
 
             telegramm = RFID.single_read_words("1", txtNmbrWords.Text, txtWordAdd.Text)
             If telegramm.success = RFID.sendstatus.ok Then
@@ -266,7 +267,7 @@ Partial Public Class DynamicFormF190_FR2
             returnValue = counter + 2
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter = returnValue
+            Loop Until counter >= returnValue
 
             ' Reset before the write, so the write reply is not treated as read data.
             Copy = False
@@ -283,7 +284,7 @@ Partial Public Class DynamicFormF190_FR2
             returnValue = counter + 2
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter = returnValue
+            Loop Until counter >= returnValue
 
             ' Set before sending, so the flag is already True when the read-back reply arrives
             ' during the wait.
@@ -299,13 +300,13 @@ Partial Public Class DynamicFormF190_FR2
             returnValue = counter + 2
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter = returnValue
+            Loop Until counter >= returnValue
 
             Copy2 = False
 
-            ' Plain text equality. If neither read filled its box, both are empty and the result
-            ' is reported as successful.
-            If txtCopy1.Text = txtCopy2.Text Then
+            ' Plain text equality. If neither read filled its box, the result is reported as
+            ' failed.
+            If txtCopy1.Text <> "" And txtCopy1.Text = txtCopy2.Text Then
                 txtSuccessCopy.Text = "Copy process successful"
                 txtSuccessCopy.BackColor = Color.Green
             Else
