@@ -146,6 +146,7 @@ Partial Public Class DynamicFormF190_FR2
     ''' </summary>
     Private Sub cmdCTag_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCTag.Click
 
+        telegramm = Nothing
         ' Every mode except more details needs a channel picked from the list. More details only
         ' needs non-empty channel text.
         If rbctag.Checked = True And (cmbChannel.SelectedIndex <> -1) Then
@@ -193,6 +194,7 @@ Partial Public Class DynamicFormF190_FR2
             ' checked below.
             MD_Help = True
         End If
+        If telegramm.command Is Nothing Then Exit Sub
 
         ' A success of 1 logs the command and 0 logs a failure. Any other value logs nothing.
         If telegramm.success = 1 Then
@@ -419,6 +421,7 @@ Partial Public Class DynamicFormF190_FR2
 
         ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
         Dim hex_wordaddr As String = Mid(get_Dec2Hex2(txtWordAddr.Text), 2)
+        telegramm = Nothing
         Select Case cmbReadWrite.Text
             Case "single read fixcode"
                 If optFix.Checked = True Then
@@ -536,6 +539,7 @@ Partial Public Class DynamicFormF190_FR2
                     End If
                 End If
         End Select 'cmbReadWrite.Text
+        If telegramm.command Is Nothing Then Exit Sub
 
         ' A success of 1 logs the command and 0 logs a failure. Any other value logs nothing.
         If telegramm.success = 1 Then
