@@ -43,8 +43,8 @@ Partial Public Class DynamicFormF190_FR2
 
         End If
 
-        ' optERP.CheckedChanged is also handled by optERP_CheckedChanged, which switches these
-        ' same combo boxes back on, so change the two handlers together.
+        ' optERP.CheckedChanged is also handled by optERP_CheckedChanged, which sets these
+        ' same combo boxes from the step chain, so change the two handlers together.
         If optERP.Checked = True Then
             Dim ctl As Control
 
@@ -56,6 +56,7 @@ Partial Public Class DynamicFormF190_FR2
                     ctl.Enabled = False
                 End If
             Next
+            ApplyPowerSteps()
         End If
 
     End Sub
@@ -183,14 +184,15 @@ Partial Public Class DynamicFormF190_FR2
             If TypeOf ctl Is ComboBox Then
                 ctl.Enabled = True
             End If
-            ' Combo boxes are always enabled above, but the step checkboxes stay usable only while
-            ' chkCPower is selected.
+            ' Combo boxes are enabled above and then set from the step chain below; the step
+            ' checkboxes stay usable only while chkCPower is selected.
             If chkCPower.Checked = False Then
                 If TypeOf ctl Is CheckBox Then
                     ctl.Enabled = False
                 End If
             End If
         Next
+        ApplyPowerSteps()
 
     End Sub
 
@@ -216,8 +218,8 @@ Partial Public Class DynamicFormF190_FR2
 
     Private Sub chkCPower_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkCPower.CheckedChanged
 
-        ' Only the step checkboxes are switched on; each combo box is then enabled by its checkbox
-        ' in the chkCTP chain.
+        ' The step checkboxes are switched on, and each combo box follows its checked step in the
+        ' chkCTP chain.
         If chkCPower.Checked = True Then
             Dim ctl As Control
             For Each ctl In gbxPTrans.Controls
@@ -225,8 +227,17 @@ Partial Public Class DynamicFormF190_FR2
                     ctl.Enabled = True
                 End If
             Next
+            ApplyPowerSteps()
         End If
 
+    End Sub
+
+    Private Sub ApplyPowerSteps()
+        Dim chks() As CheckBox = {chkCTP1, chkCTP2, chkCTP3, chkCTP4, chkCTP5, chkCTP6, chkCTP7, chkCTP8, chkCTP9, chkCTP10}
+        Dim cmbs() As Control = {cmbPTTrans1, cmbPTTrans2, cmbPTTrans3, cmbPTTrans4, cmbPTTrans5, cmbPTTrans6, cmbPTTrans7, cmbPTTrans8, cmbPTTrans9, cmbPTTrans10}
+        For i As Integer = 0 To chks.Length - 1
+            cmbs(i).Enabled = chkCPower.Checked AndAlso chks(i).Checked
+        Next
     End Sub
     Private Sub chkSSM_Checked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSSM.CheckedChanged
         ' The Enabled test leaves nudSM off while chkSSM is disabled. The value is rechecked only
