@@ -242,6 +242,8 @@ Public Class FR2Tests
                 w.optDRM.Checked = True
                 w.cmbDRM1.Text = "01" : w.cmbDRM2.Text = "02" : w.cmbDRM3.Text = "0A"
                 Assert.Equal(".00.03.01.02.0A", WriteRead(w, w.cmdAntenna1, w.chkSCD, w.chkRCD))
+                w.cmbDRM2.Text = "none"
+                Assert.Equal(".00.02.01.0A", WriteRead(w, w.cmdAntenna1, w.chkSCD, w.chkRCD))
                 w.rbSM.Checked = True
                 w.nudSM.Value = 300
                 Assert.Equal(".00.02.01.2C", WriteRead(w, w.cmdAntenna1, w.chkSSM, w.chkRSM))

@@ -79,8 +79,8 @@ Partial Public Class DynamicFormF190_FR2
                 End If
             End If
         ElseIf optDRM.Checked And chkSCD.Checked Then
-            ' These placeholders are removed from the joined list: the "none" entry, and runs of
-            ' two to nine dots left where entries were dropped.
+            ' The "none" entry is removed from the joined list, and runs of two to nine dots left
+            ' where entries were dropped are cut to one dot.
             Dim listedrm As New List(Of String)
             listedrm.Add("none")
             listedrm.Add("..")
@@ -94,16 +94,22 @@ Partial Public Class DynamicFormF190_FR2
             ' Ten entries joined with single dots, so dropped "none" entries leave runs of
             ' adjacent dots.
             Dim sendingdrm As String = cmbDRM1.Text & "." & cmbDRM2.Text & "." & cmbDRM3.Text & "." & cmbDRM4.Text & "." & cmbDRM5.Text & "." & cmbDRM6.Text & "." & cmbDRM7.Text & "." & cmbDRM8.Text & "." & cmbDRM9.Text & "." & cmbDRM10.Text
-            ' Patterns are removed in list order. Once "none" is gone, ".." is removed before any
-            ' longer run is tried. Each run of dots is therefore cut to one dot if its length is
-            ' odd, or to nothing if even. The longer patterns then find nothing left to match.
+            ' Patterns are handled in list order. Once "none" is gone, ".." is replaced by one dot
+            ' until no pair is left, so each run of dots is cut to one dot. The longer patterns
+            ' then find nothing left to match.
             For Each tempdrm As String In listedrm
-                sendingdrm = Replace(sendingdrm, tempdrm, "")
+                If tempdrm = "none" Then
+                    sendingdrm = Replace(sendingdrm, tempdrm, "")
+                Else
+                    Do While sendingdrm.Contains(tempdrm)
+                        sendingdrm = Replace(sendingdrm, tempdrm, ".")
+                    Loop
+                End If
             Next
 
             ' Trim drops a dot left at either end. Example: values 1, 2 and 3 followed by seven
-            ' "none" give "1.2.3" plus seven dots. Removing ".." leaves one dot, and Trim yields
-            ' "1.2.3". With all ten set to "none", nine dots remain and end as an empty list.
+            ' "none" give "1.2.3" plus seven dots. Cutting the run leaves one dot, and Trim yields
+            ' "1.2.3". With all ten set to "none", nine dots are cut to one and end as an empty list.
             telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), sendingdrm.Trim("."c))
             If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
