@@ -126,11 +126,11 @@ Partial Public Class DynamicFormF190_FR2
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop Until counter = i
+            Loop Until counter >= i
             ' The reply is taken from txtRcvHData only after the wait, and before the next request
             ' is sent, so each filter box gets its own answer. The first six characters are
-            ' dropped; Substring(6) throws if the text is shorter than six.
-            txtFL1.Text = txtRcvHData.Text.Substring(6)
+            ' dropped; a text shorter than six gives an empty box.
+            txtFL1.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "02")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
@@ -140,8 +140,8 @@ Partial Public Class DynamicFormF190_FR2
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop Until counter = i
-            txtFL2.Text = txtRcvHData.Text.Substring(6)
+            Loop Until counter >= i
+            txtFL2.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
@@ -151,8 +151,8 @@ Partial Public Class DynamicFormF190_FR2
             i = counter + 2
             Do
                 Application.DoEvents()
-            Loop Until counter = i
-            txtFL3.Text = txtRcvHData.Text.Substring(6)
+            Loop Until counter >= i
+            txtFL3.Text = Mid(txtRcvHData.Text, 7)
 
         ElseIf rbFiltermode.Checked And rbfiltermodeON.Checked Then
             telegramm = RFIDLibrary.RFIDControl.RFID.set_filtermode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "01")
