@@ -114,11 +114,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
 
 
-            ' MDdata has six slots, so more than six data fields overflow it and end processing in
-            ' the Catch. This tab check compares by reference, while the list checks below compare
-            ' the tab's Text.
-            If splitstr(5) = "00" And rbMD.Checked = True And tc1.SelectedTab Is TabPage2 Then
-                For i = 7 To splitstr.Count - 1
+            ' MDdata has six slots, so only the first six data fields are taken. This tab check
+            ' compares by reference, while the list checks below compare the tab's Text.
+            If splitstr(5) = "00" And rbMD.Checked = True And MD_Help = True And tc1.SelectedTab Is TabPage2 Then
+                For i = 7 To Math.Min(splitstr.Count - 1, 6 + MDdata.Length)
                     MDdata(temp_MD) = splitstr(i)
                     temp_MD += 1
                 Next
@@ -181,10 +180,9 @@ Partial Public Class DynamicFormF190_FR2
 
             End If
 
-            ' And does not short-circuit, so splitstr(7) is read on every frame even when optFix
-            ' is unchecked. A frame with no data fields therefore throws here and skips the bank
-            ' and copy steps below.
-            If optFix.Checked = True And splitstr(7) = "E2" And tc1.SelectedTab.Text = "Read/Write Data" Then
+            ' AndAlso short-circuits, so splitstr(7) is read only when optFix is checked and the
+            ' frame has data fields.
+            If optFix.Checked = True AndAlso splitstr.Count > 7 AndAlso splitstr(7) = "E2" AndAlso tc1.SelectedTab.Text = "Read/Write Data" Then
                 'listview1
                 readtolist_taginfo_singleframe(txtRcvHData.Text)
             End If
@@ -251,8 +249,9 @@ Partial Public Class DynamicFormF190_FR2
 
     Private Sub tsslblIP_TextChanged(sender As Object, e As EventArgs) Handles tsslblIP.TextChanged
 
-        ' Takes whichever address the resolver lists first, which may be IPv4 or IPv6.
-        Dim ip As IPAddress = Dns.GetHostEntry(My.Computer.Name).AddressList(0)
+        ' Takes the first IPv4 non-loopback address the resolver lists, or the first address if there is none.
+        Dim addrs As IPAddress() = Dns.GetHostEntry(My.Computer.Name).AddressList
+        Dim ip As IPAddress = If(Array.Find(addrs, Function(a) a.AddressFamily = AddressFamily.InterNetwork AndAlso Not IPAddress.IsLoopback(a)), addrs(0))
         tsslblIP.Text = ip.ToString
 
     End Sub
