@@ -11,7 +11,7 @@ Public Class FormMain
 
     Private Sub cmdVersion_Click(sender As System.Object, e As System.EventArgs) Handles cmdVersion.Click
 
-        If FormIsLoaded(frmStan) = True AndAlso FormIsLoaded(frmEU) = True AndAlso FormIsLoaded(frmFR1) = True AndAlso FormIsLoaded(frmFR2) = True Then
+        If FormIsLoaded(frmStan) = True OrElse FormIsLoaded(frmEU) = True OrElse FormIsLoaded(frmFR1) = True OrElse FormIsLoaded(frmFR2) = True Then
             MessageBox.Show("Please close active RFID-Supervisor window!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             If rbStandard.Checked Then
@@ -82,14 +82,10 @@ Public Class FormMain
     Public Function FormIsLoaded(ByVal fName As Form) As Boolean
         Dim bFlag As Boolean
         bFlag = False
-        ' Any enabled form sets the flag and a form named FormMain clears it, so the list order
-        ' decides the result.
+        ' The flag is set only when the given form is among the open forms.
         For Each frm As Form In Application.OpenForms
-            If frm.Enabled = True Then
+            If frm Is fName Then
                 bFlag = True
-            End If
-            If frm.Name = "FormMain" Then
-                bFlag = False
             End If
         Next
         Return bFlag
