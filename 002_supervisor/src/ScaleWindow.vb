@@ -54,7 +54,6 @@ Public Class ScaleWindow
 
         If Ctl.HasChildren Then
             For Each ctlTmp In Ctl.Controls
-                ControlResize(ctlTmp)
                 CtlLoop(ctlTmp)
             Next
         End If
