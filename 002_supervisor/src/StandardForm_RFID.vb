@@ -775,6 +775,7 @@ Public Class StandardForm_RFID
 
         'Reset telegramm.command, else old command string will be sent again if operation fails
         telegramm.command = ""
+        telegramm.success = RFIDControl.RFID.sendstatus.lack_of_input
 
         Dim Param() As String
 
@@ -786,7 +787,7 @@ Public Class StandardForm_RFID
             ' The third dot-separated field holds the declared length. It is compared with the
             ' size get_HexSize reports for the whole text. On a mismatch nothing is sent and the
             ' previous telegramm result is not logged, because of the Exit Sub.
-            If RFIDControl.RFID.get_HexSize(txtParam3.Text) = RFIDControl.RFID.HexToDec(Param(2)) Then
+            If Param.Length > 2 AndAlso Param(2) <> "" AndAlso RFIDControl.RFID.get_HexSize(txtParam3.Text) = RFIDControl.RFID.HexToDec(Param(2)) Then
                 telegramm.command = txtParam3.Text
                 ' Only the direct path calls Send itself. The builder methods below return a
                 ' sendcommand whose success is already set, so their results are logged without a
@@ -1062,10 +1063,20 @@ Public Class StandardForm_RFID
             txtAnzeige.AppendText(DateTime.Now & " : " & "Failure." & vbCrLf)
         End Try
 
-        ' Only the data boxes are cleared here. The header boxes are overwritten field by field
-        ' below.
+        ' The data boxes and the header boxes are cleared here. The header boxes are then filled
+        ' field by field below.
         txtRcvData.Clear()
         txtRcvHData.Clear()
+        txtRcvHWords.Text = ""
+        txtRcvWord.Text = ""
+        txtRcvHCmd.Text = ""
+        txtRcvCmd.Text = ""
+        txtRcvHChannel.Text = ""
+        txtRcvChannel.Text = ""
+        txtRcvHStatus.Text = ""
+        txtRcvStatus.Text = ""
+        txtRcvHCount.Text = ""
+        txtRcvCount.Text = ""
 
         Dim data As String
         Dim hexdata As String
@@ -1077,7 +1088,7 @@ Public Class StandardForm_RFID
         ele = lstnng.Split(".")
 
         ' A reply with too few fields throws part way through. The header boxes after the failing
-        ' field then keep the previous reply's values, and strStatForm1 is not updated.
+        ' field then stay empty, and strStatForm1 is cleared.
         Try
             txtRcvHWords.Text = "" & ele(2)
             txtRcvWord.Text = "" & RFIDControl.RFID.HexToDec(ele(2))
@@ -1099,7 +1110,8 @@ Public Class StandardForm_RFID
             ' without a reference to this form instance.
             strStatForm1 = txtRcvHStatus.Text
         Catch ex As Exception
-
+            strStatForm1 = ""
+            txtAnzeige.AppendText(DateTime.Now & " : " & "Failure." & vbCrLf)
         End Try
 
         ' Runs zero times when the reply has seven fields or fewer. Each data field is appended as
@@ -1126,9 +1138,10 @@ Public Class StandardForm_RFID
     End Sub
 
     Private Sub tsslblIP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsslblIP.TextChanged
-        ' AddressList(0) is whichever address the resolver lists first, and this can be an IPv6
-        ' address. This only runs when the label text changes.
-        Dim IP = Dns.GetHostEntry(My.Computer.Name).AddressList(0)
+        ' The first IPv4 non-loopback address the resolver lists, else the first address. This
+        ' only runs when the label text changes.
+        Dim addrs As IPAddress() = Dns.GetHostEntry(My.Computer.Name).AddressList
+        Dim IP = If(Array.Find(addrs, Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork AndAlso Not IPAddress.IsLoopback(a)), addrs(0))
         tsslblIP.Text = IP.ToString
     End Sub
 
