@@ -65,7 +65,9 @@ Public Class frmStatus
                 Next
                 ' Rows.Add copies the values into new cells, so the same array can be refilled for
                 ' the next row.
-                .Rows.Add(row)
+                If Statusmeldung(i, 0) IsNot Nothing Then
+                    .Rows.Add(row)
+                End If
             Next
         End With
     End Sub
