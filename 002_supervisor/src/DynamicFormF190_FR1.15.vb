@@ -20,16 +20,16 @@ Partial Public Class DynamicFormF190_FR1
         ElseIf telegramm.success = sendstatus.failed Then
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
-        ' The target is taken after the send returns, and the loop ends only when counter equals x
-        ' exactly. Application.DoEvents keeps the message loop running meanwhile, so queued events
+        ' The target is taken after the send returns, and the loop ends once counter reaches or
+        ' passes x. Application.DoEvents keeps the message loop running meanwhile, so queued events
         ' are handled and the window stays responsive.
         Dim x As Integer = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
         ' Drops the first six characters of the reply, so "ABCDEF0123" becomes "0123". A reply
-        ' shorter than six characters makes Substring throw ArgumentOutOfRangeException.
-        txtALLPT.Text = txtRcvHData.Text.Substring(6)
+        ' shorter than six characters gives an empty box.
+        txtALLPT.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_tries_allowed(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -38,10 +38,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLTA.Text = txtRcvHData.Text.Substring(6)
+        txtALLTA.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_qvalue(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -50,10 +50,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLQW.Text = txtRcvHData.Text.Substring(6)
+        txtALLQW.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_memory_bank(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -62,10 +62,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLMB.Text = txtRcvHData.Text.Substring(6)
+        txtALLMB.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_sensing_mode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -74,10 +74,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLSM.Text = txtRcvHData.Text.Substring(6)
+        txtALLSM.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_NumbTag(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -86,10 +86,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLNT.Text = txtRcvHData.Text.Substring(6)
+        txtALLNT.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_protocol_mode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -98,10 +98,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLQV.Text = txtRcvHData.Text.Substring(6)
+        txtALLQV.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_channelDRM(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -110,10 +110,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLCD.Text = txtRcvHData.Text.Substring(6)
+        txtALLCD.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_antenna_polarisation(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -122,10 +122,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLAP.Text = txtRcvHData.Text.Substring(6)
+        txtALLAP.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_enhanced_status_5(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -134,10 +134,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLE5.Text = txtRcvHData.Text.Substring(6)
+        txtALLE5.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_regioncode(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -146,10 +146,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLRC.Text = txtRcvHData.Text.Substring(6)
+        txtALLRC.Text = Mid(txtRcvHData.Text, 7)
 
         telegramm = read_IF(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
         If telegramm.success = sendstatus.ok Then
@@ -158,10 +158,10 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter <> x
+        While counter < x
             Application.DoEvents()
         End While
-        txtALLIF.Text = txtRcvHData.Text.Substring(6)
+        txtALLIF.Text = Mid(txtRcvHData.Text, 7)
     End Sub
 
     ''' <summary>
@@ -178,7 +178,7 @@ Partial Public Class DynamicFormF190_FR1
             End If
             ' The second send waits here until the first has advanced counter by two.
             Dim x As Integer = counter + 2
-            While counter <> x
+            While counter < x
                 Application.DoEvents()
             End While
 
@@ -215,7 +215,7 @@ Partial Public Class DynamicFormF190_FR1
             ' txtCopy1 must hold the tag 1 data when this wait ends, because the write below sends
             ' its text.
             Dim x As Integer = counter + 2
-            While counter <> x
+            While counter < x
                 Application.DoEvents()
             End While
 
@@ -229,7 +229,7 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2
-            While counter <> x
+            While counter < x
                 Application.DoEvents()
             End While
 
@@ -241,7 +241,7 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2
-            While counter <> x
+            While counter < x
                 Application.DoEvents()
             End While
             Copy2 = False
