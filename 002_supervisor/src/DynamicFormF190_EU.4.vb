@@ -23,7 +23,7 @@ Partial Public Class DynamicFormF190_EU
             End Try
 
 
-            txtAnzeige.AppendText(Date.Now & " : " & "Connected" & vbCrLf)
+            If connection Then txtAnzeige.AppendText(Date.Now & " : " & "Connected" & vbCrLf)
             txtAnzeige.AppendText(Date.Now & " : " & "Initialize..." & vbCrLf)
 
             ' True when connected and either frame mode is selected.
@@ -32,13 +32,13 @@ Partial Public Class DynamicFormF190_EU
                 If rbSingleFrm.Checked Then
 
                     telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                    ' Wait until counter has moved exactly two steps past its current value, e.g.
+                    ' Wait until counter has moved at least two steps past its current value, e.g.
                     ' 5 waits for 7. DoEvents keeps window messages flowing so counter and the
-                    ' reply boxes can change. The loop ends only on an exact match.
+                    ' reply boxes can change.
                     Dim waitSingle As Integer = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop While counter <> waitSingle
+                    Loop While counter < waitSingle
 
                     ' Only a reply with status "00" is compared. Any other status skips the
                     ' prompt, and setup goes on with the mode unchanged.
@@ -50,7 +50,7 @@ Partial Public Class DynamicFormF190_EU
                             Dim waitSingleWrite As Integer = counter + 2
                             Do
                                 Application.DoEvents()
-                            Loop While counter <> waitSingleWrite
+                            Loop While counter < waitSingleWrite
                         Else
                             ' Leaving here skips enabling the controls; the connection is closed
                             ' again so that the next click connects.
@@ -65,7 +65,7 @@ Partial Public Class DynamicFormF190_EU
                     waitSingle = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop While counter <> waitSingle
+                    Loop While counter < waitSingle
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbCrLf)
 
@@ -75,7 +75,7 @@ Partial Public Class DynamicFormF190_EU
                     Dim waitMulti As Integer = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop While counter <> waitMulti
+                    Loop While counter < waitMulti
 
                     ' Same check as single-frame, but against ".00.01.4D" for multi-frame.
                     If txtRcvHStatus.Text = "00" And txtRcvHData.Text <> ".00.01.4D" Then
@@ -85,7 +85,7 @@ Partial Public Class DynamicFormF190_EU
                             Dim waitMultiWrite As Integer = counter + 2
                             Do
                                 Application.DoEvents()
-                            Loop While counter <> waitMultiWrite
+                            Loop While counter < waitMultiWrite
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbCrLf)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -96,7 +96,7 @@ Partial Public Class DynamicFormF190_EU
                     waitMulti = counter + 2
                     Do
                         Application.DoEvents()
-                    Loop While counter <> waitMulti
+                    Loop While counter < waitMulti
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbCrLf)
 

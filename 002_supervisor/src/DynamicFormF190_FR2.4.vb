@@ -18,7 +18,7 @@ Partial Public Class DynamicFormF190_FR2
             End Try
 
 
-            txtAnzeige.AppendText(Date.Now & " : Connected" & vbNewLine)
+            If connection Then txtAnzeige.AppendText(Date.Now & " : Connected" & vbNewLine)
 
             'Readers System Code and protocol mode channel x/y
             txtAnzeige.AppendText(Date.Now & " : Initialize..." & vbNewLine)
@@ -29,13 +29,13 @@ Partial Public Class DynamicFormF190_FR2
 
                     'compare actual value with pre set singleframe
                     telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                    ' Waits until the shared counter has advanced by exactly two from its current
+                    ' Waits until the shared counter has advanced by at least two from its current
                     ' value. Application.DoEvents keeps the form pumping messages so the counter
-                    ' can change meanwhile. The loop ends only on an exact match with zst.
+                    ' can change meanwhile.
                     zst = counter + 2 * 1
                     Do
                         Application.DoEvents()
-                    Loop Until counter = zst
+                    Loop Until counter >= zst
 
                     ' A mismatch prompt appears only when the status box reads "00". Any other
                     ' status skips the comparison and initialization continues with the reader's
@@ -48,7 +48,7 @@ Partial Public Class DynamicFormF190_FR2
                             zst = counter + 2 * 1
                             Do
                                 Application.DoEvents()
-                            Loop Until counter = zst
+                            Loop Until counter >= zst
 
                         Else
                             ' Leaving here skips enabling the controls; the connection is closed
@@ -65,7 +65,7 @@ Partial Public Class DynamicFormF190_FR2
                     zst = counter + 2 * 1
                     Do
                         Application.DoEvents()
-                    Loop Until counter = zst
+                    Loop Until counter >= zst
 
 
                     txtAnzeige.AppendText(Date.Now & " : Initialization complete" & vbNewLine)
@@ -77,14 +77,14 @@ Partial Public Class DynamicFormF190_FR2
                     zst = counter + 2 * 1
                     Do
                         Application.DoEvents()
-                    Loop Until counter = zst
+                    Loop Until counter >= zst
                     If txtRcvHStatus.Text = "00" And txtRcvHData.Text <> ".00.01." & "4D" Then
                         If MessageBox.Show("Selected protocol mode differs from preset! Would you like to continue anyway?", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.OK Then
                             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
                             zst = counter + 2 * 1
                             Do
                                 Application.DoEvents()
-                            Loop Until counter = zst
+                            Loop Until counter >= zst
 
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbNewLine)
@@ -100,7 +100,7 @@ Partial Public Class DynamicFormF190_FR2
                     Do
                         Application.DoEvents()
 
-                    Loop Until counter = zst
+                    Loop Until counter >= zst
 
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbNewLine)
