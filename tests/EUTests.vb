@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The extended window IUH-F190-V1-EU, opened from the launcher as a user does and run job by job against the
-''' reader stand-in (job numbers as in notes/EU.md and the issue).
+''' reader stand-in.
 ''' </summary>
 Public Class EUTests
     Implements IDisposable
@@ -78,7 +78,6 @@ Public Class EUTests
         Pump(100)
     End Sub
 
-    ' 1
     <Fact>
     Public Sub Connect_checks_the_frame_mode_shows_the_bank_and_keeps_IP_and_codes()
         Connect(True)
@@ -115,7 +114,6 @@ Public Class EUTests
         Connect(True)
     End Sub
 
-    ' 2
     <Fact>
     Public Sub Send_telegram_sends_it_and_refuses_a_wrong_length()
         Connect()
@@ -128,7 +126,6 @@ Public Class EUTests
         Assert.Equal({"Incorrect telegram, check notation and length!"}, Messages)
     End Sub
 
-    ' 3
     <Fact>
     Public Sub Reset_to_default_restores_the_heads_defaults()
         Connect(True)
@@ -140,7 +137,6 @@ Public Class EUTests
         Assert.Contains("Protocol mode: 4D", New Net.WebClient().DownloadString("http://" & rd.WebHost & "/"))
     End Sub
 
-    ' 4
     <Fact>
     Public Sub Write_log_file_saves_the_monitor_and_clear_empties_it()
         Connect()
@@ -152,7 +148,6 @@ Public Class EUTests
         Assert.Equal("", w.txtAnzeige.Text)
     End Sub
 
-    ' 5
     <Fact>
     Public Sub Check_lobe_is_green_with_a_tag_red_without_and_closing_quits()
         Connect()
@@ -179,7 +174,6 @@ Public Class EUTests
         Return Enumerable.Range(3, 18).Select(Function(r) CStr(sheet.Range("B" & r).Value & "")).ToArray()
     End Function
 
-    ' 6
     <Fact>
     Public Sub Export_config_file_holds_the_values_the_head_reports()
         Connect()
@@ -189,7 +183,6 @@ Public Class EUTests
                       "", "", "", "", "", ".6E.6E.6E.6E"}, Cells(file))
     End Sub
 
-    ' 7
     <Fact>
     Public Sub Import_config_file_writes_its_values_to_the_head()
         Connect()
@@ -208,7 +201,6 @@ Public Class EUTests
         Assert.Equal(values, Cells(file).Take(10))
     End Sub
 
-    ' 8
     <Fact>
     Public Sub Read_all_parameter_shows_the_twelve_values_of_the_head()
         Connect()
@@ -226,7 +218,6 @@ Public Class EUTests
         Return w.txtRcvHData.Text
     End Function
 
-    ' 9
     <Fact>
     Public Sub Transponder_tab_changes_tag_and_writes_and_reads_Q_bank_and_number_of_tags()
         Connect(True)
@@ -256,7 +247,6 @@ Public Class EUTests
         Click(w.TabPage3, w.cmdReadWrite, replies)
     End Sub
 
-    ' 10
     <Fact>
     Public Sub Read_write_tab_lists_TID_and_EPC_saves_and_clears_the_list()
         Connect()
@@ -335,7 +325,6 @@ Public Class EUTests
         Return w.txtRcvHData.Text
     End Function
 
-    ' 11
     <Fact>
     Public Sub Parameter_1_tab_writes_and_reads_each_antenna_and_RF_setting()
         Connect()
@@ -383,7 +372,6 @@ Public Class EUTests
         Return w.txtRcvHData.Text
     End Function
 
-    ' 12
     <Fact>
     Public Sub Parameter_2_tab_sets_filters_and_writes_and_reads_the_protocol_settings()
         Connect()
@@ -420,7 +408,6 @@ Public Class EUTests
         Assert.Contains(".B7.", Log())
     End Sub
 
-    ' 13
     <Fact>
     Public Sub RSSI_chart_initializes_on_a_tag_draws_saves_and_clears()
         Connect()
@@ -450,7 +437,6 @@ Public Class EUTests
         w.cmdRSSIstop.PerformClick()
     End Sub
 
-    ' 14
     <Fact>
     Public Sub Check_version_shows_the_version_and_the_connected_heads()
         Connect()
@@ -461,7 +447,6 @@ Public Class EUTests
         Assert.Equal(Drawing.Color.Green, w.txtChn2.BackColor)
     End Sub
 
-    ' 15
     <Fact>
     Public Sub Data_logging_logs_in_refreshes_saves_and_writes_the_auto_log()
         Connect()
@@ -501,7 +486,6 @@ Public Class EUTests
         End Try
     End Sub
 
-    ' 16
     <Fact>
     Public Sub Application_tab_inits_the_tags_and_copies_data_from_head_1_to_head_2()
         Connect(True)
@@ -544,7 +528,6 @@ Public Class EUTests
         Assert.Equal("OK", w.txtStatusContainer.Text)
     End Sub
 
-    ' 17
     <Fact>
     Public Sub Labeling_scans_the_field_writes_the_code_and_appends_the_record()
         Connect()
@@ -575,7 +558,6 @@ Public Class EUTests
         Pump(50)
     End Sub
 
-    ' 18
     <Fact>
     Public Sub Help_links_open_their_dialogs_and_boxes_and_tooltips_switch()
         For Each dialog In {New KeyValuePair(Of LinkLabel, Type)(w.lnkCommand, GetType(frmCommand)), New KeyValuePair(Of LinkLabel, Type)(w.lnkStatus, GetType(frmStatus)),

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The extended window IUH-F190-V1-FR1, opened from the launcher as the program does and run job by job
-''' against the reader stand-in (the job numbers are those of notes/FR1.md).
+''' against the reader stand-in.
 ''' </summary>
 Public Class FR1Tests
     Implements IDisposable
@@ -138,7 +138,6 @@ Public Class FR1Tests
         Assert.Contains("127.0.0.1", w2.cmbIP.Items.Cast(Of String)())
     End Sub
 
-    ' 3
     <Fact>
     Public Sub Monitor_is_written_to_a_log_file_and_cleared()
         Connect()
@@ -150,7 +149,6 @@ Public Class FR1Tests
         Assert.Equal("", Log())
     End Sub
 
-    ' 4
     <Fact>
     Public Sub A_typed_telegram_is_sent_and_a_wrong_length_refused()
         Connect()
@@ -179,7 +177,6 @@ Public Class FR1Tests
         Assert.Equal("02", w.txtRcvHCmd.Text)
     End Sub
 
-    ' 7
     <Fact>
     Public Sub Transponder_settings_are_written_and_read_back()
         Connect()
@@ -231,7 +228,6 @@ Public Class FR1Tests
         Click(w.TabPage3, w.cmdReadWrite, replies)
     End Sub
 
-    ' 8
     <Fact>
     Public Sub Read_TID_lists_the_chip()
         Connect()
@@ -242,7 +238,6 @@ Public Class FR1Tests
         Assert.Equal("Impinj", row.SubItems(2).Text)
     End Sub
 
-    ' 9
     <Fact>
     Public Sub Scan_lists_the_EPCs_of_the_tags_in_the_field()
         Connect()
@@ -256,7 +251,6 @@ Public Class FR1Tests
         Assert.EndsWith(".04", rows(1).SubItems(1).Text)
     End Sub
 
-    ' 10
     <Fact>
     Public Sub Write_EPC_is_read_back_by_a_scan()
         Connect()
@@ -285,7 +279,6 @@ Public Class FR1Tests
         w.cmbNmbrWords.Text = count
     End Sub
 
-    ' 11
     <Fact>
     Public Sub Read_words_shows_the_user_memory()
         Connect()
@@ -299,7 +292,6 @@ Public Class FR1Tests
         Assert.Contains(".BB.01.00.06.00.00.00.00.00.00", Log())
     End Sub
 
-    ' 12
     <Theory>
     <InlineData("single write words", False, "enhanced read words")>
     <InlineData("enhanced write words", True, "single read words")>
@@ -320,7 +312,6 @@ Public Class FR1Tests
         Assert.Contains(".BB.01.00.0" & Hex(expected.Length \ 3) & expected & vbNewLine, Log())
     End Sub
 
-    ' 13
     <Fact>
     Public Sub Save_List_writes_the_EPC_rows_and_Clear_empties_the_lists()
         Connect()
@@ -343,7 +334,6 @@ Public Class FR1Tests
         Click(w.TabPage7, w.cmdFilterNumb, replies)
     End Sub
 
-    ' 14
     <Fact>
     Public Sub Disable_filter_lets_every_tag_through_again()
         Connect()
@@ -377,7 +367,6 @@ Public Class FR1Tests
         Return w.txtRcvHData.Text
     End Function
 
-    ' 15
     <Fact>
     Public Sub Parameter_set_1_is_written_and_read_back()
         Connect()
@@ -404,7 +393,6 @@ Public Class FR1Tests
         Assert.Equal({"10", "10", "10", "10"}, {w.txtRcVMF1.Text, w.txtRcVMF2.Text, w.txtRcVMF3.Text, w.txtRcVMF4.Text})
     End Sub
 
-    ' 16
     <Fact>
     Public Sub Parameter_set_2_is_written_and_read_back()
         Connect()
@@ -441,7 +429,6 @@ Public Class FR1Tests
         Assert.Equal("00", w.txtRcvHStatus.Text)
     End Sub
 
-    ' 17
     <Fact>
     Public Sub Read_all_parameters_fills_the_home_tab()
         Connect()
@@ -458,7 +445,6 @@ Public Class FR1Tests
         Run(w.bnwconf)
     End Sub
 
-    ' 18
     <Fact>
     Public Sub Export_writes_the_parameters_into_an_xls_file()
         Connect()
@@ -469,7 +455,6 @@ Public Class FR1Tests
                      {"B3", "B4", "B9", "B10", "B14", "B17", "B20"}.Select(Function(c) CStr(sheet.Range(c).Value)))
     End Sub
 
-    ' 19
     <Fact>
     Public Sub Import_writes_an_exported_configuration_back()
         Connect()
@@ -489,7 +474,6 @@ Public Class FR1Tests
         Assert.Equal(".4D", w.txtALLQV.Text)
     End Sub
 
-    ' 20
     <Theory>
     <InlineData("1", "Green")>
     <InlineData("4", "Red")>
@@ -504,7 +488,6 @@ Public Class FR1Tests
         WaitUntil(Function() Log().Contains("Received: .00.06.02.0" & CInt(channel) * 2 & ".00.00"))
     End Sub
 
-    ' 21
     <Fact>
     Public Sub RSSI_chart_of_a_selected_tag_is_started_stopped_saved_and_cleared()
         Connect()
@@ -530,7 +513,6 @@ Public Class FR1Tests
         Assert.False(w.Chart1.Visible)
     End Sub
 
-    ' 22
     <Fact>
     Public Sub Check_version_shows_the_version_and_the_connected_heads()
         Connect()
@@ -541,7 +523,6 @@ Public Class FR1Tests
         Assert.Equal(Drawing.Color.Green, w.txtChn4.BackColor)
     End Sub
 
-    ' 24
     <Fact>
     Public Sub Data_logging_shows_saves_and_auto_logs_the_heads_log()
         Connect()
@@ -575,7 +556,6 @@ Public Class FR1Tests
         Assert.Contains(vbLf & lines().Single(Function(l) l.Contains(" RX 00 04 02 02")) & vbNewLine, IO.File.ReadAllText(autolog))
     End Sub
 
-    ' 25
     <Fact>
     Public Sub Copy_data_copies_words_from_head_1_to_head_2()
         w.rbSingleFrm.Checked = True
@@ -607,7 +587,6 @@ Public Class FR1Tests
         Pump(100)
     End Sub
 
-    ' 26
     <Fact>
     Public Sub Help_links_open_their_info_windows_and_boxes()
         Dim dialogs As New Dictionary(Of LinkLabel, Type) From {{w.lnkStatus, GetType(frmStatus)}, {w.lnkCommand, GetType(frmCommand)},
@@ -623,7 +602,6 @@ Public Class FR1Tests
         Assert.StartsWith("Sets the transmitting power in mWerp", Messages.Last())
     End Sub
 
-    ' 27
     <Fact>
     Public Sub Tooltips_switch_and_the_status_bar_shows_program_time_IP_and_connection()
         Assert.Equal("The command running on this channel is interrupted.", w.tipOne.GetToolTip(w.cmdQuit))

@@ -56,7 +56,7 @@ Public Class FR2Tests
     End Function
 
     <Fact>
-    Public Sub Job1_connect_checks_the_protocol_and_keeps_the_IP_history()
+    Public Sub Connect_checks_the_protocol_and_keeps_the_IP_history()
         supervisor.My.Settings.IP.Clear()
         Using r As New Reader()
             Dim w As DynamicFormF190_FR2 = Open(r, True)
@@ -85,7 +85,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job2_monitor_writes_the_log_file_and_clears()
+    Public Sub Monitor_writes_the_log_file_and_clears()
         Run(Sub(w, r)
                 Dim file As String = TempFile(".txt")
                 PickFile(file)
@@ -99,7 +99,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job3_direct_telegram_is_sent_and_a_wrong_length_refused()
+    Public Sub Direct_telegram_is_sent_and_a_wrong_length_refused()
         Run(Sub(w, r)
                 w.txtManual.Text = ".00.0A.BE.02.00.55.51.56.00.00"
                 Click(w, w.cmdManual)
@@ -114,7 +114,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job4_reset_to_default_sets_multiframe_again()
+    Public Sub Reset_to_default_sets_multiframe_again()
         Run(Sub(w, r)
                 Answer(DialogResult.Yes)
                 Click(w, w.cmdReset)
@@ -127,7 +127,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job5_transponder_settings_are_written_and_read_back()
+    Public Sub Transponder_settings_are_written_and_read_back()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage2
                 w.rbctag.Checked = True
@@ -166,7 +166,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job6_read_write_data_fills_the_lists_and_writes_the_tag()
+    Public Sub Read_write_data_fills_the_lists_and_writes_the_tag()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage3
                 w.optFix.Checked = True
@@ -226,7 +226,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job7_reader_parameters_1_are_written_and_read_back()
+    Public Sub Reader_parameters_1_are_written_and_read_back()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage4
                 w.optPolar.Checked = True
@@ -264,7 +264,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job8_reader_parameters_2_are_written_and_read_back()
+    Public Sub Reader_parameters_2_are_written_and_read_back()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage7
                 w.rbSetfilter.Checked = True
@@ -312,7 +312,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job9_read_all_parameters_fills_every_box()
+    Public Sub Read_all_parameters_fills_every_box()
         Run(Sub(w, r)
                 Click(w, w.cmdReadAllParam, 24)
                 Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
@@ -342,7 +342,7 @@ Public Class FR2Tests
     End Function
 
     <Fact>
-    Public Sub Job10_export_writes_the_configuration_to_xls()
+    Public Sub Export_writes_the_configuration_to_xls()
         Run(Sub(w, r)
                 Tries(w, 9)
                 Dim file As String = Export(w)
@@ -354,7 +354,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job11_import_writes_the_configuration_back()
+    Public Sub Import_writes_the_configuration_back()
         Run(Sub(w, r)
                 Tries(w, 9)
                 Dim file As String = Export(w)
@@ -369,7 +369,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job12_RSSI_chart_plots_the_selected_tag()
+    Public Sub RSSI_chart_plots_the_selected_tag()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage3
                 w.optSFix.Checked = True
@@ -397,7 +397,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job13_data_logging_logs_in_shows_saves_and_auto_logs_the_head_log()
+    Public Sub Data_logging_logs_in_shows_saves_and_auto_logs_the_head_log()
         Run(Sub(w, r)
                 w.cmbIP.Text = r.WebHost
                 w.tc1.SelectedTab = w.TabPage6
@@ -440,7 +440,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job14_check_version_shows_the_heads_from_the_web_page()
+    Public Sub Check_version_shows_the_heads_from_the_web_page()
         Run(Sub(w, r)
                 w.cmbIP.Text = r.WebHost
                 w.bnConnectedDev.PerformClick()
@@ -451,7 +451,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job15_init_tags_and_copy_data_from_head_1_to_head_2()
+    Public Sub Init_tags_and_copy_data_from_head_1_to_head_2()
         Run(Sub(w, r)
                 w.tc1.SelectedTab = w.TabPage3
                 w.optWords.Checked = True
@@ -481,7 +481,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job16_check_lobe_shows_a_tag_in_the_field()
+    Public Sub Check_lobe_shows_a_tag_in_the_field()
         Run(Sub(w, r)
                 w.cmdLobe.PerformClick()
                 Dim lobe As frmLobe = Application.OpenForms.OfType(Of frmLobe)().Single()
@@ -501,7 +501,7 @@ Public Class FR2Tests
     End Sub
 
     <Fact>
-    Public Sub Job18_help_links_open_their_dialogs_and_tooltips_switch()
+    Public Sub Help_links_open_their_dialogs_and_tooltips_switch()
         Run(Sub(w, r)
                 Dim boxes As LinkLabel() = {w.lnkTAllowed, w.lnkEnhanced5, w.lnkPTransmit, w.lnkHelp, w.lnkDisplayNT, w.lnkPM, w.lnkIF, w.lnkMemoryBnk, w.lnkAntennaPol, w.lnkqVal, w.lnkRC, w.lnkOM}
                 For Each l In boxes
