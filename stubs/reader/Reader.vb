@@ -1,6 +1,6 @@
 ' Stand-in for the UHF RFID read/write head that RFIDLibrary.RFIDControl.RFID talks to (a device, not its
 ' firmware): a console program for Mono that answers the library's telegrams on 127.0.0.1 (TCP, default port
-' 10000) as notes/reader.md describes, keeps parameters, config blocks, filters, password and tags (EPC, TID,
+' 10000) as the library builds and parses them, keeps parameters, config blocks, filters, password and tags (EPC, TID,
 ' user memory) per channel for the life of the process, and serves the head's web pages (/, /datalogging.htm,
 ' /frmActSysLog) on 127.0.0.1 (default port 80).
 ' Usage: mono reader.exe [--port N] [--web-port N] [--user U] [--password P]   (defaults 10000, 80, admin, admin)
