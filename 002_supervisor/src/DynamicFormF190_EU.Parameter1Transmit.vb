@@ -14,8 +14,6 @@ Partial Public Class DynamicFormF190_EU
         ' "none" marks an empty channel slot. "..." and ".." are the runs of dots left behind once
         ' those slots are removed.
         Dim DRM As String = "none"
-        Dim DRMtemp As String = "..."
-        Dim DRMtemp2 As String = ".."
         Dim DRMREAD As String
 
         ' This option sits in its own If, outside the ElseIf chain that starts at optTA, so it is
@@ -93,15 +91,8 @@ Partial Public Class DynamicFormF190_EU
             ' out as "a.b.c.d".
             If InStr(DRMread, DRM) > 0 Then
                 ' The "none" parts and the empty parts they leave are dropped and the rest is
-                ' rejoined with dots, so no "..." or ".." is left for the lines below.
+                ' rejoined with dots, so no stray dot is left.
                 DRMread = String.Join(".", Replace(DRMread, DRM, "").Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries))
-                DRMread = Replace(DRMread, DRMtemp, "")
-                DRMread = Replace(DRMread, DRMtemp2, "")
-                ' Only a dot left at the end is cut, never a character of the last entry.
-                If DRMread.EndsWith(".") Then
-                    DRMread = DRMread.Substring(0, DRMread.Length - 1)
-                End If
-
             End If
             ' The write branch comes before the read branch, so with chkSCD and chkRCD both ticked
             ' only this write goes out.

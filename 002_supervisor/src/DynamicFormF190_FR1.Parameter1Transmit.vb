@@ -92,8 +92,6 @@ Partial Public Class DynamicFormF190_FR1
             ' This branch needs the write box ticked. When both chkSCD and chkRCD are ticked, only
             ' this write runs and the read below is skipped.
             Dim String1 As String = "none"
-            Dim String2 As String = "..."
-            Dim String3 As String = ".."
             Dim DRMString As String
 
             DRMString = Me.cmbDRM1.Text + "." + Me.cmbDRM2.Text + "." + Me.cmbDRM3.Text + "." + Me.cmbDRM4.Text
@@ -105,17 +103,7 @@ Partial Public Class DynamicFormF190_FR1
                 DRMString = String.Join(".", Replace(DRMString, String1, "").Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries))
                 ' The "none" parts and the empty parts they leave are dropped and the rest is
                 ' rejoined with dots, so "A.none.C.none" becomes "A.C" and "A.none.none.none"
-                ' becomes "A". No "..." or ".." is left for the lines below.
-                DRMString = Replace(DRMString, String2, "")
-                DRMString = Replace(DRMString, String3, "")
-
-                '... and remove last "."
-                If DRMString.EndsWith(".") Then
-                    ' The parts are rejoined without a trailing dot, so this only trims one
-                    ' that is still present: "A.B.C.none" already becomes "A.B.C" and
-                    ' "A.B.none.none" already becomes "A.B".
-                    DRMString = DRMString.Substring(0, DRMString.Length - 1)
-                End If
+                ' becomes "A". No stray dot is left.
             End If
             telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), DRMString)
             If telegramm.success = sendstatus.ok Then

@@ -79,38 +79,12 @@ Partial Public Class DynamicFormF190_FR2
                 End If
             End If
         ElseIf optDRM.Checked And chkSCD.Checked Then
-            ' The "none" entry is removed from the joined list, and runs of two to nine dots left
-            ' where entries were dropped are cut to one dot.
-            Dim listedrm As New List(Of String)
-            listedrm.Add("none")
-            listedrm.Add("..")
-            listedrm.Add("...")
-            listedrm.Add("....")
-            listedrm.Add(".....")
-            listedrm.Add("......")
-            listedrm.Add(".......")
-            listedrm.Add("........")
-            listedrm.Add(".........")
-            ' Ten entries joined with single dots, so dropped "none" entries leave runs of
-            ' adjacent dots.
+            ' The "none" entries and the empty parts they leave are dropped and the rest is
+            ' rejoined with dots, as in the other windows: values 1, 2 and 3 followed by seven
+            ' "none" give "1.2.3", and ten "none" give an empty list.
             Dim sendingdrm As String = cmbDRM1.Text & "." & cmbDRM2.Text & "." & cmbDRM3.Text & "." & cmbDRM4.Text & "." & cmbDRM5.Text & "." & cmbDRM6.Text & "." & cmbDRM7.Text & "." & cmbDRM8.Text & "." & cmbDRM9.Text & "." & cmbDRM10.Text
-            ' Patterns are handled in list order. Once "none" is gone, ".." is replaced by one dot
-            ' until no pair is left, so each run of dots is cut to one dot. The longer patterns
-            ' then find nothing left to match.
-            For Each tempdrm As String In listedrm
-                If tempdrm = "none" Then
-                    sendingdrm = Replace(sendingdrm, tempdrm, "")
-                Else
-                    Do While sendingdrm.Contains(tempdrm)
-                        sendingdrm = Replace(sendingdrm, tempdrm, ".")
-                    Loop
-                End If
-            Next
-
-            ' Trim drops a dot left at either end. Example: values 1, 2 and 3 followed by seven
-            ' "none" give "1.2.3" plus seven dots. Cutting the run leaves one dot, and Trim yields
-            ' "1.2.3". With all ten set to "none", nine dots are cut to one and end as an empty list.
-            telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), sendingdrm.Trim("."c))
+            sendingdrm = String.Join(".", Replace(sendingdrm, "none", "").Split(New Char() {"."c}, StringSplitOptions.RemoveEmptyEntries))
+            telegramm = write_channelDRM(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), sendingdrm)
             If telegramm.success = sendstatus.ok Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbCrLf)
             ElseIf telegramm.success = sendstatus.failed Then
