@@ -208,6 +208,10 @@ Public Class EUTests
         Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
                      {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
                       w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+        ' A head that has gone away: the waits give up and the later sends report that they failed.
+        rd.Dispose()
+        Click(Nothing, w.bnReadAllParam, 0)
+        Assert.Contains("Unable to send.", Log())
     End Sub
 
     ''' <summary>Transmit on the Transponder tab; returns the data of the reply.</summary>
@@ -221,6 +225,11 @@ Public Class EUTests
     <Fact>
     Public Sub Transponder_tab_changes_tag_and_writes_and_reads_Q_bank_and_number_of_tags()
         Connect(True)
+        ' With no operation chosen nothing is sent, and the last telegram is not logged again.
+        w.tc1.SelectedTab = w.TabPage2
+        Dim before As String = Log()
+        w.cmdCTag.PerformClick()
+        Assert.Equal(before, Log())
         Transmit(w.rbctag, Nothing)
         Assert.Contains("Sending: .00.06.04.02.38.30", Log())
         Assert.Equal({"04", "00"}, {w.txtRcvHCmd.Text, w.txtRcvHStatus.Text})

@@ -181,6 +181,10 @@ Public Class FR1Tests
     Public Sub Transponder_settings_are_written_and_read_back()
         Connect()
         w.tc1.SelectedTab = w.TabPage2
+        ' With no operation chosen nothing is sent, and the last telegram is not logged again.
+        Dim before As String = Log()
+        w.cmdCTag.PerformClick()
+        Assert.Equal(before, Log())
         w.rbctag.Checked = True
         w.cmbTags.Text = "85"
         Click(w.TabPage2, w.cmdCTag)
@@ -323,6 +327,12 @@ Public Class FR1Tests
         Dim lines = IO.File.ReadAllLines(dialogFile)
         Assert.Equal(3, lines.Length)
         Assert.Contains(vbTab & "30.00.11.22.33.44.55.66.77.88.99.AA.BB.03" & vbTab & ".30.00" & vbTab & "12 Byte" & vbTab & "OFF", lines(1))
+        ' A file that another program holds open is not written, and the window says so.
+        Using New IO.FileStream(dialogFile, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            Messages.Clear()
+            w.bnSaveList.PerformClick()
+        End Using
+        Assert.Contains(Messages, Function(m) m.StartsWith("Sharing violation"))
         w.bnClearList.PerformClick()
         Assert.Equal(0, w.lvEPC.Items.Count)
         Assert.Equal(0, w.ListViewTID.Items.Count)
@@ -437,6 +447,10 @@ Public Class FR1Tests
         Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
                      {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
                       w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+        ' A head that has gone away: the waits give up and the later sends report that they failed.
+        rd.Dispose()
+        Run(w.bnReadAllParam)
+        Assert.Contains("Unable to send.", Log())
     End Sub
 
     Private Sub Export(ByVal name As String)

@@ -318,6 +318,10 @@ Public Class FR2Tests
                 Assert.Equal({".00.C8", ".03", ".02", ".03", ".00.00", ".FF", ".4D", ".04.07.0A.0D", ".52", ".00", ".00.01", ".00"},
                              {w.txtALLPT.Text, w.txtALLTA.Text, w.txtALLQW.Text, w.txtALLMB.Text, w.txtALLSM.Text, w.txtALLNT.Text,
                               w.txtALLQV.Text, w.txtALLCD.Text, w.txtALLAP.Text, w.txtALLE5.Text, w.txtALLRC.Text, w.txtALLIF.Text})
+                ' A head that has gone away: the waits give up and the later sends report that they failed.
+                r.Dispose()
+                w.cmdReadAllParam.PerformClick()
+                Assert.Contains("Unable to send.", w.txtAnzeige.Text)
             End Sub)
     End Sub
 

@@ -63,6 +63,8 @@ Public Class LibraryTests
         Assert.Equal(RFID.sendstatus.lack_of_input, cmd.success)
         Assert.Equal("", cmd.command)
         Assert.Equal({"Please enter a channel!"}, Messages)
+        ' An EPC that is no whole number of words is refused with the same status.
+        Assert.Equal(RFID.sendstatus.lack_of_input, RFID.single_write_specialfixcode("1", ".12", ".01.02.03").success)
     End Sub
 
     <Fact>

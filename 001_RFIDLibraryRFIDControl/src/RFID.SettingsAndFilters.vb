@@ -411,9 +411,7 @@ Partial Public Class RFID
         Else
             MessageBox.Show("The data length must be a whole number multiple of 2 bytes [EPC Gen 2 (ISO/IEC 18000-63)]", "Information", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             srcmd.success = sendstatus.lack_of_input
-            ' This branch returns Nothing instead of srcmd, so callers must test for Nothing
-            ' before reading success. The lack_of_input set on srcmd never leaves the method.
-            Return Nothing
+            Return srcmd
         End If
     End Function
 

@@ -34,11 +34,12 @@ Partial Public Class DynamicFormF190_EU
                     telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     ' Wait until counter has moved at least two steps past its current value, e.g.
                     ' 5 waits for 7. DoEvents keeps window messages flowing so counter and the
-                    ' reply boxes can change.
+                    ' reply boxes can change. A failed send, or five seconds without the replies, ends it.
                     Dim waitSingle As Integer = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter < waitSingle
+                    Loop While counter < waitSingle AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     ' Only a reply with status "00" is compared. Any other status skips the
                     ' prompt, and setup goes on with the mode unchanged.
@@ -48,9 +49,10 @@ Partial Public Class DynamicFormF190_EU
                             ' other than ".00.01.53" means the reader is set differently.
                             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "53")
                             Dim waitSingleWrite As Integer = counter + 2
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop While counter < waitSingleWrite
+                            Loop While counter < waitSingleWrite AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
                         Else
                             ' Leaving here skips enabling the controls; the connection is closed
                             ' again so that the next click connects.
@@ -63,9 +65,10 @@ Partial Public Class DynamicFormF190_EU
                     ' mode now in use.
                     telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     waitSingle = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter < waitSingle
+                    Loop While counter < waitSingle AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbCrLf)
 
@@ -73,9 +76,10 @@ Partial Public Class DynamicFormF190_EU
 
                     telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     Dim waitMulti As Integer = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter < waitMulti
+                    Loop While counter < waitMulti AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     ' Same check as single-frame, but against ".00.01.4D" for multi-frame.
                     If txtRcvHStatus.Text = "00" And txtRcvHData.Text <> ".00.01.4D" Then
@@ -83,9 +87,10 @@ Partial Public Class DynamicFormF190_EU
                             ' 4D is the value this form writes for multi-frame mode.
                             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
                             Dim waitMultiWrite As Integer = counter + 2
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop While counter < waitMultiWrite
+                            Loop While counter < waitMultiWrite AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbCrLf)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -94,9 +99,10 @@ Partial Public Class DynamicFormF190_EU
                     End If
                     telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     waitMulti = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter < waitMulti
+                    Loop While counter < waitMulti AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbCrLf)
 

@@ -53,7 +53,7 @@ Partial Class DynamicFormF190_EU
             '#################################################################
             '-------------get config data from reader
             telegramm = RFIDLibrary.RFIDControl.RFID.read_power_transmit(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
-            ' A failed send is only logged. The wait and the cell write still run, so the cell
+            ' A failed send is only logged. The wait then ends at once and the cell write still runs, so the cell
             ' gets whatever reply text is present at that moment. A status other than sendOK or
             ' sendError logs nothing.
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -63,12 +63,14 @@ Partial Class DynamicFormF190_EU
             End If
             ' läuft auf Timeout
             i = counter + 2
-            ' The loop ends only when counter equals exactly the value captured above it, two more
-            ' than before the request. Nothing in this method changes counter, so it must be
-            ' advanced by handlers that DoEvents lets run. Every read below repeats this wait.
+            ' The loop ends when counter reaches the value captured above it, two more than before
+            ' the request, or after a failed send or five seconds without the replies. Nothing in
+            ' this method changes counter, so it must be advanced by handlers that DoEvents lets
+            ' run. Every read below repeats this wait.
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
 
             ' txtRcvHData holds only the latest reply, so each value must be copied after its wait
             ' and before the next request is sent. The first six characters are dropped. Text
@@ -86,9 +88,10 @@ Partial Class DynamicFormF190_EU
             ' Each parameter follows the same order: send, log, wait, copy. A new parameter needs
             ' the same steps and a row inside B3:B20 so that its value stays text.
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B4").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_qvalue(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -97,9 +100,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B5").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_memory_bank(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
@@ -109,9 +113,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B6").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_sensing_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
@@ -121,9 +126,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B7").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_NumbTag(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -132,9 +138,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B8").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_protocol_mode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -143,9 +150,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B9").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_channelDRM(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -154,9 +162,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B10").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_IF(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -165,9 +174,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B11").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_enhanced_status_5(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -176,9 +186,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B12").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_antenna_polarisation(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -187,9 +198,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B13").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_regioncode(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -198,9 +210,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B14").Value = txtRcvHData.Text.Substring(6)
 
             ' The filter list number is passed as a two-digit string. Lists 01 to 03 are written
@@ -212,9 +225,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B17").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "02")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -223,9 +237,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B18").Value = txtRcvHData.Text.Substring(6)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
@@ -234,9 +249,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B19").Value = txtRcvHData.Text.Substring(6)
 
             telegramm = RFIDLibrary.RFIDControl.RFID.read_measure_reflection(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
@@ -246,9 +262,10 @@ Partial Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop While counter <> i
+            Loop While counter < i AndAlso telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline
             owssConfig.Range("B20").Value = txtRcvHData.Text.Substring(6)
 
 

@@ -74,14 +74,14 @@ Partial Public Class DynamicFormF190_EU
 
                     '####################################### Necessary waiting time #####################################
                     Dim cnt2 As Integer
-                    ' Waits until the shared counter has risen by exactly 2, pumping messages so
-                    ' it can change. The exit test is equality, so counter must pass through cnt2
-                    ' rather than jump over it. Clicks and other events on this form run during
-                    ' the wait.
+                    ' Waits until the shared counter has risen by at least 2, pumping messages so
+                    ' it can change, but not after a failed send nor longer than five seconds.
+                    ' Clicks and other events on this form run during the wait.
                     cnt2 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt2
+                    Loop Until counter >= cnt2 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Tries Allowed
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_tries_allowed(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), Mid(Import_data(1), 2))
@@ -97,9 +97,10 @@ Partial Public Class DynamicFormF190_EU
                     ' Same two-step wait as after Power Transmit. Every setting in this sequence
                     ' is separated from the next by it.
                     cnt3 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt3
+                    Loop Until counter >= cnt3 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Q Value
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_qvalue(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), "." & Mid(Import_data(2), 2))
@@ -113,9 +114,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt4 As Integer
                     cnt4 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt4
+                    Loop Until counter >= cnt4 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Memory Bank
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_memory_bank(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), "." & Mid(Import_data(3), 2))
@@ -129,9 +131,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt5 As Integer
                     cnt5 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt5
+                    Loop Until counter >= cnt5 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Sensing Mode
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_sensing_mode(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), Mid(Import_data(4), 2))
@@ -145,9 +148,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt6 As Integer
                     cnt6 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt6
+                    Loop Until counter >= cnt6 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Number of Tags
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_NumbTag(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), "." & Mid(Import_data(5), 2))
@@ -161,9 +165,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt7 As Integer
                     cnt7 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt7
+                    Loop Until counter >= cnt7 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '#########################################################################################################
                     'Protokoll Mode
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_protocol_mode(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), Mid(Import_data(6), 2))
@@ -177,9 +182,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt8 As Integer
                     cnt8 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt8
+                    Loop Until counter >= cnt8 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '#########################################################################################################
                     'Channel DRM
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_channelDRM(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), Mid(Import_data(7), 2))
@@ -193,9 +199,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt9 As Integer
                     cnt9 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt9
+                    Loop Until counter >= cnt9 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '#########################################################################################################
                     'Interface Frequency
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_IF(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), Mid(Import_data(8), 2))
@@ -209,9 +216,10 @@ Partial Public Class DynamicFormF190_EU
                     '####################################### Necessary waiting time #####################################
                     Dim cnt10 As Integer
                     cnt10 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = cnt10
+                    Loop Until counter >= cnt10 OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
                     '####################################################################################################
                     'Delay
                     telegramm = RFIDLibrary.RFIDControl.RFID.write_enhanced_status_5(cmbChannel.Text, (RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text)), "." & Mid(Import_data(9), 2))

@@ -200,14 +200,15 @@ Partial Public Class DynamicFormF190_EU
             Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
 
         End If
-        ' The loop ends only when counter equals t exactly; DoEvents keeps the form handling
+        ' The loop ends when counter reaches t, after a failed send or after five seconds; DoEvents keeps the form handling
         ' messages while it waits.
         Dim t As Integer = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
 
 
-        Loop Until counter = t
+        Loop Until counter >= t OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         '2. force PC Bit to zero 
         '*****************************************************************************
@@ -219,10 +220,11 @@ Partial Public Class DynamicFormF190_EU
 
         End If
         t = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
 
-        Loop Until counter = t
+        Loop Until counter >= t OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         '3.Wort 2 beginnend 
         Dim k, l As Integer
@@ -240,11 +242,12 @@ Partial Public Class DynamicFormF190_EU
                     Me.txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 t = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
 
 
-                Loop Until counter = t
+                Loop Until counter >= t OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 EL = CStr(CInt(PLenHex) - 15 * l + 2)
             Else
                 ' Later passes take the l-th 90-character slice counted back from the end of the
@@ -258,11 +261,12 @@ Partial Public Class DynamicFormF190_EU
 
 
                 t = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
 
 
-                Loop Until counter = t
+                Loop Until counter >= t OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 l = l + 1
                 EL = CStr(CInt(PLenHex) - 15 * l + 2)
             End If

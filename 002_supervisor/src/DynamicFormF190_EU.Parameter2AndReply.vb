@@ -135,12 +135,13 @@ Partial Public Class DynamicFormF190_EU
             End If
             ' Waits until counter has moved on by at least two from its value here.
             ' Application.DoEvents keeps the form pumping messages so the reply can arrive and
-            ' update the text boxes. It waits only when the command was sent.
+            ' update the text boxes. It waits only when the command was sent, and five seconds at most.
             i = counter + 2
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             ' Drops the first six characters of the received data and keeps the rest as the list
             ' contents. A text shorter than six characters gives an empty box.
             txtFL1.Text = Mid(txtRcvHData.Text, 7)
@@ -152,9 +153,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             txtFL2.Text = Mid(txtRcvHData.Text, 7)
             ''read filter list 3
             telegramm = read_filterlist(cmbChannel.Text, get_ascii2hex(cmbSysCode.Text), "03")
@@ -164,9 +166,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop While counter < i AndAlso telegramm.success = sendstatus.ok
+            Loop While counter < i AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             txtFL3.Text = Mid(txtRcvHData.Text, 7)
 
             '*********************************set filtermode on/off***********!*******************************************

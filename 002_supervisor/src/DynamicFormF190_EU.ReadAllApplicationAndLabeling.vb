@@ -18,15 +18,16 @@ Partial Public Class DynamicFormF190_EU
             Case sendstatus.failed
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
-        ' Busy-waits while pumping messages until counter has moved on by at least two; if it
-        ' never gets there, the loop never ends. This step and all later ones run
-        ' even when the send failed.
+        ' Busy-waits while pumping messages until counter has moved on by at least two. A failed
+        ' send, or five seconds without the replies, ends the wait; this step and all later
+        ' ones still run.
         iStart = counter + 2
         ' Application.DoEvents lets other buttons run inside this loop, so another command can
         ' start before this one has been answered.
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         ' Drops the first six characters of the received text and shows the rest. A reply shorter
         ' than six characters gives an empty box.
         txtALLPT.Text = Mid(txtRcvHData.Text, 7)
@@ -40,9 +41,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLTA.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Q Value
@@ -54,9 +56,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLQW.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Memory Bank
@@ -68,9 +71,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLMB.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Sensing Mode
@@ -82,9 +86,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLSM.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Tag Count 
@@ -96,9 +101,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLNT.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Protocol Mode
@@ -110,9 +116,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLQV.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Channel DRM
@@ -124,9 +131,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLCD.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Antenna Polarisation
@@ -138,9 +146,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLAP.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL EX5
@@ -152,9 +161,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLE5.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Region Code
@@ -166,9 +176,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLRC.Text = Mid(txtRcvHData.Text, 7)
 
         ' ALL Interface
@@ -180,9 +191,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
         End Select
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
         txtALLIF.Text = Mid(txtRcvHData.Text, 7)
 
     End Sub
@@ -205,9 +217,10 @@ Partial Public Class DynamicFormF190_EU
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = iStart
+            Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
 
             ' No wait follows this send, so the method returns before channel 2 has answered.
             telegramm = change_tag("2", get_ascii2hex(txtTag2.Text))
@@ -251,9 +264,10 @@ Partial Public Class DynamicFormF190_EU
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = iStart
+            Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
 
             Copy = False
 
@@ -267,9 +281,10 @@ Partial Public Class DynamicFormF190_EU
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = iStart
+            Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
 
             Copy2 = True
 
@@ -281,9 +296,10 @@ Partial Public Class DynamicFormF190_EU
                     txtAnzeige.AppendText(System.DateTime.Now & " : Unable to send." & vbCrLf)
             End Select
             iStart = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = iStart
+            Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
 
             Copy2 = False
 
@@ -375,9 +391,10 @@ Partial Public Class DynamicFormF190_EU
         End Select
 
         iStart = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter = iStart
+        Loop Until counter >= iStart OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
 
         ' Set only after the write has been answered, so that the read-back below is treated as
         ' the label check.

@@ -212,13 +212,14 @@ Partial Public Class DynamicFormF190_EU
         ElseIf telegramm.success = 0 Then
             txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
         End If
-        ' This waits until counter is exactly 2 above its current value. Another handler must
-        ' advance counter one step at a time, and DoEvents lets it run. It also lets other clicks
-        ' and timer ticks run during the wait.
+        ' This waits until counter is at least 2 above its current value, but not after a failed
+        ' send nor longer than five seconds. Another handler advances counter, and DoEvents
+        ' lets it run. It also lets other clicks and timer ticks run during the wait.
         Dim loopcancel = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter = loopcancel
+        Loop Until counter >= loopcancel OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
         telegramm = RFID.set_filtermode(Me.cmbChannel.Text, RFID.get_ascii2hex(Me.cmbSysCode.Text), "01")    'Set filtermode value to EPC TID USER = 0x01
         If telegramm.success = 1 Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
@@ -242,9 +243,10 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
             End If
             loopcancel = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = loopcancel
+            Loop Until counter >= loopcancel OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             telegramm = RFID.write_IF(Me.cmbChannel.Text, RFID.get_ascii2hex(Me.cmbSysCode.Text), "01")      'Turn IF-mode on
             If telegramm.success = 1 Then
                 txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
@@ -252,16 +254,18 @@ Partial Public Class DynamicFormF190_EU
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbNewLine)
             End If
             loopcancel = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = loopcancel
+            Loop Until counter >= loopcancel OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             ' ID_of_tag is the value stored by the last lvEPC selection, not read from the list
             ' here.
             RSSI_into_Graph_Init(ID_of_tag)
             loopcancel = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = loopcancel
+            Loop Until counter >= loopcancel OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             ' The points are cleared and index_counter is reset, so the axis window and cycle
             ' count start again from the beginning.
             Chart1.Series("RSSI-Value").Points.Clear()

@@ -136,6 +136,7 @@ Partial Public Class DynamicFormF190_EU
     ''' one, as long as a channel is picked.
     ''' </summary>
     Private Sub cmdCTag_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCTag.Click
+        telegramm = Nothing
         If rbctag.Checked = True And Not cmbChannel.SelectedIndex = -1 Then
             If chkCTManual.Checked Then
                 telegramm = RFIDLibrary.RFIDControl.RFID.change_tag(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(mtbCTag.Text))
@@ -176,8 +177,9 @@ Partial Public Class DynamicFormF190_EU
             MD_Help = True
         End If
 
-        ' telegramm is assigned only when a branch above runs. If none does, this check reads
-        ' whatever the previous send left in it.
+        ' telegramm is assigned only when a branch above runs. If none does, nothing was sent
+        ' and nothing is logged.
+        If telegramm.command Is Nothing Then Exit Sub
         If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
         ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then
@@ -394,6 +396,7 @@ Partial Public Class DynamicFormF190_EU
     Private Sub cmdReadWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReadWrite.Click
         ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
         Dim hex_wordaddr As String = Mid(RFIDLibrary.RFIDControl.RFID.get_Dec2Hex2(txtWordAddr.Text), 2)
+        telegramm = Nothing
         Select Case cmbReadWrite.Text
             Case "single read fixcode"
                 If optFix.Checked = True Then
@@ -501,6 +504,7 @@ Partial Public Class DynamicFormF190_EU
                     End If
                 End If
         End Select
+        If telegramm.command Is Nothing Then Exit Sub
         If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.ok Then
             txtAnzeige.AppendText(Date.Now & " : " & "Sending: " & telegramm.command & vbNewLine)
         ElseIf telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.failed Then

@@ -39,13 +39,14 @@ Partial Public Class DynamicFormF190_FR1
                     Dim goal As Integer
                     goal = counter + 2
                     ' Waits until counter has advanced by at least two from its value here, for
-                    ' example 5 to a goal of 7. The loop has no timeout and exits once counter
-                    ' reaches or passes goal. Application.DoEvents keeps the message loop running so the code
-                    ' that advances counter can run during the wait. Other clicks on this form can
-                    ' also run in that time.
+                    ' example 5 to a goal of 7. The loop exits once counter reaches or passes goal,
+                    ' after a failed send, or after five seconds. Application.DoEvents keeps the
+                    ' message loop running so the code that advances counter can run during the
+                    ' wait. Other clicks on this form can also run in that time.
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= goal
+                    Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     ' The reply is read from txtRcvHStatus and txtRcvHData after the wait. The
                     ' prompt appears only when the status is "00" and the data differs from the
@@ -61,9 +62,10 @@ Partial Public Class DynamicFormF190_FR1
                             telegramm = tmpTelegram2
 
                             goal = counter + 2
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop Until counter >= goal
+                            Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -76,9 +78,10 @@ Partial Public Class DynamicFormF190_FR1
                     telegramm = tmpTelegram3
 
                     goal = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= goal
+                    Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                     txtAnzeige.AppendText(Date.Now + " : Initialization complete" + vbNewLine)
                 Else
                     'MULTIFRAMEMODE
@@ -89,9 +92,10 @@ Partial Public Class DynamicFormF190_FR1
 
                     Dim goal As Integer
                     goal = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= goal
+                    Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     ' This is the same check as in single-frame mode, but against the multiframe
                     ' preset ".00.01.4D".
@@ -104,9 +108,10 @@ Partial Public Class DynamicFormF190_FR1
                             telegramm = tmpTelegram2
 
                             goal = counter + 2
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop Until counter >= goal
+                            Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                         Else
                             txtAnzeige.AppendText(Date.Now + " : Connection establishment aborted" + vbNewLine)
                             RFID.disconnect() : connection = False : cmbIP.Enabled = True : txtPort.Enabled = True
@@ -119,9 +124,10 @@ Partial Public Class DynamicFormF190_FR1
                     telegramm = tmpTelegram3
 
                     goal = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= goal
+                    Loop Until counter >= goal OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                     txtAnzeige.AppendText(Date.Now + " : Initialization complete" + vbNewLine)
                 End If
 

@@ -56,8 +56,8 @@ Partial Public Class DynamicFormF190_FR1
                 ' Channel and system code are read from the combo boxes again at every send, not
                 ' captured once for the whole export.
                 telegramm = RFID.read_power_transmit(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
-                ' Only success and failed are logged; any other status writes nothing. The wait
-                ' and the copy into the sheet still run either way.
+                ' Only success and failed are logged; any other status writes nothing. The copy
+                ' into the sheet still runs either way; a failed send ends the wait at once.
                 If telegramm.success = RFID.sendstatus.ok Then
                     txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & vbCrLf)
                 ElseIf telegramm.success = RFID.sendstatus.failed Then
@@ -69,12 +69,13 @@ Partial Public Class DynamicFormF190_FR1
                 Dim tm As Integer
                 tm = counter + 2
                 ' DoEvents keeps the form's message loop running while waiting, so whatever
-                ' advances counter and fills txtRcvHData can run. The loop tests for equality, so
-                ' counter has to land exactly on tm. The user can also interact with the form
+                ' advances counter and fills txtRcvHData can run. The loop ends once counter reaches
+                ' tm, or after five seconds without the replies. The user can also interact with the form
                 ' here, including changing the channel or system code used by the later reads.
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 ' The first six characters of the reply are dropped and the rest is kept. For
                 ' example, a 10-character reply keeps Substring(6, 4), its last 4 characters. The
                 ' reply must hold at least six characters.
@@ -86,9 +87,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B4").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_qvalue(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -97,9 +99,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B5").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -108,9 +111,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B6").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_sensing_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -119,9 +123,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B7").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_NumbTag(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -130,9 +135,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B8").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -141,9 +147,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B9").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_channelDRM(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -152,9 +159,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B10").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -163,9 +171,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B11").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_enhanced_status_5(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -174,9 +183,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B12").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_antenna_polarisation(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -185,9 +195,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B13").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_regioncode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -196,9 +207,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B14").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 ' The three filter lists are read with indices "01" to "03" and written to rows 17
                 ' to 19, below the Read-Only heading.
@@ -209,9 +221,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B17").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "02")
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -220,9 +233,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B18").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "03")
                 If telegramm.success = RFID.sendstatus.ok Then
@@ -231,9 +245,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B19").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
                 ' Measure reflection is the last read and fills B20, the end of the bold and
                 ' text-formatted ranges set above.
@@ -244,9 +259,10 @@ Partial Public Class DynamicFormF190_FR1
                     txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbCrLf)
                 End If
                 tm = counter + 2
+                replyDeadline = Date.Now.AddSeconds(5)
                 Do
                     Application.DoEvents()
-                Loop Until counter = tm
+                Loop Until counter >= tm OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                 .Range("B20").Value = txtRcvHData.Text.Substring(6, Len(txtRcvHData.Text) - 6)
             End With
             ' SaveAs is called on the workbook held in sheetE1_1, and Quit on the application held

@@ -74,15 +74,16 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
 
-                    ' Blocks until the shared counter is exactly two more than its value here.
+                    ' Blocks until the shared counter is at least two more than its value here.
                     ' DoEvents keeps the form handling messages, so code elsewhere that raises
-                    ' counter can run. The test is equality, so if counter jumps past fix, the
-                    ' loop keeps spinning. The same wait follows every setting except the last, so
+                    ' counter can run. A failed send, or five seconds without the replies, ends the
+                    ' wait. The same wait follows every setting except the last, so
                     ' settings go out one at a time.
                     Dim fix As Integer = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                     '#####################################################################################################################################
 
                     telegramm = RFID.write_tries_allowed(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), Mid(Config_File(1), 2))
@@ -94,9 +95,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -111,9 +113,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     '#####################################################################################################################################
 
@@ -128,9 +131,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     '#####################################################################################################################################
 
@@ -144,9 +148,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -160,9 +165,10 @@ Partial Public Class DynamicFormF190_FR1
                         txtAnzeige.AppendText(DateTime.Now & " : Unable to send." & vbNewLine)
                     End If
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -177,9 +183,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -194,9 +201,10 @@ Partial Public Class DynamicFormF190_FR1
                     End If
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -211,9 +219,10 @@ Partial Public Class DynamicFormF190_FR1
 
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -229,9 +238,10 @@ Partial Public Class DynamicFormF190_FR1
 
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     '#####################################################################################################################################
@@ -248,9 +258,10 @@ Partial Public Class DynamicFormF190_FR1
 
 
                     fix = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter = fix
+                    Loop Until counter >= fix OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     '#####################################################################################################################################
 
@@ -512,6 +523,7 @@ Partial Public Class DynamicFormF190_FR1
                 ' False.
                 ret = True
             Catch ex As Exception
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 'StreamWriter nur sofern er verwendet wurde schliessen.
                 If Not IsNothing(sw) Then

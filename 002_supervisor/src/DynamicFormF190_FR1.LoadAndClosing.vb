@@ -4,6 +4,8 @@ Partial Public Class DynamicFormF190_FR1
     Inherits System.Windows.Forms.Form
 
     Private Shared counter As Integer = 0
+    ' A wait for the head's replies gives up at this time, so a head that never answers does not hang the window.
+    Private replyDeadline As Date
 
 
     Private WithEvents reply As New RFIDControl.RFIDreply

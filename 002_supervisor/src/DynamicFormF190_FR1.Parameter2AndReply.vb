@@ -178,12 +178,13 @@ Partial Public Class DynamicFormF190_FR1
             End If
             counterTarget = counter + 2
             counterTarget = counter + 2
-            ' This loop returns once counter reaches counterTarget, or at once after a failed
-            ' send. Application.DoEvents keeps messages pumping so the reply
+            ' This loop returns once counter reaches counterTarget, at once after a failed
+            ' send, or after five seconds. Application.DoEvents keeps messages pumping so the reply
             ' handling can run while the loop spins.
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             ' Keeps the reply text after its first six characters. Text shorter than six
             ' characters gives an empty result.
             txtFL1.Text = Mid(txtRcvHData.Text, 7)
@@ -194,9 +195,10 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
             counterTarget = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             txtFL2.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFID.read_filterlist(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFID.sendstatus.ok Then
@@ -205,9 +207,10 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(Date.Now & " : " & "Unable to send." & vbCrLf)
             End If
             counterTarget = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok
+            Loop Until counter >= counterTarget OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             txtFL3.Text = Mid(txtRcvHData.Text, 7)
         ElseIf rbFiltermode.Checked = True And rbfiltermodeON.Checked = True Then
             telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")

@@ -13,8 +13,8 @@ Partial Public Class DynamicFormF190_FR1
     ''' </summary>
     Private Sub bnReadAllParam_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bnReadAllParam.Click
         telegramm = read_power_transmit(cmbChannel.Text, get_ascii2hex((cmbSysCode.Text)))
-        ' Any status other than success or failure logs nothing. The wait below runs whether or
-        ' not the send succeeded.
+        ' Any status other than success or failure logs nothing. The wait below runs only when
+        ' the send succeeded, and five seconds at most.
         If telegramm.success = sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now + " : Sending: " + telegramm.command + vbNewLine)
         ElseIf telegramm.success = sendstatus.failed Then
@@ -24,7 +24,8 @@ Partial Public Class DynamicFormF190_FR1
         ' passes x. Application.DoEvents keeps the message loop running meanwhile, so queued events
         ' are handled and the window stays responsive.
         Dim x As Integer = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         ' Drops the first six characters of the reply, so "ABCDEF0123" becomes "0123". A reply
@@ -38,7 +39,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLTA.Text = Mid(txtRcvHData.Text, 7)
@@ -50,7 +52,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLQW.Text = Mid(txtRcvHData.Text, 7)
@@ -62,7 +65,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLMB.Text = Mid(txtRcvHData.Text, 7)
@@ -74,7 +78,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLSM.Text = Mid(txtRcvHData.Text, 7)
@@ -86,7 +91,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLNT.Text = Mid(txtRcvHData.Text, 7)
@@ -98,7 +104,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLQV.Text = Mid(txtRcvHData.Text, 7)
@@ -110,7 +117,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLCD.Text = Mid(txtRcvHData.Text, 7)
@@ -122,7 +130,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLAP.Text = Mid(txtRcvHData.Text, 7)
@@ -134,7 +143,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLE5.Text = Mid(txtRcvHData.Text, 7)
@@ -146,7 +156,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLRC.Text = Mid(txtRcvHData.Text, 7)
@@ -158,7 +169,8 @@ Partial Public Class DynamicFormF190_FR1
             txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
         End If
         x = counter + 2
-        While counter < x
+        replyDeadline = Date.Now.AddSeconds(5)
+        While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
             Application.DoEvents()
         End While
         txtALLIF.Text = Mid(txtRcvHData.Text, 7)
@@ -178,7 +190,8 @@ Partial Public Class DynamicFormF190_FR1
             End If
             ' The second send waits here until the first has advanced counter by two.
             Dim x As Integer = counter + 2
-            While counter < x
+            replyDeadline = Date.Now.AddSeconds(5)
+            While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
                 Application.DoEvents()
             End While
 
@@ -215,7 +228,8 @@ Partial Public Class DynamicFormF190_FR1
             ' txtCopy1 must hold the tag 1 data when this wait ends, because the write below sends
             ' its text.
             Dim x As Integer = counter + 2
-            While counter < x
+            replyDeadline = Date.Now.AddSeconds(5)
+            While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
                 Application.DoEvents()
             End While
 
@@ -229,7 +243,8 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2
-            While counter < x
+            replyDeadline = Date.Now.AddSeconds(5)
+            While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
                 Application.DoEvents()
             End While
 
@@ -241,7 +256,8 @@ Partial Public Class DynamicFormF190_FR1
                 txtAnzeige.AppendText(DateTime.Now + " : Unable to send." & vbNewLine)
             End If
             x = counter + 2
-            While counter < x
+            replyDeadline = Date.Now.AddSeconds(5)
+            While counter < x AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
                 Application.DoEvents()
             End While
             Copy2 = False

@@ -371,14 +371,15 @@ Partial Public Class DynamicFormF190_FR1
         ' super simple loop ------ 
         Dim index As Integer = 0
 
-        ' The next command waits until counter has risen by exactly two from here. Only code
-        ' outside this method changes counter, and the loop exits on equality alone, not on
-        ' passing index. DoEvents lets queued messages run meanwhile, including other clicks on
+        ' The next command waits until counter has risen by at least two from here, but not
+        ' after a failed send nor longer than five seconds. Only code outside this method
+        ' changes counter. DoEvents lets queued messages run meanwhile, including other clicks on
         ' this form.
         index = counter + 2
 
 
-        While (counter <> index)
+        replyDeadline = Date.Now.AddSeconds(5)
+        While (counter < index AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline)
 
             System.Windows.Forms.Application.DoEvents()
 
@@ -415,7 +416,8 @@ Partial Public Class DynamicFormF190_FR1
 
             ' super simple loop ------ 
             index = counter + 2
-            While (counter <> index)
+            replyDeadline = Date.Now.AddSeconds(5)
+            While (counter < index AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline)
 
                 System.Windows.Forms.Application.DoEvents()
 
@@ -432,7 +434,8 @@ Partial Public Class DynamicFormF190_FR1
 
             ' super simple loop ------ 
             index = counter + 2
-            While (counter <> index)
+            replyDeadline = Date.Now.AddSeconds(5)
+            While (counter < index AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline)
 
                 System.Windows.Forms.Application.DoEvents()
 
@@ -440,7 +443,8 @@ Partial Public Class DynamicFormF190_FR1
             ' ID_of_tag comes from the last selection event on lvEPC, not from this check.
             RSSI_into_Graph_Init(ID_of_tag)
             index = counter + 2
-            While (counter <> index)
+            replyDeadline = Date.Now.AddSeconds(5)
+            While (counter < index AndAlso telegramm.success = RFID.sendstatus.ok AndAlso Date.Now <= replyDeadline)
 
                 System.Windows.Forms.Application.DoEvents()
 

@@ -166,6 +166,7 @@ Partial Public Class DynamicFormF190_FR1
         'Button ParameterSet
         'Here select and set the parameter
 
+        telegramm = Nothing
         'Parameter ChangeTag
         If rbctag.Checked = True And Not cmbChannel.SelectedIndex = -1 Then
             ' Every branch requires a channel picked from cmbChannel (SelectedIndex <> -1).
@@ -219,9 +220,9 @@ Partial Public Class DynamicFormF190_FR1
             MD_Help = True
         End If
 
-        ' telegramm is a field shared by both send buttons. The log reports whatever it holds
-        ' after the branches above, so a path that assigns nothing leaves the value from the
-        ' previous command. A status other than sent or notsent writes no line.
+        ' telegramm is a field shared by both send buttons and is cleared above, so a path that
+        ' assigns nothing logs nothing. A status other than sent or notsent writes no line.
+        If telegramm.command Is Nothing Then Exit Sub
         If telegramm.success = RFID.sendstatus.ok Then
             ' Chr(13) & Chr(10) end each entry, so every log line starts on its own row.
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & Chr(13) & Chr(10))
@@ -533,6 +534,7 @@ Partial Public Class DynamicFormF190_FR1
 
         ' The word address is typed in decimal, as the reads send it; the writes take it as one hex byte.
         Dim hex_wordaddr As String = Mid(get_Dec2Hex2(txtWordAddr.Text), 2)
+        telegramm = Nothing
 
         Select Case (cmbReadWrite.Text)
 
@@ -728,7 +730,8 @@ Partial Public Class DynamicFormF190_FR1
         End Select
 
         ' The same logging rule applies as for cmdCTag. If no Case or inner branch assigns
-        ' telegramm, the earlier telegram's status is reported.
+        ' telegramm, nothing is logged.
+        If telegramm.command Is Nothing Then Exit Sub
         If telegramm.success = RFID.sendstatus.ok Then
             txtAnzeige.AppendText(DateTime.Now & " : Sending: " & telegramm.command & Chr(13) & Chr(10))
         ElseIf telegramm.success = RFID.sendstatus.failed Then

@@ -31,11 +31,12 @@ Partial Public Class DynamicFormF190_FR2
                     telegramm = RFID.read_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     ' Waits until the shared counter has advanced by at least two from its current
                     ' value. Application.DoEvents keeps the form pumping messages so the counter
-                    ' can change meanwhile.
+                    ' can change meanwhile. A failed send, or five seconds without the replies, ends it.
                     zst = counter + 2 * 1
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= zst
+                    Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                     ' A mismatch prompt appears only when the status box reads "00". Any other
                     ' status skips the comparison and initialization continues with the reader's
@@ -46,9 +47,10 @@ Partial Public Class DynamicFormF190_FR2
                             ' two counter steps before reading the memory bank.
                             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "53")
                             zst = counter + 2 * 1
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop Until counter >= zst
+                            Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                         Else
                             ' Leaving here skips enabling the controls; the connection is closed
@@ -63,9 +65,10 @@ Partial Public Class DynamicFormF190_FR2
                     ' The memory bank read must complete before activebank is shown below, which
                     ' is why this wait comes first.
                     zst = counter + 2 * 1
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= zst
+                    Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     txtAnzeige.AppendText(Date.Now & " : Initialization complete" & vbNewLine)
@@ -75,16 +78,18 @@ Partial Public Class DynamicFormF190_FR2
                     ' Same two-step wait as in the single-frame branch, here for the multi-frame
                     ' check against "4D".
                     zst = counter + 2 * 1
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop Until counter >= zst
+                    Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
                     If txtRcvHStatus.Text = "00" And txtRcvHData.Text <> ".00.01." & "4D" Then
                         If MessageBox.Show("Selected protocol mode differs from preset! Would you like to continue anyway?", "Information", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.OK Then
                             telegramm = RFID.write_protocol_mode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "4D")
                             zst = counter + 2 * 1
+                            replyDeadline = Date.Now.AddSeconds(5)
                             Do
                                 Application.DoEvents()
-                            Loop Until counter >= zst
+                            Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
                         Else
                             txtAnzeige.AppendText(Date.Now & " : " & "Connection establishment aborted" & vbNewLine)
@@ -97,10 +102,11 @@ Partial Public Class DynamicFormF190_FR2
                     'continue initialization
                     telegramm = RFID.read_memory_bank(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text))
                     zst = counter + 2 * 1
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
 
-                    Loop Until counter >= zst
+                    Loop Until counter >= zst OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
                     txtAnzeige.AppendText(Date.Now & " : " & "Initialization complete" & vbNewLine)

@@ -77,7 +77,7 @@ Partial Public Class DynamicFormF190_FR2
             ' requests before one wait, puts the wrong text in the cell.
             telegramm = RFIDLibrary.RFIDControl.RFID.read_power_transmit(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text))
             ' Only the two sendstatus values tested here write to txtAnzeige. Any other value is
-            ' logged nowhere, and the wait below still follows.
+            ' logged nowhere. The wait below is skipped after a failed send.
             If telegramm.success = sendstatus.ok Then
                 Me.txtAnzeige.AppendText(Date.Now & " : Sending: " & telegramm.command & ControlChars.NewLine)
             ElseIf telegramm.success = sendstatus.failed Then
@@ -86,15 +86,15 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             Dim ix_zeile As Integer = counter + 2
-            ' The wait ends only when counter equals exactly two more than its value before the
-            ' send, so if counter steps past that value the loop keeps running. For example, with
-            ' counter at 10 the loop runs until counter reads 12. There is no time limit, and the
-            ' loop runs whether or not the send succeeded.
+            ' The wait ends once counter reaches two more than its value before the send. For
+            ' example, with counter at 10 the loop runs until counter reads 12 or more. It ends
+            ' after five seconds without the replies, and at once after a failed send.
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 ' DoEvents lets the form handle other events while waiting, and that is the only
                 ' way counter can change during this loop.
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             ' Substring(6) drops the first six characters of the received text. If txtRcvHData
             ' holds fewer than six characters, Substring throws ArgumentOutOfRangeException and no
             ' workbook is saved.
@@ -112,9 +112,10 @@ Partial Public Class DynamicFormF190_FR2
             ix_zeile = counter + 2
             ' Same wait as for power transmit. ix_zeile is set again from the current counter, so
             ' earlier answers do not count toward this one.
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B4").Value = txtRcvHData.Text.Substring(6)
 
             ' read_qvalue
@@ -127,9 +128,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B5").Value = txtRcvHData.Text.Substring(6)
 
             ' read_memory_bank
@@ -142,9 +144,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B6").Value = txtRcvHData.Text.Substring(6)
 
             ' read_sensing_mode
@@ -157,9 +160,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B7").Value = txtRcvHData.Text.Substring(6)
 
             ' read_NumbTag
@@ -172,9 +176,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B8").Value = txtRcvHData.Text.Substring(6)
 
             ' read_protocol_mode
@@ -187,9 +192,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B9").Value = txtRcvHData.Text.Substring(6)
 
             ' read_channelDRM
@@ -202,9 +208,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B10").Value = txtRcvHData.Text.Substring(6)
 
             ' read_IF
@@ -217,9 +224,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B11").Value = txtRcvHData.Text.Substring(6)
 
             ' read_enhanced_status_5
@@ -232,9 +240,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B12").Value = txtRcvHData.Text.Substring(6)
 
             ' read_antenna_polarisation
@@ -247,9 +256,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B13").Value = txtRcvHData.Text.Substring(6)
 
             ' read_regioncode
@@ -262,9 +272,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B14").Value = txtRcvHData.Text.Substring(6)
 
             ' read_filterlist '01'
@@ -277,9 +288,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             ' The filter lists are read one after another with arguments "01", "02" and "03". They
             ' are written to B17 to B19 in that order, matching the labels in A17 to A19.
             xlsheet.Range("B17").Value = txtRcvHData.Text.Substring(6)
@@ -294,9 +306,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B18").Value = txtRcvHData.Text.Substring(6)
 
             ' read_filterlist '03'
@@ -309,9 +322,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B19").Value = txtRcvHData.Text.Substring(6)
 
             ' read_measure_reflection
@@ -324,9 +338,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Do a Little Counter:
             ix_zeile = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = ix_zeile
+            Loop Until counter >= ix_zeile OrElse telegramm.success <> sendstatus.ok OrElse Date.Now > replyDeadline
             xlsheet.Range("B20").Value = txtRcvHData.Text.Substring(6)
 
             ' SaveAs gets the full path chosen in the dialog. All cells must be filled before

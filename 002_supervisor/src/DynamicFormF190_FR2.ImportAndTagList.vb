@@ -62,12 +62,14 @@ Partial Public Class DynamicFormF190_FR2
                     End If
                     Dim tempZ1 As Integer
                     tempZ1 = counter + 2
-                    ' Busy-wait until counter has risen by exactly 2 from the value taken above.
-                    ' DoEvents lets pending events run so counter can change. The loop ends only
-                    ' on equality, so each setting is sent only after this wait, in sheet order.
+                    ' Busy-wait until counter has risen by at least 2 from the value taken above, but
+                    ' not after a failed send nor longer than five seconds. DoEvents lets pending
+                    ' events run so counter can change, and each setting is sent after this wait,
+                    ' in sheet order.
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_tries_allowed(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(1), 2))
                     If telegramm.success = 1 Then
@@ -76,9 +78,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     ' This value gets a leading "." after its first character is dropped. The same
                     ' applies to the memory bank, tag count and polarisation values.
@@ -89,9 +92,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_memory_bank(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), "." & Mid(m_UnitConfiguration(3), 2))
                     If telegramm.success = 1 Then
@@ -100,9 +104,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_sensing_mode(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(4), 2))
                     If telegramm.success = 1 Then
@@ -111,9 +116,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_NumbTag(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), "." & Mid(m_UnitConfiguration(5), 2))
                     If telegramm.success = 1 Then
@@ -122,9 +128,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_protocol_mode(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(6), 2))
                     If telegramm.success = 1 Then
@@ -133,9 +140,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_IF(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(8), 2))
                     If telegramm.success = 1 Then
@@ -144,9 +152,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     ' Only this value is passed through get_Dec2Hex2 before it is sent.
                     telegramm = write_enhanced_status_5(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), get_Dec2Hex2(Mid(m_UnitConfiguration(9), 2)))
@@ -156,9 +165,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     telegramm = write_antenna_polarisation(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), "." & Mid(m_UnitConfiguration(10), 2))
                     If telegramm.success = 1 Then
@@ -167,9 +177,10 @@ Partial Public Class DynamicFormF190_FR2
                         txtAnzeige.AppendText(Date.Now & " : Unable to send." & vbCrLf)
                     End If
                     tempZ1 = counter + 2
+                    replyDeadline = Date.Now.AddSeconds(5)
                     Do
                         Application.DoEvents()
-                    Loop While counter <> tempZ1
+                    Loop While counter < tempZ1 AndAlso telegramm.success = sendstatus.ok AndAlso Date.Now <= replyDeadline
 
                     ' Mid(..., 5) drops the first four characters of this cell, not just one.
                     telegramm = write_regioncode(cmbChannel.Text, CStr(get_ascii2hex(cmbSysCode.Text)), Mid(m_UnitConfiguration(11), 5))

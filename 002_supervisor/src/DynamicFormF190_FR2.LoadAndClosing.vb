@@ -5,6 +5,8 @@ Partial Public Class DynamicFormF190_FR2
 
 #Region "globale Variablen"
     Private Shared counter As Integer = 0
+    ' A wait for the head's replies gives up at this time, so a head that never answers does not hang the window.
+    Private replyDeadline As Date
 #End Region
 
 #Region "RFIDreply"

@@ -120,13 +120,14 @@ Partial Public Class DynamicFormF190_FR2
             End If
             ' Each request waits until counter has moved on by two from its value after sending.
             ' The loop pumps messages with DoEvents so the reply event can still be handled on
-            ' this thread, and it has no timeout.
+            ' this thread. A failed send, or five seconds without the replies, ends it.
             Dim i As Integer
             i = counter + 2
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= i
+            Loop Until counter >= i OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             ' The reply is taken from txtRcvHData only after the wait, and before the next request
             ' is sent, so each filter box gets its own answer. The first six characters are
             ' dropped; a text shorter than six gives an empty box.
@@ -138,9 +139,10 @@ Partial Public Class DynamicFormF190_FR2
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= i
+            Loop Until counter >= i OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             txtFL2.Text = Mid(txtRcvHData.Text, 7)
             telegramm = RFIDLibrary.RFIDControl.RFID.read_filterlist(cmbChannel.Text, RFIDLibrary.RFIDControl.RFID.get_ascii2hex(cmbSysCode.Text), "03")
             If telegramm.success = RFIDLibrary.RFIDControl.RFID.sendstatus.OK Then
@@ -149,9 +151,10 @@ Partial Public Class DynamicFormF190_FR2
                 Me.txtAnzeige.AppendText(DateTime.Now & " : " & "Unable to send." & vbNewLine)
             End If
             i = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter >= i
+            Loop Until counter >= i OrElse telegramm.success <> RFIDLibrary.RFIDControl.RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             txtFL3.Text = Mid(txtRcvHData.Text, 7)
 
         ElseIf rbFiltermode.Checked And rbfiltermodeON.Checked Then

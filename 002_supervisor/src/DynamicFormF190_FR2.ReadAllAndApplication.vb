@@ -22,16 +22,17 @@ Partial Public Class DynamicFormF190_FR2
             txtAnzeige.AppendText(Date.Now & " : Unable to send." & ControlChars.NewLine)
         End If
 
-        ' The loop exits only when counter equals exactly the captured value plus two. It never
-        ' times out, and if counter skips past that value it never ends. DoEvents keeps the form
+        ' The loop exits once counter reaches the captured value plus two, after a failed send,
+        ' or after five seconds without the replies. DoEvents keeps the form
         ' pumping messages meanwhile, so counter can advance on the UI thread.
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             ' Buttons stay clickable during the wait, so a second click can start a nested
             ' sequence on the shared telegramm and counter; the waits end once counter reaches or
             ' passes their target, so the outer one still ends after it.
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         ' Keeps everything after the first six characters of the reply, e.g. "ABCDEF0123" gives
         ' "0123". A reply shorter than six characters gives an empty box.
@@ -47,9 +48,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLTA.Text = Mid(txtRcvHData.Text, 7)
 
@@ -61,9 +63,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLQW.Text = Mid(txtRcvHData.Text, 7)
 
@@ -75,9 +78,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLMB.Text = Mid(txtRcvHData.Text, 7)
 
@@ -89,9 +93,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLSM.Text = Mid(txtRcvHData.Text, 7)
 
@@ -103,9 +108,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLNT.Text = Mid(txtRcvHData.Text, 7)
 
@@ -117,9 +123,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLQV.Text = Mid(txtRcvHData.Text, 7)
 
@@ -131,9 +138,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLCD.Text = Mid(txtRcvHData.Text, 7)
 
@@ -145,9 +153,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLAP.Text = Mid(txtRcvHData.Text, 7)
 
@@ -159,9 +168,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLE5.Text = Mid(txtRcvHData.Text, 7)
 
@@ -173,9 +183,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLRC.Text = Mid(txtRcvHData.Text, 7)
 
@@ -187,9 +198,10 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         returnValue = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             System.Windows.Forms.Application.DoEvents()
-        Loop Until counter >= returnValue
+        Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         txtALLIF.Text = Mid(txtRcvHData.Text, 7)
 
@@ -216,9 +228,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Tag 2 is addressed only after the reply for tag 1 has advanced counter by two.
             returnValue = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter >= returnValue
+            Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
             ' No wait follows this send, so the handler returns before this reply arrives.
             telegramm = RFID.change_tag("2", RFID.get_ascii2hex(txtTag2.Text))
@@ -265,9 +278,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
 
             returnValue = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter >= returnValue
+            Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
             ' Reset before the write, so the write reply is not treated as read data.
             Copy = False
@@ -282,9 +296,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
 
             returnValue = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter >= returnValue
+            Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
             ' Set before sending, so the flag is already True when the read-back reply arrives
             ' during the wait.
@@ -298,9 +313,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
 
             returnValue = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 System.Windows.Forms.Application.DoEvents()
-            Loop Until counter >= returnValue
+            Loop Until counter >= returnValue OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
             Copy2 = False
 

@@ -319,12 +319,13 @@ Partial Public Class DynamicFormF190_FR2
         End If
 
         ' Busy-waits with DoEvents until counter has advanced by at least two before the next
-        ' telegram is sent, and does not wait when the send above reported failure. DoEvents
+        ' telegram is sent, five seconds at most, and does not wait after a failed send. DoEvents
         ' also lets other form events run during the wait.
         Dim count As Integer = counter + 2
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok
+        Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
         '**********Set filter*************
 
@@ -338,9 +339,10 @@ Partial Public Class DynamicFormF190_FR2
 
         count = counter + 2
 
+        replyDeadline = Date.Now.AddSeconds(5)
         Do
             Application.DoEvents()
-        Loop Until counter = count
+        Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
         '************Set Filtermode 01***********
 
         telegramm = RFID.set_filtermode(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
@@ -370,9 +372,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
             Dim count As Integer = counter + 2
 
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = count
+            Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
             '************Set IF mode=1*************
             telegramm = RFID.write_IF(cmbChannel.Text, RFID.get_ascii2hex(cmbSysCode.Text), "01")
             If telegramm.success = RFID.sendstatus.ok Then
@@ -383,9 +386,10 @@ Partial Public Class DynamicFormF190_FR2
             End If
             count = counter + 2
 
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = count
+            Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
             ' Uses the ID stored by the last lvEPC selection, which is column 1 of the selected
             ' row.
@@ -394,9 +398,10 @@ Partial Public Class DynamicFormF190_FR2
 
             ' Waits for the final filter-mode telegram sent inside RSSI_into_Graph_Init.
             count = counter + 2
+            replyDeadline = Date.Now.AddSeconds(5)
             Do
                 Application.DoEvents()
-            Loop Until counter = count
+            Loop Until counter >= count OrElse telegramm.success <> RFID.sendstatus.ok OrElse Date.Now > replyDeadline
 
 
             ' The points are cleared and index_counter is reset, so cycle numbering and the
